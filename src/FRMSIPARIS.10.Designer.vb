@@ -1,0 +1,4 @@
+Partial Class FrmSiparis
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

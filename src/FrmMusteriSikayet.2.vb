@@ -1,0 +1,5 @@
+Imports ObredexComponents
+
+Partial Public Class FrmMusteriSikayet
+    Inherits DevExpress.XtraEditors.XtraForm
+End Class
