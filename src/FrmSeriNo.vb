@@ -111,7 +111,7 @@ Public Class FrmSeriNo
 
                 Exit Sub
             End If
-            If txtMakTip.Text = "" Then
+            If KisaKod(txtMakTip.Text.Trim()) = "" Then
                 txtSeriNo.Text = SeriStr
                 BarCodeControl1.Text = Qrstr
 
@@ -175,7 +175,7 @@ Public Class FrmSeriNo
                 BarCodeControl1.Text = Qrstr
                 Exit Sub
             End If
-            If txtMakTip.Text = "" Then
+            If KisaKod(txtMakTip.Text.Trim()) = "" Then
                 txtSeriNo.Text = SeriStr
                 BarCodeControl1.Text = Qrstr
                 Exit Sub

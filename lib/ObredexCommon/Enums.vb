@@ -1,0 +1,6 @@
+Namespace Obredex.Enums
+    ''' <summary>The program's modules, as stored in the module columns of the databases.</summary>
+    Public Enum Moduller
+        SIPARIS = 3
+    End Enum
+End Namespace

@@ -1,0 +1,25 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The program's session: the open connection and its shared Command, the company and master
+''' database names and the logged-in user. Sub Main fills it before any form opens.
+''' </summary>
+Public Class Islemler
+    Public Shared Property ApplicationName As String = "RalroZo"
+    ''' <summary>Company database, used as SirketName..TABLE.</summary>
+    Public Shared Property SirketName As String = ""
+    ''' <summary>Master database with users, rights and restrictions.</summary>
+    Public Shared Property MasterName As String = ""
+    ''' <summary>The shared command on the program's connection.</summary>
+    Public Shared Property Command As SqlCommand
+    Public Shared Property KulKod As String = ""
+    Public Shared Property KulInfo As New KullaniciBilgi
+End Class
+
+''' <summary>The logged-in user's row of the master database's user table.</summary>
+Public Class KullaniciBilgi
+    Public Property KULKOD As String = ""
+    Public Property KULADI As String = ""
+    ''' <summary>Restriction code, the key of the user's rows in KULKISIT; empty means none.</summary>
+    Public Property KULKISITKOD As String = ""
+End Class

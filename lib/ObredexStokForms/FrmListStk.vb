@@ -1,0 +1,17 @@
+Imports ObredexCommon
+Imports ObredexCommon.Obredex.Forms
+
+''' <summary>Stock card picker: lists STKKART of the company database.</summary>
+Public Class FrmListStk
+    Inherits ListeFormu(Of FrmListStk.StkSonuc)
+
+    Public Class StkSonuc
+        Public Property StkKod As String
+        Public Property StkCins As String
+    End Class
+
+    Public Sub New(coklu As Boolean)
+        MyBase.New("Stok Kartları", "SELECT STKKOD, STKCINS, STKOZKOD5 FROM " & Islemler.SirketName & "..STKKART WITH(NOLOCK) WHERE 1=1",
+                   {"STKKOD", "STKCINS"}, "STKKOD", coklu)
+    End Sub
+End Class

@@ -1,0 +1,50 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPanel
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.pnlIsler = New System.Windows.Forms.FlowLayoutPanel()
+        Me.btnSeriNo = New System.Windows.Forms.Button()
+        Me.pnlIsler.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlIsler
+        '
+        Me.pnlIsler.Controls.Add(Me.btnSeriNo)
+        Me.pnlIsler.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlIsler.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
+        Me.pnlIsler.Name = "pnlIsler"
+        Me.pnlIsler.Padding = New System.Windows.Forms.Padding(12)
+        '
+        'btnSeriNo
+        '
+        Me.btnSeriNo.Name = "btnSeriNo"
+        Me.btnSeriNo.Size = New System.Drawing.Size(260, 32)
+        Me.btnSeriNo.Text = "Seri No Oluştur"
+        '
+        'frmPanel
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(300, 400)
+        Me.Controls.Add(Me.pnlIsler)
+        Me.Name = "frmPanel"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "RalroZo - Sipariş"
+        Me.pnlIsler.ResumeLayout(False)
+        Me.ResumeLayout(False)
+    End Sub
+
+    Friend WithEvents pnlIsler As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnSeriNo As System.Windows.Forms.Button
+End Class

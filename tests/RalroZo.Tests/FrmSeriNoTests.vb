@@ -1,0 +1,49 @@
+Public Class FrmSeriNoTests
+    Public Sub New()
+        Hazirla()
+    End Sub
+
+    Private Shared Sub Doldur(frm As FrmSeriNo, stkKod As String, makTip As String, tarih As Date, makNo As Object)
+        frm.txtStkKod.Text = stkKod
+        frm.txtMakTip.Text = makTip
+        frm.txtTarih.EditValue = tarih
+        frm.txtMakNo.EditValue = makNo
+    End Sub
+
+    <Fact>
+    Public Sub AlanlarDoluysaSeriVeKareKodGosterilir()
+        Using frm = Ac(New FrmSeriNo(""))
+            Doldur(frm, "MAK-001", "SURFACER®", #12/15/2026#, 7)
+            ' t = 2+1+1+1+3+0 = 8, tekt = 6+2+5+7+0+7 = 27, 27/8 = 3.38: check digit 3.
+            Assert.Equal("TFSF2612151730073", frm.txtSeriNo.Text)
+            Assert.Equal("TFSF2612151730073", frm.BarCodeControl1.Text)
+            Assert.NotNull(frm.BarCodeControl1.Image)
+            Assert.Empty(Mesajlar)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerilenSeriAlanlaraAyrilir()
+        Using frm As New FrmSeriNo("TFLT2503041730122")
+            Assert.Equal("LEVELTECH®", frm.txtMakTip.Text)
+            Assert.Equal(#3/4/2025#, frm.txtTarih.EditValue)
+            Assert.Equal(12, CInt(frm.txtMakNo.EditValue))
+            Assert.Equal("TFLT2503041730122", frm.txtSeriNo.Text)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("", "SURFACER®", 7)>
+    <InlineData("MAK-001", "", 7)>
+    <InlineData("MAK-001", "SURF", 7)>
+    <InlineData("MAK-001", "AIRWET", 0)>
+    Public Sub EksikAlanYerTutucuGosterir(stkKod As String, makTip As String, makNo As Integer)
+        Using frm = Ac(New FrmSeriNo(""))
+            Doldur(frm, stkKod, makTip, #12/15/2026#, makNo)
+            Assert.Equal("S E R I  N O", frm.txtSeriNo.Text)
+            Assert.Equal("", frm.BarCodeControl1.Text)
+            Assert.Null(frm.BarCodeControl1.Image)
+            Assert.Empty(Mesajlar)
+        End Using
+    End Sub
+End Class
