@@ -1,6 +1,8 @@
 #!/usr/bin/env bash
-# Builds and starts the program (frmPanel) under Mono.
+# Builds, brings up PostgreSQL and the SQL Server stand-in (loading the databases where missing),
+# then starts the program (frmPanel) under Mono.
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build src/RalroZo.vbproj -c Release -nologo -v q
+dotnet build RalroZo.sln -c Release -nologo -v q
+bash db/hazirla.sh
 MONO_IOMAP=all exec mono src/bin/Release/RalroZo.exe

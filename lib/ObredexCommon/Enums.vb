@@ -3,4 +3,10 @@ Namespace Obredex.Enums
     Public Enum Moduller
         SIPARIS = 3
     End Enum
+
+    ''' <summary>The product editions (master SIRKET.UYGULAMA).</summary>
+    Public Enum Uygulama
+        ETA = 0
+        VELRODEX = 1
+    End Enum
 End Namespace

@@ -13,13 +13,24 @@ Public Class Islemler
     ''' <summary>The shared command on the program's connection.</summary>
     Public Shared Property Command As SqlCommand
     Public Shared Property KulKod As String = ""
+    Public Shared Property KulAdi As String = ""
     Public Shared Property KulInfo As New KullaniciBilgi
+    ''' <summary>The program's users (master KULLANICI).</summary>
+    Public Shared Property DtKullanicilar As New DataTable
+    ''' <summary>The salespersons (company SATKART).</summary>
+    Public Shared Property DtPlasiyerler As New DataTable
+    ''' <summary>The product edition this company runs.</summary>
+    Public Shared Property Uygulama As Obredex.Enums.Uygulama
 End Class
 
 ''' <summary>The logged-in user's row of the master database's user table.</summary>
 Public Class KullaniciBilgi
     Public Property KULKOD As String = ""
     Public Property KULADI As String = ""
+    ''' <summary>Permission code, the key of the user's rows in KULYETKI.</summary>
+    Public Property KULYETKIKOD As String = ""
     ''' <summary>Restriction code, the key of the user's rows in KULKISIT; empty means none.</summary>
     Public Property KULKISITKOD As String = ""
+    ''' <summary>1 for an administrator.</summary>
+    Public Property KULYONETICI As Integer
 End Class

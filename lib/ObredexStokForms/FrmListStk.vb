@@ -7,11 +7,11 @@ Public Class FrmListStk
 
     Public Class StkSonuc
         Public Property StkKod As String
-        Public Property StkCins As String
+        Public Property StkCinsi As String
     End Class
 
     Public Sub New(coklu As Boolean)
-        MyBase.New("Stok Kartları", "SELECT STKKOD, STKCINS, STKOZKOD5 FROM " & Islemler.SirketName & "..STKKART WITH(NOLOCK) WHERE 1=1",
-                   {"STKKOD", "STKCINS"}, "STKKOD", coklu)
+        MyBase.New("Stok Kartları", "SELECT STKKOD, STKCINSI, STKOZKOD5 FROM " & Islemler.SirketName & "..STKKART WITH(NOLOCK) WHERE 1=1",
+                   {"STKKOD", "STKCINSI"}, "STKKOD", coklu)
     End Sub
 End Class

@@ -46,4 +46,32 @@ Public Class FrmSeriNoTests
             Assert.Empty(Mesajlar)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UrunKoduMakineTipiniVeritabanindanGetirir()
+        Sql("DELETE FROM RALROZO..STKKART WHERE STKKOD LIKE 'TST-SN%'")
+        Sql("INSERT INTO RALROZO..STKKART (STKKOD, STKCINSI, STKOZKOD5) VALUES (@P0, @P1, @P2)", "TST-SN1", "Seviye makinesi", "LEVELTECH®")
+        Using frm = Ac(New FrmSeriNo(""))
+            frm.txtMakNo.EditValue = 7
+            ' Typed code and Enter.
+            frm.txtStkKod.Text = "TST-SN1"
+            TusBas(frm.txtStkKod, Keys.Enter)
+            Assert.Equal("LEVELTECH®", frm.txtMakTip.Text)
+            Assert.StartsWith("TFLT", frm.txtSeriNo.Text)
+            ' An unknown code clears the machine type.
+            frm.txtStkKod.Text = "TST-SNYOK"
+            TusBas(frm.txtStkKod, Keys.Enter)
+            Assert.Equal("", frm.txtMakTip.Text)
+            Assert.Equal("S E R I  N O", frm.txtSeriNo.Text)
+            ' Picked from the stock list, found by part of its name.
+            AcilincaYap(Of ObredexStokForms.FrmListStk)(Sub(liste)
+                                                          liste.txtAra.Text = "seviye"
+                                                          liste.Sec()
+                                                      End Sub)
+            frm.txtStkKod.PerformClick(frm.txtStkKod.Properties.Buttons(0))
+            Assert.Equal("TST-SN1", frm.txtStkKod.Text)
+            Assert.Equal("LEVELTECH®", frm.txtMakTip.Text)
+            Assert.Empty(Mesajlar)
+        End Using
+    End Sub
 End Class

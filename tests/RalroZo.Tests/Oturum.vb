@@ -1,3 +1,6 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports ObredexCommon
 Imports ObredexCommon.Obredex.Editors
 
 ''' <summary>
@@ -26,4 +29,32 @@ Public Module Oturum
         Application.DoEvents()
         Return frm
     End Function
+
+    ''' <summary>Runs SQL on the program's connection string, with @P0, @P1… for the values.</summary>
+    Public Function Sql(metin As String, ParamArray degerler As Object()) As Integer
+        Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlCommand(metin, baglanti)
+            For i = 0 To degerler.Length - 1
+                komut.Parameters.AddWithValue("@P" & i, degerler(i))
+            Next
+            baglanti.Open()
+            Return komut.ExecuteNonQuery()
+        End Using
+    End Function
+
+    ''' <summary>Presses a key on a control, as the keyboard does.</summary>
+    Public Sub TusBas(c As Control, tus As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(tus)})
+    End Sub
+
+    ''' <summary>Once a form of type T is shown (a dialog the code opens), does what a user would there.</summary>
+    Public Sub AcilincaYap(Of T As Form)(islem As Action(Of T))
+        Dim bekle As EventHandler = Nothing
+        bekle = Sub()
+                    Dim frm = Application.OpenForms.OfType(Of T).FirstOrDefault
+                    If frm Is Nothing OrElse Not frm.Visible Then Return
+                    RemoveHandler Application.Idle, bekle
+                    islem(frm)
+                End Sub
+        AddHandler Application.Idle, bekle
+    End Sub
 End Module
