@@ -50,7 +50,7 @@ Public Class FrmSeriNoTests
     <Fact>
     Public Sub UrunKoduMakineTipiniVeritabanindanGetirir()
         Sql("DELETE FROM RALROZO..STKKART WHERE STKKOD LIKE 'TST-SN%'")
-        Sql("INSERT INTO RALROZO..STKKART (STKKOD, STKCINSI, STKOZKOD5) VALUES (@P0, @P1, @P2)", "TST-SN1", "Seviye makinesi", "LEVELTECH®")
+        Sql("INSERT INTO RALROZO..STKKART (STKKOD, STKCINSI, STKOZKOD5) VALUES (@P0, @P1, @P2)", "TST-SN1", "Seviye makinesi SN1", "LEVELTECH®")
         Using frm = Ac(New FrmSeriNo(""))
             frm.txtMakNo.EditValue = 7
             ' Typed code and Enter.
@@ -65,7 +65,7 @@ Public Class FrmSeriNoTests
             Assert.Equal("S E R I  N O", frm.txtSeriNo.Text)
             ' Picked from the stock list, found by part of its name.
             AcilincaYap(Of ObredexStokForms.FrmListStk)(Sub(liste)
-                                                          liste.txtAra.Text = "seviye"
+                                                          liste.txtAra.Text = "makinesi sn1"
                                                           liste.Sec()
                                                       End Sub)
             frm.txtStkKod.PerformClick(frm.txtStkKod.Properties.Buttons(0))
