@@ -1,5 +1,6 @@
-' Stand-in for DevExpress.XtraEditors: the form, label and editors that the program uses, each a
-' WinForms control that holds its value and raises the events the program handles.
+' Stand-in for DevExpress.XtraEditors: the form, label and editors (text, memo, button, date, combo
+' box) that the program uses, each a WinForms control that holds its value and raises the events the
+' program handles.
 Imports System.ComponentModel
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Controls
@@ -8,6 +9,7 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public Class FormIconOptions
         Public Property Image As Image
+        Public Property Icon As Icon
         Public Property SvgImage As Object
     End Class
 
@@ -78,6 +80,7 @@ Namespace DevExpress.XtraEditors
         Private _setting As Boolean
         Public Event EditValueChanged As EventHandler
         Public Property EnterMoveNextControl As Boolean
+        Public Property MenuManager As Object
 
         Public Sub New()
             Size = New Size(100, 22)
@@ -91,10 +94,21 @@ Namespace DevExpress.XtraEditors
         Private _properties As RepositoryItem
         Protected ReadOnly Property BaseProperties As RepositoryItem
             Get
-                If _properties Is Nothing Then _properties = CreateProperties()
+                If _properties Is Nothing Then AttachProperties(CreateProperties())
                 Return _properties
             End Get
         End Property
+
+        ''' <summary>Makes the editor use these settings (a bar's edit item shares its repository item).</summary>
+        Friend Sub AttachProperties(item As RepositoryItem)
+            _properties = item
+            AddHandler item.Changed, Sub() ApplyProperties()
+            ApplyProperties()
+        End Sub
+
+        ''' <summary>Puts the settings on the inner control.</summary>
+        Protected Overridable Sub ApplyProperties()
+        End Sub
 
         Protected Sub SetInner(c As Control)
             Inner = c
@@ -176,9 +190,13 @@ Namespace DevExpress.XtraEditors
         Inherits BaseEdit
 
         Public Sub New()
-            Dim box As New TextBox With {.BorderStyle = Windows.Forms.BorderStyle.FixedSingle}
-            SetInner(box)
+            Me.New(New TextBox With {.BorderStyle = Windows.Forms.BorderStyle.FixedSingle})
             _editValue = ""
+        End Sub
+
+        ''' <summary>An editor that shows its value in another control than a text box.</summary>
+        Protected Sub New(inner As Control)
+            SetInner(inner)
         End Sub
 
         Protected Overrides Function CreateProperties() As RepositoryItem
@@ -190,6 +208,13 @@ Namespace DevExpress.XtraEditors
                 Return DirectCast(BaseProperties, RepositoryItemTextEdit)
             End Get
         End Property
+
+        Protected Overrides Sub ApplyProperties()
+            Dim box = TryCast(Inner, TextBox)
+            If box Is Nothing Then Return
+            box.ReadOnly = Properties.ReadOnly
+            box.CharacterCasing = Properties.CharacterCasing
+        End Sub
 
         Protected Overrides Function ParseText(text As String) As Object
             If Properties.MaskSettings.IsNumeric Then
@@ -298,6 +323,111 @@ Namespace DevExpress.XtraEditors
             drop.Items.Add(New ToolStripControlHost(cal))
             drop.Show(Me, New Point(0, Height))
             MyBase.OnButtonClick(e)
+        End Sub
+    End Class
+
+    ''' <summary>A multi-line text editor.</summary>
+    Public Class MemoEdit
+        Inherits TextEdit
+
+        Public Sub New()
+            With DirectCast(Inner, TextBox)
+                .Multiline = True
+                .AcceptsReturn = True
+                .ScrollBars = ScrollBars.Vertical
+            End With
+        End Sub
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemMemoEdit
+        End Function
+
+        Public Shadows ReadOnly Property Properties As RepositoryItemMemoEdit
+            Get
+                Return DirectCast(BaseProperties, RepositoryItemMemoEdit)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' A drop-down list on a WinForms ComboBox filled from Properties.Items; EditValue is the
+    ''' selected item. A change of selection, typed or set, raises SelectedIndexChanged and
+    ''' SelectedValueChanged here and on Properties.
+    ''' </summary>
+    Public Class ComboBoxEdit
+        Inherits TextEdit
+        Public Event SelectedIndexChanged As EventHandler
+        Public Event SelectedValueChanged As EventHandler
+
+        Public Sub New()
+            MyBase.New(New ComboBox With {.FlatStyle = FlatStyle.Flat})
+            _editValue = Nothing
+            AddHandler Box.SelectedIndexChanged, AddressOf BoxSelected
+            ApplyProperties()
+        End Sub
+
+        Private ReadOnly Property Box As ComboBox
+            Get
+                Return DirectCast(Inner, ComboBox)
+            End Get
+        End Property
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemComboBox
+        End Function
+
+        Public Shadows ReadOnly Property Properties As RepositoryItemComboBox
+            Get
+                Return DirectCast(BaseProperties, RepositoryItemComboBox)
+            End Get
+        End Property
+
+        Protected Overrides Sub ApplyProperties()
+            If Inner Is Nothing Then Return
+            Dim p = Properties
+            Box.DropDownStyle = If(p.TextEditStyle = TextEditStyles.Standard, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
+            Box.Enabled = Not p.ReadOnly
+            If Not Box.Items.Cast(Of Object).SequenceEqual(p.Items) Then
+                Dim selected = Box.SelectedItem
+                Box.Items.Clear()
+                Box.Items.AddRange(p.Items.ToArray())
+                If selected IsNot Nothing Then Box.SelectedIndex = Box.Items.IndexOf(selected)
+            End If
+        End Sub
+
+        Public Property SelectedIndex As Integer
+            Get
+                Return Box.SelectedIndex
+            End Get
+            Set(value As Integer)
+                Box.SelectedIndex = value
+            End Set
+        End Property
+
+        Public Property SelectedItem As Object
+            Get
+                Return Box.SelectedItem
+            End Get
+            Set(value As Object)
+                SelectedIndex = Properties.Items.IndexOf(value)
+            End Set
+        End Property
+
+        Public Overrides Property EditValue As Object
+            Get
+                Return MyBase.EditValue
+            End Get
+            Set(value As Object)
+                Dim index = Properties.Items.IndexOf(value)
+                If index >= 0 AndAlso index <> Box.SelectedIndex Then Box.SelectedIndex = index Else MyBase.EditValue = value
+            End Set
+        End Property
+
+        Private Sub BoxSelected(sender As Object, e As EventArgs)
+            MyBase.EditValue = Box.SelectedItem
+            RaiseEvent SelectedIndexChanged(Me, e)
+            RaiseEvent SelectedValueChanged(Me, e)
+            Properties.RaiseSelectionChanged(Me)
         End Sub
     End Class
 End Namespace

@@ -1,7 +1,8 @@
-' Stand-in for DevExpress.XtraEditors.Repository and .Controls: editor settings, editor buttons and
-' their events.
+' Stand-in for DevExpress.XtraEditors.Repository and .Controls: editor settings (text, memo, combo
+' box, button and date editors), editor buttons and their events.
 Imports System.ComponentModel
 Imports DevExpress.Utils
+Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Controls
 
 Namespace DevExpress.XtraEditors.Controls
@@ -57,25 +58,14 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class EditorButtonCollection
-        Inherits System.Collections.ObjectModel.Collection(Of EditorButton)
-        Public Event CollectionChanged As EventHandler
-
-        Public Sub AddRange(buttons As EditorButton())
-            For Each b In buttons
-                Add(b)
-            Next
-        End Sub
-
-        Protected Overrides Sub InsertItem(index As Integer, item As EditorButton)
-            MyBase.InsertItem(index, item)
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
+        Inherits NotifyingCollection(Of EditorButton)
     End Class
+
+    Public Enum TextEditStyles
+        Standard
+        DisableTextEditor
+        HideTextEditor
+    End Enum
 
     Public Class ButtonPressedEventArgs
         Inherits EventArgs
@@ -90,16 +80,41 @@ Namespace DevExpress.XtraEditors.Controls
 End Namespace
 
 Namespace DevExpress.XtraEditors.Repository
+    ''' <summary>An editor's settings; Changed tells the editors that use them to apply them.</summary>
     Public Class RepositoryItem
         Implements ISupportInitialize
+        Private _readOnly As Boolean
+        Friend Event Changed As EventHandler
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public Property [ReadOnly] As Boolean
         Public Property Name As String
+        Public Property AutoHeight As Boolean = True
+
+        Public Property [ReadOnly] As Boolean
+            Get
+                Return _readOnly
+            End Get
+            Set(value As Boolean)
+                _readOnly = value
+                OnChanged()
+            End Set
+        End Property
+
+        Protected Sub OnChanged()
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>A new editor that uses these settings, as a bar's edit item shows it.</summary>
+        Public Overridable Function CreateEditor() As BaseEdit
+            Dim editor As New TextEdit
+            If TypeOf Me Is RepositoryItemTextEdit Then editor.AttachProperties(Me)
+            Return editor
+        End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            OnChanged()
         End Sub
     End Class
 
@@ -137,11 +152,63 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property MaskSettings As New MaskSettings
         Public Property NullText As String = ""
         Public Property UseMaskAsDisplayFormat As Boolean
+        Private _casing As CharacterCasing = CharacterCasing.Normal
+
+        Public Property CharacterCasing As CharacterCasing
+            Get
+                Return _casing
+            End Get
+            Set(value As CharacterCasing)
+                _casing = value
+                OnChanged()
+            End Set
+        End Property
+    End Class
+
+    Public Class RepositoryItemMemoEdit
+        Inherits RepositoryItemTextEdit
+        Public Property ScrollBars As ScrollBars = ScrollBars.Vertical
+        Public Property WordWrap As Boolean = True
     End Class
 
     Public Class RepositoryItemButtonEdit
         Inherits RepositoryItemTextEdit
         Public ReadOnly Property Buttons As New EditorButtonCollection
+    End Class
+
+    ''' <summary>The settings of a ComboBoxEdit; its selection events are raised for every editor that uses them.</summary>
+    Public Class RepositoryItemComboBox
+        Inherits RepositoryItemButtonEdit
+        Private _style As TextEditStyles = TextEditStyles.Standard
+        Public ReadOnly Property Items As New NotifyingCollection(Of Object)
+        Public Property DropDownRows As Integer = 7
+        Public Event SelectedIndexChanged As EventHandler
+        Public Event SelectedValueChanged As EventHandler
+
+        Public Sub New()
+            AddHandler Items.CollectionChanged, Sub() OnChanged()
+        End Sub
+
+        Public Property TextEditStyle As TextEditStyles
+            Get
+                Return _style
+            End Get
+            Set(value As TextEditStyles)
+                _style = value
+                OnChanged()
+            End Set
+        End Property
+
+        Friend Sub RaiseSelectionChanged(editor As Object)
+            RaiseEvent SelectedIndexChanged(editor, EventArgs.Empty)
+            RaiseEvent SelectedValueChanged(editor, EventArgs.Empty)
+        End Sub
+
+        Public Overrides Function CreateEditor() As BaseEdit
+            Dim editor As New ComboBoxEdit
+            editor.AttachProperties(Me)
+            Return editor
+        End Function
     End Class
 
     Public Class RepositoryItemDateEdit

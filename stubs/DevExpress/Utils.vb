@@ -1,5 +1,7 @@
 ' Stand-in for DevExpress.Utils, DevExpress.LookAndFeel and DevExpress.Data.Mask: alignment and
-' format enums, appearance objects that the stand-in editors apply to their WinForms controls.
+' format enums, appearance objects that the stand-in editors apply to their WinForms controls, and the
+' collection that tells its owner when it changes.
+Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 
 Namespace DevExpress.Utils
@@ -24,16 +26,70 @@ Namespace DevExpress.Utils
         Custom
     End Enum
 
+    Public Enum DefaultBoolean
+        [True]
+        [False]
+        [Default]
+    End Enum
+
+    Public Enum GroupElementLocation
+        [Default]
+        BeforeText
+        AfterText
+    End Enum
+
+    ''' <summary>A collection with the designer's AddRange; CollectionChanged tells the owner.</summary>
+    Public Class NotifyingCollection(Of T)
+        Inherits Collection(Of T)
+        Public Event CollectionChanged As EventHandler
+
+        Public Sub AddRange(items As IEnumerable(Of T))
+            For Each x In items
+                Add(x)
+            Next
+        End Sub
+
+        Protected Overridable Sub OnChanged()
+            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
+            MyBase.InsertItem(index, item)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub SetItem(index As Integer, item As T)
+            MyBase.SetItem(index, item)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(index As Integer)
+            MyBase.RemoveItem(index)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            OnChanged()
+        End Sub
+    End Class
+
     Public Class FormatInfo
         Public Property FormatString As String = ""
         Public Property FormatType As FormatType = FormatType.None
 
-        ''' <summary>Formats a value as FormatString asks; plain text when no format is set.</summary>
+        ''' <summary>
+        ''' Formats a value as FormatString asks ("n2" or "{0:n2}"); a date format leaves other values
+        ''' as they are. Without a format a date shows as a short date (with the time when it has one).
+        ''' </summary>
         Public Function GetDisplayText(value As Object) As String
             If value Is Nothing OrElse IsDBNull(value) Then Return ""
-            If FormatString <> "" AndAlso TypeOf value Is IFormattable Then
-                Return DirectCast(value, IFormattable).ToString(FormatString, Nothing)
+            If FormatString.Contains("{0") Then Return String.Format(FormatString, value)
+            Dim formattable = TryCast(value, IFormattable)
+            If FormatString <> "" AndAlso formattable IsNot Nothing AndAlso (FormatType <> FormatType.DateTime OrElse TypeOf value Is Date) Then
+                Return formattable.ToString(FormatString, Nothing)
             End If
+            If TypeOf value Is Date Then Return CDate(value).ToString(If(CDate(value).TimeOfDay = TimeSpan.Zero, "d", "g"))
             Return value.ToString()
         End Function
     End Class
