@@ -50,7 +50,7 @@ Partial Public Class FrmSiparisAcmaAylikOzet
     ''' <summary>
     ''' Fills the pivot grid once when the form opens. Any later refresh has to call Listele again.
     ''' </summary>
-    Private Sub frm_SATISACMAACIKAYLIKOZET_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frm_SATISACMAACIKAYLIKOZET_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Listele is called before the Try block, so an exception thrown while loading leaves this
         ' handler and is not caught here.
         Call Listele()

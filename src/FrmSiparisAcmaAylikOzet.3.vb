@@ -122,23 +122,23 @@ Partial Public Class FrmSiparisAcmaAylikOzet
             Dim secilen As String
             secilen = barManager1.ActiveEditor.Text
             If secilen = "Plan Tarihi" Then
-                pivotGridControl1.Fields("fieldSIPHARVADETAR1").Visible = True
-                pivotGridControl1.Fields("fieldSIPHARVADETAR2").Visible = True
-                pivotGridControl1.Fields("fieldSIPHARTERMINTAR1").Visible = False
-                pivotGridControl1.Fields("fieldSIPHARTERMINTAR2").Visible = False
+                fieldSIPHARVADETAR22.Visible = True
+                fieldSIPHARVADETAR23.Visible = True
+                fieldSIPHARTERMINTAR1.Visible = False
+                fieldSIPHARTERMINTAR2.Visible = False
                 ' Fields are made visible before being given positions 0 and 1, so the chosen pair
                 ' leads its area in year-then-month order.
-                pivotGridControl1.Fields("fieldSIPHARVADETAR1").AreaIndex = 0
-                pivotGridControl1.Fields("fieldSIPHARVADETAR2").AreaIndex = 1
+                fieldSIPHARVADETAR22.AreaIndex = 0
+                fieldSIPHARVADETAR23.AreaIndex = 1
             End If
 
             If secilen = "Termin Tarihi" Then
-                pivotGridControl1.Fields("fieldSIPHARVADETAR1").Visible = False
-                pivotGridControl1.Fields("fieldSIPHARVADETAR2").Visible = False
-                pivotGridControl1.Fields("fieldSIPHARTERMINTAR1").Visible = True
-                pivotGridControl1.Fields("fieldSIPHARTERMINTAR2").Visible = True
-                pivotGridControl1.Fields("fieldSIPHARTERMINTAR1").AreaIndex = 0
-                pivotGridControl1.Fields("fieldSIPHARTERMINTAR2").AreaIndex = 1
+                fieldSIPHARVADETAR22.Visible = False
+                fieldSIPHARVADETAR23.Visible = False
+                fieldSIPHARTERMINTAR1.Visible = True
+                fieldSIPHARTERMINTAR2.Visible = True
+                fieldSIPHARTERMINTAR1.AreaIndex = 0
+                fieldSIPHARTERMINTAR2.AreaIndex = 1
             End If
 
         Catch ex As Exception

@@ -22,6 +22,7 @@ Public Module Program
     ''' </summary>
     Public Sub OturumAc()
         Islemler.ApplicationName = My.Settings.UygulamaAdi
+        Islemler.ApplicationPath = Application.StartupPath
         Islemler.SirketName = My.Settings.SirketName
         Islemler.MasterName = My.Settings.MasterName
         Islemler.KulKod = My.Settings.KulKod

@@ -15,12 +15,20 @@ Partial Class frmPanel
     Private Sub InitializeComponent()
         Me.pnlIsler = New System.Windows.Forms.FlowLayoutPanel()
         Me.btnSeriNo = New System.Windows.Forms.Button()
+        Me.btnAnketler = New System.Windows.Forms.Button()
+        Me.btnSipCarSatis = New System.Windows.Forms.Button()
+        Me.btnSipCarAlis = New System.Windows.Forms.Button()
+        Me.btnAylikOzet = New System.Windows.Forms.Button()
         Me.pnlIsler.SuspendLayout()
         Me.SuspendLayout()
         '
         'pnlIsler
         '
         Me.pnlIsler.Controls.Add(Me.btnSeriNo)
+        Me.pnlIsler.Controls.Add(Me.btnAnketler)
+        Me.pnlIsler.Controls.Add(Me.btnSipCarSatis)
+        Me.pnlIsler.Controls.Add(Me.btnSipCarAlis)
+        Me.pnlIsler.Controls.Add(Me.btnAylikOzet)
         Me.pnlIsler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlIsler.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.pnlIsler.Name = "pnlIsler"
@@ -31,6 +39,30 @@ Partial Class frmPanel
         Me.btnSeriNo.Name = "btnSeriNo"
         Me.btnSeriNo.Size = New System.Drawing.Size(260, 32)
         Me.btnSeriNo.Text = "Seri No Oluştur"
+        '
+        'btnAnketler
+        '
+        Me.btnAnketler.Name = "btnAnketler"
+        Me.btnAnketler.Size = New System.Drawing.Size(260, 32)
+        Me.btnAnketler.Text = "Müşteri Memnuniyet Anketleri"
+        '
+        'btnSipCarSatis
+        '
+        Me.btnSipCarSatis.Name = "btnSipCarSatis"
+        Me.btnSipCarSatis.Size = New System.Drawing.Size(260, 32)
+        Me.btnSipCarSatis.Text = "Bekleyen Siparişli Cariler (Satış)"
+        '
+        'btnSipCarAlis
+        '
+        Me.btnSipCarAlis.Name = "btnSipCarAlis"
+        Me.btnSipCarAlis.Size = New System.Drawing.Size(260, 32)
+        Me.btnSipCarAlis.Text = "Bekleyen Siparişli Cariler (Alış)"
+        '
+        'btnAylikOzet
+        '
+        Me.btnAylikOzet.Name = "btnAylikOzet"
+        Me.btnAylikOzet.Size = New System.Drawing.Size(260, 32)
+        Me.btnAylikOzet.Text = "Satış Açma Açık Aylık Özet"
         '
         'frmPanel
         '
@@ -47,4 +79,8 @@ Partial Class frmPanel
 
     Friend WithEvents pnlIsler As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents btnSeriNo As System.Windows.Forms.Button
+    Friend WithEvents btnAnketler As System.Windows.Forms.Button
+    Friend WithEvents btnSipCarSatis As System.Windows.Forms.Button
+    Friend WithEvents btnSipCarAlis As System.Windows.Forms.Button
+    Friend WithEvents btnAylikOzet As System.Windows.Forms.Button
 End Class

@@ -6,6 +6,10 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class Islemler
     Public Shared Property ApplicationName As String = "RalroZo"
+    ''' <summary>The program's folder.</summary>
+    Public Shared Property ApplicationPath As String = ""
+    ''' <summary>The program's shared folder on a server; empty where there is none.</summary>
+    Public Shared Property ApplicationServerPath As String = ""
     ''' <summary>Company database, used as SirketName..TABLE.</summary>
     Public Shared Property SirketName As String = ""
     ''' <summary>Master database with users, rights and restrictions.</summary>
@@ -13,6 +17,8 @@ Public Class Islemler
     ''' <summary>The shared command on the program's connection.</summary>
     Public Shared Property Command As SqlCommand
     Public Shared Property KulKod As String = ""
+    ''' <summary>Folder of the users' saved grid layouts.</summary>
+    Public Shared Property LayoutPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "RalroZo", "Layout")
     Public Shared Property KulAdi As String = ""
     Public Shared Property KulInfo As New KullaniciBilgi
     ''' <summary>The program's users (master KULLANICI).</summary>

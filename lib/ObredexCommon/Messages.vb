@@ -19,5 +19,10 @@ Namespace Obredex.Editors
         Public Sub Hata(ex As Exception)
             Goster(_sahip, ex.Message, _baslik, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Sub
+
+        ''' <summary>Shows an information message.</summary>
+        Public Sub Mesaj(metin As String, uyari As Boolean)
+            Goster(_sahip, metin, _baslik, MessageBoxButtons.OK, If(uyari, MessageBoxIcon.Warning, MessageBoxIcon.Information))
+        End Sub
     End Class
 End Namespace

@@ -4,14 +4,11 @@ Namespace My.Resources
     ''' </summary>
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
     Friend Module Resources
-        Private Function Bos(boy As Integer) As System.Drawing.Bitmap
-            Return New System.Drawing.Bitmap(boy, boy)
-        End Function
-
-        Friend ReadOnly Property general_16x161() As System.Drawing.Bitmap
-            Get
-                Return Bos(16)
-            End Get
-        End Property
+        Friend ReadOnly Property general_16x161 As New System.Drawing.Bitmap(16, 16)
+        Friend ReadOnly Property apply_16x16 As New System.Drawing.Bitmap(16, 16)
+        Friend ReadOnly Property paste_16x16 As New System.Drawing.Bitmap(16, 16)
+        Friend ReadOnly Property findcustomers_16x16 As New System.Drawing.Bitmap(16, 16)
+        Friend ReadOnly Property exportfile_16x16 As New System.Drawing.Bitmap(16, 16)
+        Friend ReadOnly Property refreshallpivottable_16x16 As New System.Drawing.Bitmap(16, 16)
     End Module
 End Namespace

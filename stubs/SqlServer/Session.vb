@@ -520,7 +520,7 @@ Public Class Session
             Try
                 v = rd.GetValue(i)
             Catch ex As Exception When cols(i).Kind = ColKind.Dec ' beyond System.Decimal
-                v = CDec(rd.GetDouble(i))
+                v = NumericOku(rd, i)
             End Try
             If TypeOf v Is TimeOnly Then v = DirectCast(v, TimeOnly).ToString("HH:mm:ss.FFFFFFF", Inv)
             If TypeOf v Is DateTimeOffset Then v = DirectCast(v, DateTimeOffset).LocalDateTime
@@ -529,5 +529,24 @@ Public Class Session
             vals(i) = v
         Next
         Return vals
+    End Function
+
+    ''' <summary>
+    ''' A numeric with more than 28 decimals (e.g. 3.333…335 from a quantity times a quotient), which
+    ''' Npgsql cannot read as Decimal (nor as Double): its binary form (digit count, weight, sign,
+    ''' scale, base-10000 digits) as text, parsed to the nearest Decimal.
+    ''' </summary>
+    Private Shared Function NumericOku(rd As NpgsqlDataReader, i As Integer) As Decimal
+        Dim b As Byte()
+        Using s = rd.GetStream(i), ms As New IO.MemoryStream
+            s.CopyTo(ms)
+            b = ms.ToArray()
+        End Using
+        Dim u = Function(k As Integer) b(k) * 256 + b(k + 1)
+        Dim n = u(0), weight = CInt(CShort(u(2) - If(u(2) >= &H8000, &H10000, 0)))
+        Dim digits = String.Concat(Enumerable.Range(0, n).Select(Function(k) u(8 + 2 * k).ToString("0000", Inv)))
+        If weight < 0 Then digits = New String("0"c, -4 * weight) & digits : weight = 0 Else digits = digits.PadRight(4 * (weight + 1), "0"c)
+        Dim text = digits.Insert(4 * (weight + 1), ".")
+        Return If(u(4) = &H4000, -1, 1) * Decimal.Parse(text, NumberStyles.AllowDecimalPoint, Inv)
     End Function
 End Class

@@ -50,8 +50,8 @@ Public Module Oturum
     Public Sub AcilincaYap(Of T As Form)(islem As Action(Of T))
         Dim bekle As EventHandler = Nothing
         bekle = Sub()
-                    Dim frm = Application.OpenForms.OfType(Of T).FirstOrDefault
-                    If frm Is Nothing OrElse Not frm.Visible Then Return
+                    Dim frm = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) Not f.IsDisposed AndAlso f.Visible)
+                    If frm Is Nothing Then Return
                     RemoveHandler Application.Idle, bekle
                     islem(frm)
                 End Sub

@@ -1,0 +1,37 @@
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid
+
+Namespace Obredex.Editors
+    ''' <summary>
+    ''' A user's grid layouts: each column's width and position, kept per user and key in
+    ''' LayoutPath\KulKod\key.txt, one "field, width, visible index" line per column.
+    ''' </summary>
+    Public Class SaveRestore
+        Private ReadOnly _klasor As String
+
+        Public Sub New(layoutPath As String, kulKod As String)
+            _klasor = IO.Path.Combine(layoutPath, kulKod)
+        End Sub
+
+        ''' <summary>Restores the view's saved layout now and saves it when its form closes.</summary>
+        Public Sub EventObject(view As GridView, anahtar As String)
+            Dim dosya = IO.Path.Combine(_klasor, anahtar & ".txt")
+            If IO.File.Exists(dosya) Then
+                For Each satir In IO.File.ReadAllLines(dosya)
+                    Dim p = satir.Split(ControlChars.Tab)
+                    Dim kolon = If(p.Length = 3, view.Columns.ColumnByFieldName(p(0)), Nothing)
+                    If kolon Is Nothing Then Continue For
+                    kolon.Width = CInt(p(1))
+                    kolon.VisibleIndex = CInt(p(2))
+                Next
+            End If
+            Dim form = view.GridControl?.FindForm
+            If form Is Nothing Then Return
+            AddHandler form.FormClosed, Sub()
+                                            IO.Directory.CreateDirectory(_klasor)
+                                            IO.File.WriteAllLines(dosya, view.Columns.Cast(Of GridColumn).OrderBy(Function(k) If(k.Visible, k.VisibleIndex, Integer.MaxValue)).
+                                                Select(Function(k) k.FieldName & vbTab & k.Width & vbTab & k.VisibleIndex))
+                                        End Sub
+        End Sub
+    End Class
+End Namespace
