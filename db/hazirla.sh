@@ -4,21 +4,22 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 port=14330
-pg="Host=/var/run/postgresql;Username=postgres;Database=ralrozo"
-psql_() { runuser -u postgres -- psql -qtAX "$@"; }
+user=$(id -un)
 if ! pg_lsclusters -h | grep -q online; then
   pg_lsclusters -h | grep -q . || pg_createcluster 15 main >/dev/null
   pg_ctlcluster "$(pg_lsclusters -h | awk 'NR==1{print $1}')" main start
 fi
+# A PostgreSQL superuser of this machine's user, reached through the socket without a password.
+runuser -u postgres -- psql -qtAc "SELECT 1 FROM pg_roles WHERE rolname='$user'" postgres | grep -q 1 ||
+  runuser -u postgres -- createuser -s "$user"
 if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
-  chmod o+rx . stubs stubs/SqlServer 2>/dev/null || true
-  DOTNET_CLI_HOME=/tmp DOTNET_NOLOGO=1 nohup runuser -u postgres -- dotnet "$PWD/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll" \
-    --port $port --pg "$pg" >/tmp/ralrozo-sqlserver.log 2>&1 &
+  nohup dotnet stubs/SqlServer/bin/Release/net10.0/SqlServer.dll --port $port \
+    --pg "Host=/var/run/postgresql;Username=$user;Database=ralrozo" >/tmp/ralrozo-sqlserver.log 2>&1 &
   for _ in $(seq 60); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.5; done
   (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null || { cat /tmp/ralrozo-sqlserver.log; exit 1; }
 fi
-if [ "$(psql_ -d ralrozo -c "SELECT count(*) FROM pg_namespace WHERE nspname IN ('ralrozo','obredexmaster','ralrozobulut')")" != 3 ]; then
-  psql_ -d ralrozo -c "SET client_min_messages TO warning" -c "DROP SCHEMA IF EXISTS ralrozo, obredexmaster, ralrozobulut CASCADE"
+if [ "$(psql -qtAX -d ralrozo -c "SELECT count(*) FROM pg_namespace WHERE nspname IN ('ralrozo','obredexmaster','ralrozobulut')")" != 3 ]; then
+  psql -qtAX -d ralrozo -c "SET client_min_messages TO warning" -c "DROP SCHEMA IF EXISTS ralrozo, obredexmaster, ralrozobulut CASCADE"
   MONO_IOMAP=all mono db/Yukleyici/bin/Release/Yukleyici.exe \
     "Data Source=127.0.0.1,$port;Initial Catalog=master;User ID=sa;Password=ralrozo" db/*.sql
 fi
