@@ -18,7 +18,7 @@ Public Module Program
 
     ''' <summary>
     ''' Fills the Islemler session: names and connection from the settings (app.config), the
-    ''' user, the edition and the user and salesperson lists from the master and company databases.
+    ''' user, the edition and module switches, the user and salesperson lists from the master and company databases.
     ''' </summary>
     Public Sub OturumAc()
         Islemler.ApplicationName = My.Settings.UygulamaAdi
@@ -31,14 +31,16 @@ Public Module Program
         Dim kullanicilar = Tablo("SELECT * FROM " & Islemler.MasterName & "..KULLANICI WITH(NOLOCK) WHERE KULAKTIF=1 ORDER BY KULKOD")
         Dim kullanici = kullanicilar.Select("KULKOD='" & Islemler.KulKod.Replace("'", "''") & "'")
         If kullanici.Length = 0 Then Throw New ApplicationException("Kullanıcı bulunamadı: " & Islemler.KulKod)
-        For Each p In GetType(KullaniciBilgi).GetProperties
-            If kullanicilar.Columns.Contains(p.Name) AndAlso Not IsDBNull(kullanici(0)(p.Name)) Then p.SetValue(Islemler.KulInfo, Convert.ChangeType(kullanici(0)(p.Name), p.PropertyType))
-        Next
+        Obredex.Data.DataFill.Nesne(Islemler.KulInfo, kullanici(0))
         Islemler.KulAdi = Islemler.KulInfo.KULADI
         Islemler.DtKullanicilar = kullanicilar
         Islemler.DtPlasiyerler = Tablo("SELECT SATKOD AS SATPLSKOD, SATUNVAN AS SATPLSUNVAN FROM " & Islemler.SirketName & "..SATKART WITH(NOLOCK) ORDER BY SATKOD")
-        Dim sirket = Tablo("SELECT UYGULAMA FROM " & Islemler.MasterName & "..SIRKET WITH(NOLOCK) WHERE SIRKETKOD=@SIRKET", Islemler.SirketName)
-        If sirket.Rows.Count > 0 Then Islemler.Uygulama = CType(sirket.Rows(0)("UYGULAMA"), Obredex.Enums.Uygulama)
+        Dim sirket = Tablo("SELECT * FROM " & Islemler.MasterName & "..SIRKET WITH(NOLOCK) WHERE SIRKETKOD=@SIRKET", Islemler.SirketName)
+        If sirket.Rows.Count = 0 Then Throw New ApplicationException("Şirket bulunamadı: " & Islemler.SirketName)
+        Islemler.Uygulama = CType(sirket.Rows(0)("UYGULAMA"), Obredex.Enums.Uygulama)
+        Dim config As New SirketConfig
+        Obredex.Data.DataFill.Nesne(config, sirket.Rows(0))
+        Islemler.Config = New List(Of SirketConfig) From {config}
     End Sub
 
     Private Function Tablo(sql As String, Optional sirket As String = Nothing) As DataTable

@@ -11,5 +11,12 @@ Namespace Obredex.Data
             End Using
             pivot.DataSource = dt
         End Sub
+
+        ''' <summary>Copies a row's columns into the object's properties of the same name.</summary>
+        Public Shared Sub Nesne(hedef As Object, satir As DataRow)
+            For Each p In hedef.GetType.GetProperties
+                If satir.Table.Columns.Contains(p.Name) AndAlso Not IsDBNull(satir(p.Name)) Then p.SetValue(hedef, Convert.ChangeType(satir(p.Name), p.PropertyType))
+            Next
+        End Sub
     End Class
 End Namespace

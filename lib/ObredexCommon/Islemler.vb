@@ -27,6 +27,22 @@ Public Class Islemler
     Public Shared Property DtPlasiyerler As New DataTable
     ''' <summary>The product edition this company runs.</summary>
     Public Shared Property Uygulama As Obredex.Enums.Uygulama
+    ''' <summary>The company's module switches (master SIRKET); one row.</summary>
+    Public Shared Property Config As New List(Of SirketConfig)
+End Class
+
+''' <summary>A company's row of the master SIRKET table: its module switches, 1 where on.</summary>
+Public Class SirketConfig
+    Public Property MdlCari As Integer
+    Public Property MdlCrm As Integer
+    Public Property MdlDepo As Integer
+    Public Property MdlFatura As Integer
+    Public Property MdlHizmet As Integer
+    Public Property MdlIrsaliye As Integer
+    Public Property MdlSatinAlmaTalep As Integer
+    Public Property MdlSevk As Integer
+    Public Property MdlSiparisBildirim As Integer
+    Public Property MdlUrun As Integer
 End Class
 
 ''' <summary>The logged-in user's row of the master database's user table.</summary>

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Reflection
 
 Namespace Obredex.Forms
     ''' <summary>
@@ -82,9 +81,7 @@ Namespace Obredex.Forms
             For Each satir In satirlar
                 Dim row = DirectCast(satir.DataBoundItem, DataRowView).Row
                 Dim sonuc As New T
-                For Each p In GetType(T).GetProperties(BindingFlags.Public Or BindingFlags.Instance)
-                    If row.Table.Columns.Contains(p.Name) AndAlso Not IsDBNull(row(p.Name)) Then p.SetValue(sonuc, Convert.ChangeType(row(p.Name), p.PropertyType))
-                Next
+                Data.DataFill.Nesne(sonuc, row)
                 Result.Add(sonuc)
             Next
             If Result.Count > 0 Then DialogResult = DialogResult.OK
