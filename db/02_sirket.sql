@@ -329,7 +329,8 @@ CREATE TABLE RALROZO.dbo.SIPSIKAYET (
 )
 GO
 
--- customer cards; CARSTKSATISFIYNO is a price-type code like SIPHARFIYTIP (blank = take the stock card's)
+-- customer cards; CARSTKSATISFIYNO is a price-type code like SIPHARFIYTIP (blank = take the stock card's);
+-- CAREPOSTA: e-mail addresses (';' between several) that the bulk mail sends to
 CREATE TABLE RALROZO.dbo.CARKART (
     CARKOD varchar(30) NOT NULL PRIMARY KEY,
     CARUNVAN nvarchar(200) DEFAULT '',
@@ -346,7 +347,8 @@ CREATE TABLE RALROZO.dbo.CARKART (
     CARISKYUZ decimal(28,9) DEFAULT 0,
     CARYAZADRNO int DEFAULT 0,
     CARIRSADRNO int DEFAULT 0,
-    CARFATADRNO int DEFAULT 0
+    CARFATADRNO int DEFAULT 0,
+    CAREPOSTA nvarchar(200) DEFAULT ''
 )
 GO
 
@@ -494,12 +496,19 @@ CREATE TABLE RALROZO.dbo.STKFIYAT (
 )
 GO
 
--- stock movements (price history only)
+-- stock movements: the price history and the stock balance per warehouse (STKHARGCFLAG 1 in, 2 out); a
+-- delivery note writes one row per line (STKHARMODUL = its module, STKHARREFNO/STKHARSIRANO = its line)
 CREATE TABLE RALROZO.dbo.STKHAR (
     STKHARREFNO int DEFAULT 0,
+    STKHARSIRANO int DEFAULT 0,
+    STKHARMODUL int DEFAULT 0,
     STKHARTAR datetime DEFAULT '19000101',
     STKHARSTKKOD varchar(40) DEFAULT '',
     STKHARGCFLAG int DEFAULT 0,
+    STKHARDEPOKOD varchar(20) DEFAULT '',
+    STKHARCARKOD varchar(30) DEFAULT '',
+    STKHAREVRAKNO varchar(30) DEFAULT '',
+    STKHARMIKTAR decimal(28,9) DEFAULT 0,
     STKHARDOVKOD varchar(10) DEFAULT '',
     STKHARFIYAT decimal(28,9) DEFAULT 0,
     STKHARDOVFIYAT decimal(28,9) DEFAULT 0
@@ -569,9 +578,19 @@ GO
 CREATE TABLE RALROZO.dbo.TDEPTALHAR (
     TALHARREFNO int DEFAULT 0,
     TALHARSIRANO int DEFAULT 0,
+    TALHARTAR datetime DEFAULT '19000101',
+    TALHARMODUL int DEFAULT 0,
+    TALHAREVRAKNO nvarchar(50) DEFAULT '',
+    TALHARCARKOD varchar(30) DEFAULT '',
+    TALHARSIPREFNO int DEFAULT 0,
     TALHARTAKIPNO varchar(30) DEFAULT '',
     TALHARSTKKOD varchar(40) DEFAULT '',
-    TALHARSTKMIKTAR decimal(28,9) DEFAULT 0
+    TALHARSTKCINS nvarchar(100) DEFAULT '',
+    TALHARSTKBRM varchar(20) DEFAULT '',
+    TALHARDEPOKOD varchar(20) DEFAULT '',
+    TALHARSTKMIKTAR decimal(28,9) DEFAULT 0,
+    TALHARACIKLAMA nvarchar(200) DEFAULT '',
+    TALHARKULKOD varchar(20) DEFAULT ''
 )
 GO
 
@@ -697,7 +716,8 @@ CREATE TABLE RALROZO.dbo.TSERVISHARPAR (
 )
 GO
 
--- counters and constants (MODUL 17, KONU 8/9: purchase/sales tracking numbers)
+-- counters and constants (MODUL 17 orders, KONU 1 last ref number, 2/3 last purchase/sales document number
+-- AS000001/SS000001, 8/9 purchase/sales tracking numbers A000001/S000001)
 CREATE TABLE RALROZO.dbo.SABITLER (
     SABITMODUL int NOT NULL,
     SABITKONU int NOT NULL,
@@ -807,5 +827,236 @@ GO
 CREATE TABLE RALROZO.dbo.TBLSTOKDP (
     DEPO_KODU smallint NOT NULL PRIMARY KEY,
     DEPO_ISMI nvarchar(50) DEFAULT ''
+)
+GO
+
+-- delivery note slip types (IRSFTGCFLAG 1 purchase, 2 sales, 0 both directions)
+CREATE TABLE RALROZO.dbo.IRSFISTIP (
+    IRSFTNO int NOT NULL PRIMARY KEY,
+    IRSFTACIKLAMA nvarchar(100) DEFAULT '',
+    IRSFTGCFLAG int DEFAULT 0
+)
+GO
+
+-- delivery note headers, made from orders
+CREATE TABLE RALROZO.dbo.IRSFIS (
+    IRSFISREFNO int NOT NULL PRIMARY KEY,
+    IRSFISTAR datetime DEFAULT '19000101',
+    IRSFISTIPI int DEFAULT 0,
+    IRSFISGCFLAG int DEFAULT 0,
+    IRSFISEVRAKNO varchar(30) DEFAULT '',
+    IRSFISCARKOD varchar(30) DEFAULT '',
+    IRSFISCARUNVAN nvarchar(200) DEFAULT '',
+    IRSFISACIKLAMA nvarchar(200) DEFAULT '',
+    IRSFISDOVKOD varchar(10) DEFAULT '',
+    IRSFISARATOPLAM decimal(28,9) DEFAULT 0,
+    IRSFISKDVTUTARI decimal(28,9) DEFAULT 0,
+    IRSFISGENTOPLAM decimal(28,9) DEFAULT 0,
+    IRSFISEKLEYEN varchar(20) DEFAULT '',
+    IRSFISEKLEMETAR datetime DEFAULT GETDATE()
+)
+GO
+
+-- delivery note lines; IRSHARSIPREFNO/IRSHARSIPSIRANO/IRSHARTAKIPNO = the order line it delivers,
+-- IRSHARTESMIKTAR the part of the line that delivered it
+CREATE TABLE RALROZO.dbo.IRSHAR (
+    IRSHARREFNO int NOT NULL,
+    IRSHARSIRANO int NOT NULL,
+    IRSHARKODTIP int DEFAULT 1,
+    IRSHARSTKKOD varchar(40) DEFAULT '',
+    IRSHARSTKCINS nvarchar(100) DEFAULT '',
+    IRSHARSTKBRM varchar(20) DEFAULT '',
+    IRSHARDEPOKOD varchar(20) DEFAULT '',
+    IRSHARMIKTAR decimal(28,9) DEFAULT 0,
+    IRSHARTESMIKTAR decimal(28,9) DEFAULT 0,
+    IRSHARFIYAT decimal(28,9) DEFAULT 0,
+    IRSHARTUTAR decimal(28,9) DEFAULT 0,
+    IRSHARKDVYUZ decimal(28,9) DEFAULT 0,
+    IRSHARKDVTUTAR decimal(28,9) DEFAULT 0,
+    IRSHARDOVKOD varchar(10) DEFAULT '',
+    IRSHARDOVKUR decimal(28,9) DEFAULT 0,
+    IRSHARDOVFIYAT decimal(28,9) DEFAULT 0,
+    IRSHARSIPREFNO int DEFAULT 0,
+    IRSHARSIPSIRANO int DEFAULT 0,
+    IRSHARTAKIPNO varchar(30) DEFAULT '',
+    IRSHARPARTINO varchar(50) DEFAULT '',
+    PRIMARY KEY (IRSHARREFNO, IRSHARSIRANO)
+)
+GO
+
+-- invoice slip types (FATFTGCFLAG 1 purchase, 2 sales, 0 both directions)
+CREATE TABLE RALROZO.dbo.FATFISTIP (
+    FATFTNO int NOT NULL PRIMARY KEY,
+    FATFTACIKLAMA nvarchar(100) DEFAULT '',
+    FATFTGCFLAG int DEFAULT 0
+)
+GO
+
+-- invoice headers, made from orders
+CREATE TABLE RALROZO.dbo.FATFIS (
+    FATFISREFNO int NOT NULL PRIMARY KEY,
+    FATFISTAR datetime DEFAULT '19000101',
+    FATFISTIPI int DEFAULT 0,
+    FATFISGCFLAG int DEFAULT 0,
+    FATFISEVRAKNO varchar(30) DEFAULT '',
+    FATFISCARKOD varchar(30) DEFAULT '',
+    FATFISCARUNVAN nvarchar(200) DEFAULT '',
+    FATFISACIKLAMA nvarchar(200) DEFAULT '',
+    FATFISDOVKOD varchar(10) DEFAULT '',
+    FATFISARATOPLAM decimal(28,9) DEFAULT 0,
+    FATFISKDVTUTARI decimal(28,9) DEFAULT 0,
+    FATFISGENTOPLAM decimal(28,9) DEFAULT 0,
+    FATFISEKLEYEN varchar(20) DEFAULT '',
+    FATFISEKLEMETAR datetime DEFAULT GETDATE()
+)
+GO
+
+-- invoice lines; FATHARSIPREFNO/FATHARSIPSIRANO/FATHARTAKIPNO = the order line it delivers,
+-- FATHARTESMIKTAR the part of the line that delivered it
+CREATE TABLE RALROZO.dbo.FATHAR (
+    FATHARREFNO int NOT NULL,
+    FATHARSIRANO int NOT NULL,
+    FATHARKODTIP int DEFAULT 1,
+    FATHARSTKKOD varchar(40) DEFAULT '',
+    FATHARSTKCINS nvarchar(100) DEFAULT '',
+    FATHARSTKBRM varchar(20) DEFAULT '',
+    FATHARDEPOKOD varchar(20) DEFAULT '',
+    FATHARMIKTAR decimal(28,9) DEFAULT 0,
+    FATHARTESMIKTAR decimal(28,9) DEFAULT 0,
+    FATHARFIYAT decimal(28,9) DEFAULT 0,
+    FATHARTUTAR decimal(28,9) DEFAULT 0,
+    FATHARKDVYUZ decimal(28,9) DEFAULT 0,
+    FATHARKDVTUTAR decimal(28,9) DEFAULT 0,
+    FATHARDOVKOD varchar(10) DEFAULT '',
+    FATHARDOVKUR decimal(28,9) DEFAULT 0,
+    FATHARDOVFIYAT decimal(28,9) DEFAULT 0,
+    FATHARSIPREFNO int DEFAULT 0,
+    FATHARSIPSIRANO int DEFAULT 0,
+    FATHARTAKIPNO varchar(30) DEFAULT '',
+    FATHARPARTINO varchar(50) DEFAULT '',
+    PRIMARY KEY (FATHARREFNO, FATHARSIRANO)
+)
+GO
+
+-- payment plan of a record (FINPLNMODUL + FINPLNREFNO), one row per instalment
+CREATE TABLE RALROZO.dbo.FINPLAN (
+    FINPLNMODUL int NOT NULL,
+    FINPLNREFNO int NOT NULL,
+    FINPLNSIRANO int NOT NULL,
+    FINPLNCARKOD varchar(30) DEFAULT '',
+    FINPLNCARUNVAN nvarchar(200) DEFAULT '',
+    FINPLNISLEM nvarchar(50) DEFAULT '',
+    FINPLNKATEGORI nvarchar(50) DEFAULT '',
+    FINPLNDDOVIZKODU varchar(10) DEFAULT '',
+    FINPLNVADETAR datetime DEFAULT '19000101',
+    FINPLNTUTAR decimal(28,9) DEFAULT 0,
+    FINPLNACIKLAMA nvarchar(200) DEFAULT '',
+    FINPLNEKLEYEN varchar(20) DEFAULT '',
+    FINPLNEKLEMETAR datetime DEFAULT GETDATE(),
+    PRIMARY KEY (FINPLNMODUL, FINPLNREFNO, FINPLNSIRANO)
+)
+GO
+
+-- the detail fields a module's records carry (DETTANTIP 1 text, 2 number, 3 date, 4 list of DETTANLISTE's
+-- choices separated by ';')
+CREATE TABLE RALROZO.dbo.DETAYTAN (
+    DETTANMODUL int NOT NULL,
+    DETTANITEMNO int NOT NULL,
+    DETTANBASLIK nvarchar(100) DEFAULT '',
+    DETTANTIP int DEFAULT 1,
+    DETTANLISTE nvarchar(500) DEFAULT '',
+    PRIMARY KEY (DETTANMODUL, DETTANITEMNO)
+)
+GO
+
+-- the detail field values of a record
+CREATE TABLE RALROZO.dbo.DETAYDEGER (
+    DETDEGMODUL int NOT NULL,
+    DETDEGREFNO int NOT NULL,
+    DETDEGKOD varchar(30) NOT NULL DEFAULT '',
+    DETDEGITEMNO int NOT NULL,
+    DETDEGDEGER nvarchar(500) DEFAULT '',
+    PRIMARY KEY (DETDEGMODUL, DETDEGREFNO, DETDEGKOD, DETDEGITEMNO)
+)
+GO
+
+-- one row per module while a record of it is being numbered or saved (Genel.GetLockTable/SetLockTable)
+CREATE TABLE RALROZO.dbo.KILITLER (
+    KLTMODUL int NOT NULL PRIMARY KEY,
+    KLTKULKOD varchar(20) DEFAULT '',
+    KLTTAR datetime DEFAULT '19000101'
+)
+GO
+
+-- card pictures (Genel.GetResim)
+CREATE TABLE RALROZO.dbo.RESIMLER (
+    RESMODUL int NOT NULL,
+    RESKOD varchar(40) NOT NULL,
+    RESIM varbinary(max) NULL,
+    PRIMARY KEY (RESMODUL, RESKOD)
+)
+GO
+
+-- special-code lists (OZKSIRA 1-3 = the header's special code 1-3, 9 = the line's)
+CREATE TABLE RALROZO.dbo.OZELKOD (
+    OZKMODUL int NOT NULL,
+    OZKSIRA int NOT NULL,
+    OZKKOD varchar(30) NOT NULL,
+    OZKACIKLAMA nvarchar(100) DEFAULT '',
+    PRIMARY KEY (OZKMODUL, OZKSIRA, OZKKOD)
+)
+GO
+
+-- captions of a module's fields (special codes; no row = 'Özel Kod 1/2/3')
+CREATE TABLE RALROZO.dbo.BASLIKLAR (
+    BSLMODUL int NOT NULL,
+    BSLTIP int NOT NULL,
+    BSLSIRA int NOT NULL,
+    BSLBASLIK nvarchar(50) DEFAULT '',
+    PRIMARY KEY (BSLMODUL, BSLTIP, BSLSIRA)
+)
+GO
+
+-- workplaces (SIPFISISYKOD, FrmListIsyeri)
+CREATE TABLE RALROZO.dbo.ISYERI (
+    ISYKOD varchar(20) NOT NULL PRIMARY KEY,
+    ISYADI nvarchar(100) DEFAULT ''
+)
+GO
+
+-- carriers (FrmListTasiyici; TASEKCHAR1 = vehicle plate)
+CREATE TABLE RALROZO.dbo.TASIYICI (
+    TASKOD varchar(30) NOT NULL PRIMARY KEY,
+    TASUNVAN nvarchar(200) DEFAULT '',
+    TASVERHESNO varchar(20) DEFAULT '',
+    TASTCKIMLIKNO varchar(20) DEFAULT '',
+    TASEKCHAR1 varchar(30) DEFAULT ''
+)
+GO
+
+-- drivers (FrmListSurucu)
+CREATE TABLE RALROZO.dbo.SURUCU (
+    SURUCUKOD varchar(30) NOT NULL PRIMARY KEY,
+    SURUCUADI nvarchar(50) DEFAULT '',
+    SURUCUSOYADI nvarchar(50) DEFAULT '',
+    SURUCUKIMLIKNO varchar(20) DEFAULT '',
+    SURUCUARACPLAKA varchar(20) DEFAULT ''
+)
+GO
+
+-- vehicle plates (FrmListAracPlaka)
+CREATE TABLE RALROZO.dbo.ARAC (
+    ARACPLAKA varchar(20) NOT NULL PRIMARY KEY,
+    ARACACIKLAMA nvarchar(100) DEFAULT ''
+)
+GO
+
+-- closed periods: no record of the module (DKMODUL, 0 = every module) may be dated from DKBASTAR to DKBITTAR
+CREATE TABLE RALROZO.dbo.DONEMKILIT (
+    DKMODUL int NOT NULL,
+    DKBASTAR date NOT NULL,
+    DKBITTAR date NOT NULL,
+    DKACIKLAMA nvarchar(100) DEFAULT '',
+    PRIMARY KEY (DKMODUL, DKBASTAR)
 )
 GO

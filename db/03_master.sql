@@ -92,3 +92,17 @@ CREATE TABLE OBREDEXMASTER.dbo.KDVORAN (
     KDVACIKLAMA nvarchar(50) DEFAULT ''
 )
 GO
+
+-- currency codes (FrmListDovizKod), the codes of DOVHAR.DOVHARKOD
+CREATE TABLE OBREDEXMASTER.dbo.DOVKART (
+    DOVKOD varchar(10) NOT NULL PRIMARY KEY,
+    DOVADI nvarchar(50) DEFAULT ''
+)
+GO
+
+-- exchange rate types (FrmListDovizTur), the types of DOVHAR.DOVHARTUR
+CREATE TABLE OBREDEXMASTER.dbo.DOVTUR (
+    DOVTURKOD varchar(10) NOT NULL PRIMARY KEY,
+    DOVTURADI nvarchar(50) DEFAULT ''
+)
+GO

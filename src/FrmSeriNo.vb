@@ -319,6 +319,7 @@ Public Class FrmSeriNo
     Public Msg As New ObredexCommon.Obredex.Editors.Messages(ObredexCommon.Islemler.ApplicationName, Me)
     Private Sub FrmSeriNo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
+            If Not String.IsNullOrEmpty(PartiNo) Then Exit Sub
             txtTarih.EditValue = Now
             Qrstr = ""
             BarCodeControl1.Text = Qrstr

@@ -176,12 +176,12 @@ from " & Islemler.SirketName & "..SIPFIS WITH(NOLOCK) WHERE SIPFISREFNO=@RefNo"
                 SqlDataAdapter1.Fill(DtToplam)
 
                 For pmdrToplam = 0 To DtToplam.Rows.Count - 1
-                    Dim iKonu As Integer = DtToplam(pmdrToplam)("SPTKONU").ToString()
-                    Dim Aciklama1 As String = DtToplam(pmdrToplam)("SPTACIKLAMA1").ToString()
-                    Dim TamSayi1 As String = DtToplam(pmdrToplam)("SPTTAMSAYI1").ToString()
+                    Dim iKonu As Integer = DtToplam.Rows(pmdrToplam)("SPTKONU").ToString()
+                    Dim Aciklama1 As String = DtToplam.Rows(pmdrToplam)("SPTACIKLAMA1").ToString()
+                    Dim TamSayi1 As String = DtToplam.Rows(pmdrToplam)("SPTTAMSAYI1").ToString()
                     ' An empty amount or rate counts as 0.
-                    Dim ToplamTutar As Decimal = If(DtToplam(pmdrToplam)("SPTTUTAR").ToString() = "", 0, DtToplam(pmdrToplam)("SPTTUTAR").ToString())
-                    Dim ToplamOran As Decimal = If(DtToplam(pmdrToplam)("SPTORAN").ToString() = "", 0, DtToplam(pmdrToplam)("SPTORAN").ToString())
+                    Dim ToplamTutar As Decimal = If(DtToplam.Rows(pmdrToplam)("SPTTUTAR").ToString() = "", 0, DtToplam.Rows(pmdrToplam)("SPTTUTAR").ToString())
+                    Dim ToplamOran As Decimal = If(DtToplam.Rows(pmdrToplam)("SPTORAN").ToString() = "", 0, DtToplam.Rows(pmdrToplam)("SPTORAN").ToString())
                     Select Case iKonu
                         Case 85
                             txtFatAdr1.Text = Aciklama1.ToString()
@@ -248,7 +248,7 @@ from " & Islemler.SirketName & "..SIPFIS WITH(NOLOCK) WHERE SIPFISREFNO=@RefNo"
                 ' The attribute rows are keyed by the reference number just loaded and the source
                 ' module read from the header.
                 SqlCommand1.Parameters.AddWithValue("@FisId", txtrefno.Text.Trim())
-                SqlCommand1.Parameters.AddWithValue("@Modul", Convert.ToString(txtKaynak.EditValue))
+                SqlCommand1.Parameters.AddWithValue("@Modul", System.Convert.ToString(txtKaynak.EditValue))
                 SqlCommand1.CommandText =
                     "SELECT * FROM " & Islemler.SirketName &
                     "..TSTKHAROZELLIK WITH(NOLOCK) WHERE STKFISID=@FisId AND STKMODUL=@Modul"

@@ -268,7 +268,7 @@ Partial Public Class FrmSiparis
                 Exit Sub
             End If
 
-            Dim oFrmList As New FrmSiparisKalemList(txtgcflag.Text.Trim, FrmSiparisKalemList.TeslimTipi.Bekliyor, txtcarkod.Text.Trim, True)
+            Dim oFrmList As New FrmSiparisKalemList(CType(txtgcflag.Text.Trim, FrmSiparisKalemList.GC), FrmSiparisKalemList.TeslimTipi.Bekliyor, txtcarkod.Text.Trim, True)
 
             If oFrmList.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim f As Integer = 0
@@ -298,7 +298,7 @@ Partial Public Class FrmSiparis
 
     Private Sub btnSiparisInfo_Click(sender As Object, e As EventArgs) Handles btnSiparisInfo.Click
         Try
-            Dim oFrm As New FrmSiparisKalemList(txtgcflag.Text.Trim, FrmSiparisKalemList.TeslimTipi.Tumu, txtcarkod.Text.Trim, True)
+            Dim oFrm As New FrmSiparisKalemList(CType(txtgcflag.Text.Trim, FrmSiparisKalemList.GC), FrmSiparisKalemList.TeslimTipi.Tumu, txtcarkod.Text.Trim, True)
             oFrm.ShowDialog()
 
         Catch ex As Exception

@@ -1,5 +1,5 @@
-Imports TfonCommon
-Imports TfonForms
+﻿Imports ObredexCommon
+Imports ObredexForms
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.Utils
@@ -7,11 +7,14 @@ Imports DevExpress.XtraCharts
 Imports System
 Imports System.Linq
 Imports DevExpress.DirectX.NativeInterop.Direct2D
-Imports TfonCommon.Tfon.Views
-Imports TfonCommon.Tfon.Enums
+Imports ObredexCommon.Obredex.Views
+Imports ObredexCommon.Obredex.Enums
 Imports System.Data.SqlClient
 Imports System.Data
-Imports TfonCommon.Tfon
+Imports ObredexCommon.Obredex
+Imports TfonStokForms = ObredexStokForms
+Imports Tfon = ObredexCommon.Obredex
+Imports TfonForms = ObredexForms
 Imports DevExpress.XtraEditors
 
 Partial Public Class FrmSiparis

@@ -47,7 +47,7 @@ Partial Public Class FrmSiparis
     ''' it.
     ''' </summary>
     Dim Yetki As New Obredex.Yetki.Controls(Islemler.KulInfo.KULYETKIKOD, Islemler.Command)
-    Dim DtOzellik As New DataTable
+    Friend DtOzellik As New DataTable
 
     Public IskTutar As Boolean = False
     Public IskYuz As Boolean = False
@@ -122,7 +122,7 @@ Partial Public Class FrmSiparis
             ' Only the first column of each row is used. Items are added without clearing, which
             ' holds because the constructor runs once per form.
             For i = 0 To Tb.Rows.Count - 1
-                secBrm.Items.Add(Tb(i)(0).ToString)
+                secBrm.Items.Add(Tb.Rows(i)(0).ToString)
             Next
 
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
@@ -165,7 +165,7 @@ Partial Public Class FrmSiparis
 
 
             For i = 0 To Tb.Rows.Count - 1
-                secBrm.Items.Add(Tb(i)(0).ToString)
+                secBrm.Items.Add(Tb.Rows(i)(0).ToString)
             Next
 
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
@@ -437,7 +437,7 @@ Partial Public Class FrmSiparis
     ''' Marks the form as a request before the one-argument Yeni runs. Any error is shown by
     ''' Msg.Hata rather than passed to the caller.
     ''' </summary>
-    Public Overloads Sub Yeni(ByVal FisTipNo As Integer, _Talep As Boolean)
+    Public Sub Yeni(ByVal FisTipNo As Integer, _Talep As Boolean)
         Try
             Talep = True
             Yeni(FisTipNo)

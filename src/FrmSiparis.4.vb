@@ -26,7 +26,7 @@ Partial Public Class FrmSiparis
         Try
             ' In the Eta branch the tables come from the current database through DBO.TRK. The
             ' other branch prefixes every table with Islemler.SirketName.
-            If Uygulama = ObredexCommon.Obredex.Enums.Uygulama.Eta Then
+            If Islemler.Uygulama = ObredexCommon.Obredex.Enums.Uygulama.Eta Then
                 Try
                     ' State 1 is ConnectionState.Open. The shared connection is closed first so
                     ' Open does not fail when an earlier call left it open.
@@ -307,11 +307,11 @@ Partial Public Class FrmSiparis
                 ' from SPTTUTAR and SPTORAN, with empty amount or rate read as 0. Unlisted SPTKONU
                 ' values are skipped.
                 For i = 0 To dttop.Rows.Count - 1
-                    Dim konu As Integer = CInt(dttop(i)("SPTKONU").ToString())
-                    Dim aciklama As String = dttop(i)("SPTACIKLAMA1").ToString()
-                    Dim tamsayi As String = dttop(i)("SPTTAMSAYI1").ToString()
-                    Dim tutar As Decimal = If(dttop(i)("SPTTUTAR").ToString() = "", 0D, CDec(dttop(i)("SPTTUTAR").ToString()))
-                    Dim oran As Decimal = If(dttop(i)("SPTORAN").ToString() = "", 0D, CDec(dttop(i)("SPTORAN").ToString()))
+                    Dim konu As Integer = CInt(dttop.Rows(i)("SPTKONU").ToString())
+                    Dim aciklama As String = dttop.Rows(i)("SPTACIKLAMA1").ToString()
+                    Dim tamsayi As String = dttop.Rows(i)("SPTTAMSAYI1").ToString()
+                    Dim tutar As Decimal = If(dttop.Rows(i)("SPTTUTAR").ToString() = "", 0D, CDec(dttop.Rows(i)("SPTTUTAR").ToString()))
+                    Dim oran As Decimal = If(dttop.Rows(i)("SPTORAN").ToString() = "", 0D, CDec(dttop.Rows(i)("SPTORAN").ToString()))
                     Select Case konu
                         Case AdrFatBir
                             txtFatAdr1.Text = aciklama.ToString()
@@ -405,17 +405,17 @@ Partial Public Class FrmSiparis
 
             Using cm = New SqlClient.SqlCommand()
                 cm.Connection = Baglan
-                If Uygulama = Enums.Uygulama.Eta Then
+                If Islemler.Uygulama = Enums.Uygulama.Eta Then
                     cm.CommandText = "SELECT TOP 1 ISNULL(DBO.TRK(OLCU_BR2),'') FROM TBLSTSABIT WITH(NOLOCK) WHERE DBO.TRK(STOK_KODU)=@STKKOD"
                 Else
                     cm.CommandText = "SELECT TOP 1 ISNULL(STKBIRIM2,'') STKBRM2, ISNULL(STKBRM2CAR,0) STKBRM2CAR, ISNULL(STKBRM2BOL,0) STKBRM2BOL FROM " & Islemler.SirketName & "..STKKART WITH(NOLOCK) WHERE STKKOD=@STKKOD"
                 End If
                 cm.Parameters.AddWithValue("@STKKOD", stkKod)
 
-                If Uygulama = Enums.Uygulama.Eta Then
+                If Islemler.Uygulama = Enums.Uygulama.Eta Then
                     ' When no row is found ExecuteScalar returns Nothing, which Convert.ToString
                     ' turns into "", so a missing item gives False.
-                    Return Convert.ToString(cm.ExecuteScalar()).Trim() <> ""
+                    Return System.Convert.ToString(cm.ExecuteScalar()).Trim() <> ""
                 Else
                     Using dr = cm.ExecuteReader()
                         If dr.Read() Then

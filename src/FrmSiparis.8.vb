@@ -152,11 +152,11 @@ Partial Public Class FrmSiparis
                     ' A non-numeric item number throws and ends up in the error message. Item 3
                     ' fills delivery terms and item 2 fills payment terms. If a number repeats,
                     ' the later row wins.
-                    Select Case CInt(Tablo(I)("MUHKONTITEMNO").ToString())
+                    Select Case CInt(Tablo.Rows(I)("MUHKONTITEMNO").ToString())
                         Case 3
-                            txtteslimatsekli.EditValue = Tablo(I)("MUHKONTINT").ToString.Trim
+                            txtteslimatsekli.EditValue = Tablo.Rows(I)("MUHKONTINT").ToString.Trim
                         Case 2
-                            txtodemesekli.Text = Tablo(I)("MUHKONTSTR").ToString.Trim
+                            txtodemesekli.Text = Tablo.Rows(I)("MUHKONTSTR").ToString.Trim
                         Case Else
                     End Select
                 Next
@@ -210,7 +210,7 @@ Partial Public Class FrmSiparis
 
                 ' With no matching row, ExecuteScalar returns null, and Convert.ToString turns
                 ' that into "".
-                Dim tekrarEdenPartiNo As String = Convert.ToString(partiKomut.ExecuteScalar()).Trim()
+                Dim tekrarEdenPartiNo As String = System.Convert.ToString(partiKomut.ExecuteScalar()).Trim()
                 If tekrarEdenPartiNo <> "" Then Return tekrarEdenPartiNo
             End Using
         Next
@@ -225,7 +225,7 @@ Partial Public Class FrmSiparis
         Dim refNo As Integer
         Dim kaynak As Object = txtKaynak.EditValue
         Return Integer.TryParse(txtrefno.Text, refNo) AndAlso refNo > 0 AndAlso kaynak IsNot Nothing AndAlso Not IsDBNull(kaynak) AndAlso
-               CInt(Convert.ToInt32(kaynak)) = 43 AndAlso
+               CInt(System.Convert.ToInt32(kaynak)) = 43 AndAlso
                Not (Params.ParamList.Satinalma.SatınalmaMiktarDegisiklikIzinVer = 1)
     End Function
 
@@ -259,7 +259,7 @@ Partial Public Class FrmSiparis
             veritabaniKomutu.Parameters.Add("@RefNo", SqlDbType.Int).Value = refNo
             Using okuyucu = veritabaniKomutu.ExecuteReader()
                 While okuyucu.Read()
-                    Dim veritabaniKalemi = MiktarAnahtari(Convert.ToString(okuyucu(0)), Convert.ToString(okuyucu(1)),
+                    Dim veritabaniKalemi = MiktarAnahtari(System.Convert.ToString(okuyucu(0)), System.Convert.ToString(okuyucu(1)),
                                                           CDec(okuyucu(2)), CDec(okuyucu(3)), CDec(okuyucu(4)))
                     Dim adet As Integer
                     If Not mevcutKalemler.TryGetValue(veritabaniKalemi, adet) Then Throw New InvalidOperationException("Satınalma kaynaklı kayıtlı siparişin kalem miktarları değiştirilemez.")

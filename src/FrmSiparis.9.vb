@@ -122,7 +122,7 @@ Partial Public Class FrmSiparis
                 ' another table and column.
                 com.Parameters.Clear()
                 com.Parameters.AddWithValue("@DEPKOD", txtDepo.Text.Trim)
-                If Uygulama = Enums.Uygulama.TFONONLINE Then
+                If Islemler.Uygulama = Enums.Uygulama.TFONONLINE Then
                     com.CommandText = " select count(*) from TBLSTOKDP " & _
                                       " WHERE DEPO_KODU =@DEPKOD"
                 Else
@@ -220,7 +220,7 @@ Partial Public Class FrmSiparis
                 If txtkarttipi.Text = "Kayıtlı" Then
                     com.Parameters.Clear()
                     com.Parameters.AddWithValue("@CARKOD", txtcarkod.Text.Trim)
-                    If Uygulama = Enums.Uygulama.TFONONLINE Then
+                    If Islemler.Uygulama = Enums.Uygulama.TFONONLINE Then
                         ' On TFONONLINE the flags are constants, '1' for working and '0' for
                         ' blacklist, so only existence is checked. Elsewhere
                         ' OrderCariKisit.Sorgu() narrows the query, and a customer outside that
@@ -453,7 +453,7 @@ Partial Public Class FrmSiparis
                     Dim dr As SqlClient.SqlDataReader = Nothing
 
 
-                    If Uygulama = Enums.Uygulama.TFONONLINE Then
+                    If Islemler.Uygulama = Enums.Uygulama.TFONONLINE Then
                         com.Parameters.Clear()
                         com.Parameters.AddWithValue("@STKKOD", sStokKodu)
                         ' On TFONONLINE the query returns constant flags, '1' for working and '0'
@@ -965,14 +965,14 @@ Partial Public Class FrmSiparis
                                 For j As Integer = 0 To DtOzellik.Rows.Count - 1
                                     siparisOzelList.Add(New TSTKHAROZELLIK With {
                                                         .STKFISID = 0,
-                                                        .STKHAROZSTKKOD = DtOzellik(j).Item("STKHAROZSTKKOD").ToString.Trim,
-                                                        .STKHARDEGER = DtOzellik(j).Item("STKHARDEGER").ToString.Trim,
-                                                        .STKHARDEGER2 = DtOzellik(j).Item("STKHARDEGER2").ToString.Trim,
-                                                        .STKHARDEGER3 = DtOzellik(j).Item("STKHARDEGER3").ToString.Trim,
-                                                        .STKHARDEGER4 = DtOzellik(j).Item("STKHARDEGER4").ToString.Trim,
-                                                        .STKHARDEGER5 = DtOzellik(j).Item("STKHARDEGER5").ToString.Trim,
-                                                        .STKHAROZELLIK = DtOzellik(j).Item("STKHAROZELLIK").ToString.Trim,
-                                                        .STKMODUL = Obredex.Enums.Moduller.Tum_Siparisler
+                                                        .STKHAROZSTKKOD = DtOzellik.Rows(j).Item("STKHAROZSTKKOD").ToString.Trim,
+                                                        .STKHARDEGER = DtOzellik.Rows(j).Item("STKHARDEGER").ToString.Trim,
+                                                        .STKHARDEGER2 = DtOzellik.Rows(j).Item("STKHARDEGER2").ToString.Trim,
+                                                        .STKHARDEGER3 = DtOzellik.Rows(j).Item("STKHARDEGER3").ToString.Trim,
+                                                        .STKHARDEGER4 = DtOzellik.Rows(j).Item("STKHARDEGER4").ToString.Trim,
+                                                        .STKHARDEGER5 = DtOzellik.Rows(j).Item("STKHARDEGER5").ToString.Trim,
+                                                        .STKHAROZELLIK = DtOzellik.Rows(j).Item("STKHAROZELLIK").ToString.Trim,
+                                                        .STKMODUL = Obredex.Enums.Moduller.Siparis
                                                         })
                                 Next
                             End If
@@ -1110,12 +1110,12 @@ Partial Public Class FrmSiparis
                 ' the quote and request rows written above.
                 siparisResult = ManageSiparis1.CreateSiparis(siparisList)
                 mizan.Siparis(sefRefNo)
-                UserDetayTan1.Kaydet(sefRefNo, Enums.Moduller.Tum_Siparisler, "", 1, com)
+                UserDetayTan1.Kaydet(sefRefNo, Enums.Moduller.Siparis, "", 1, com)
                 If chkKesinSiparis.Checked Then
                     ' The plan is saved for any firm order when publishing is allowed. Unlike the
                     ' mandatory check, this does not depend on order type, the open/close flag or
                     ' the tab being visible.
-                    If GSatisSiparisFinansYayinIzinVer = 1 Then UserFinansTopluPlan1.Kaydet(sefRefNo, Enums.Moduller.Tum_Siparisler, txtcarkod.Text.Trim, txtcarunvan.Text.Trim)
+                    If GSatisSiparisFinansYayinIzinVer = 1 Then UserFinansTopluPlan1.Kaydet(sefRefNo, Enums.Moduller.Siparis, txtcarkod.Text.Trim, txtcarunvan.Text.Trim)
                 End If
                 tras.Commit()
                 If Baglan.State = ConnectionState.Open Then
@@ -1128,7 +1128,7 @@ Partial Public Class FrmSiparis
                 txtsipfisrefno.Text = siparisResult(0).RefNo
                 txtevrakno.Text = siparisResult(0).EvrakNo.ToString.Trim
                 Me.Text = "Sipariş (" & If(txtgcflag.Text.Trim = "1", "Alış", "Satış") & If(txtAkFlag.Text.Trim = "1", " Açma", " Kapama") & " ) (" + txtrefno.Text.Trim + ")"
-                UserFinansTopluPlan1.eskitopluplan(txtsipfisrefno.Text.Trim, Enums.Moduller.Tum_Siparisler)
+                UserFinansTopluPlan1.eskitopluplan(txtsipfisrefno.Text.Trim, Enums.Moduller.Siparis)
                 Msg.Mesaj(Msg.Saved, False)
 
                 ' This is called with Nothing because the connection is already closed. The

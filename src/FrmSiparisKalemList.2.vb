@@ -30,7 +30,7 @@ Partial Public Class FrmSiparisKalemList
 
     ' ---- Summary Fields
     Private ReadOnly SeciliSummaryToplamlari As New Dictionary(Of String, Decimal)
-    Private IResult As New List(Of Result)
+    Public IResult As New List(Of Result)
     Private ReadOnly Yetki As New Obredex.Yetki.Controls(KulInfo.KULYETKIKOD, Command)
 
     ''' <summary>

@@ -294,12 +294,12 @@ WHERE SIPFISREFNO=@ACMAREFNO AND SIPFISAKFLAG=1 AND SIPFISTESLIMFLAG=0 AND SIPFI
             ' Each total row carries one header field, selected by SPTKONU. Unlisted topics are
             ' ignored.
             For i As Integer = 0 To DtToplam.Rows.Count - 1
-                Dim SPTKONU As Integer = CInt(DtToplam(i)("SPTKONU").ToString)
-                Dim SPTACIKLAMA1 As String = DtToplam(i)("SPTACIKLAMA1").ToString
-                Dim SPTTAMSAYI1 As String = DtToplam(i)("SPTTAMSAYI1").ToString
+                Dim SPTKONU As Integer = CInt(DtToplam.Rows(i)("SPTKONU").ToString)
+                Dim SPTACIKLAMA1 As String = DtToplam.Rows(i)("SPTACIKLAMA1").ToString
+                Dim SPTTAMSAYI1 As String = DtToplam.Rows(i)("SPTTAMSAYI1").ToString
                 ' An empty amount or rate is read as 0 rather than failing the conversion.
-                Dim SPTTUTAR As Decimal = If(DtToplam(i)("SPTTUTAR").ToString = "", 0, DtToplam(i)("SPTTUTAR").ToString)
-                Dim SPTORAN As Decimal = If(DtToplam(i)("SPTORAN").ToString = "", 0, DtToplam(i)("SPTORAN").ToString)
+                Dim SPTTUTAR As Decimal = If(DtToplam.Rows(i)("SPTTUTAR").ToString = "", 0, DtToplam.Rows(i)("SPTTUTAR").ToString)
+                Dim SPTORAN As Decimal = If(DtToplam.Rows(i)("SPTORAN").ToString = "", 0, DtToplam.Rows(i)("SPTORAN").ToString)
                 Select Case SPTKONU
                     Case 85
                         f.txtFatAdr1.Text = SPTACIKLAMA1.ToString

@@ -97,7 +97,7 @@ Partial Public Class FrmSiparisKalemList
         If ListeYetkisiOnaylandi Then
             ' The load runs on the thread pool to keep the UI responsive, and the Await resumes on
             ' the UI thread before the table is applied.
-            Dim result = Await Task.Run(AddressOf SiparisKalemListesiniGetirSonuc)
+            Dim result = Await Task.Run(AddressOf SiparisKalemListesiTablosunuGetir)
             ' The background load can outlast the form, so a result that arrives after the form
             ' closes is dropped rather than applied to disposed controls.
             If Me.IsDisposed OrElse Me.Disposing Then

@@ -28,12 +28,12 @@ Partial Public Class FrmSiparisList
     Dim FormDialog As Boolean
     ''' <summary>
     ''' Result, Baglan and Msg are public fields, so code outside the form can set or read them
-    ''' directly on the instance. Each starts as Nothing until assigned.
+    ''' directly on the instance. Each is set here, as in FrmSiparis.
     ''' </summary>
-    Public Result As List(Of IResult)
-    Public Baglan As SqlClient.SqlConnection
-    Public Msg As Obredex.Editors.Messages
-    Private Yetki As Obredex.Yetki.Controls
+    Public Result As New List(Of IResult)
+    Public Baglan As New SqlClient.SqlConnection(Islemler.Command.Connection.ConnectionString)
+    Public Msg As New Obredex.Editors.Messages(Islemler.ApplicationName, Me)
+    Private Yetki As New Obredex.Yetki.Controls(Islemler.KulInfo.KULYETKIKOD, Islemler.Command)
     Private YenilemeYoneticisi As ListeYenilemeYoneticisi
     ''' <summary>
     ''' Both flags start as False, so any check on them reads False until the form sets them

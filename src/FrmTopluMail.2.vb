@@ -19,8 +19,6 @@ Partial Public Class FrmTopluMail
         Public MusteriKodu As String, MusteriUnvani As String, Adres As String, TekRefNo As Integer, Path As String, KOD1 As String, KOD2 As String, KOD3 As String, KOD4 As String
     End Class
 
-    Dim Path As String
-    Dim AktiviteModul As ObredexCommon.Obredex.Enums.Moduller
 
     Friend WithEvents txtBilgi As DevExpress.XtraEditors.TextEdit
 

@@ -14,7 +14,7 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e
-mono "$runner" tests/RalroZo.Tests/bin/Release/RalroZo.Tests.dll -parallel none 2>&1 | tee /tmp/ralrozo-xunit.log
+LANG=tr_TR.UTF-8 mono "$runner" tests/RalroZo.Tests/bin/Release/RalroZo.Tests.dll -parallel none 2>&1 | tee /tmp/ralrozo-xunit.log
 set -e
 python3 - /tmp/ralrozo-xunit.log <<'PY'
 import re, sys

@@ -31,3 +31,26 @@ Public Class FrmListNCarKart
                    {"CARI_KOD", "CARI_ISIM"}, "CARI_KOD", coklu)
     End Sub
 End Class
+
+''' <summary>
+''' Address picker: the addresses (ADRESLER, ADRKONU 1) of a card; IResult hands the chosen row
+''' back as the ADRESLER model.
+''' </summary>
+Public Class FrmListCarAdres
+    Inherits ListeFormu(Of Obredex.Data.Eta.Models.ModelCariGrup.ADRESLER)
+
+    ''' <param name="modul">The module the list is opened from.</param>
+    Public Sub New(carKod As String, modul As Integer)
+        MyBase.New("Adresler - " & carKod, "SELECT ADRMODUL, ADRKONU, ADRTIP, ADRKOD1, ADRITEMNO, ADRADRES1, ADRADRES2, ADRADRES3, ADRULKE, ADRIL, ADRILCE, ADRPOSTAKOD, ADRYETKILI, ADRTEL1 FROM " &
+                   Islemler.SirketName & "..ADRESLER WITH(NOLOCK) WHERE ADRKONU=1 AND ADRKOD1=@KOD",
+                   {"ADRADRES1", "ADRIL", "ADRILCE", "ADRYETKILI"}, "ADRTIP, ADRITEMNO", False)
+        Parametre("@KOD", If(carKod, ""))
+    End Sub
+
+    ''' <summary>The chosen address (ModelCariGrup.ADRESLER), Nothing before a choice.</summary>
+    Public ReadOnly Property IResult As Object
+        Get
+            Return If(Result.Count > 0, Result(0), Nothing)
+        End Get
+    End Property
+End Class

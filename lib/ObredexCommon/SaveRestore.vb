@@ -33,5 +33,18 @@ Namespace Obredex.Editors
                                                 Select(Function(k) k.FieldName & vbTab & k.Width & vbTab & k.VisibleIndex))
                                         End Sub
         End Sub
+
+        ''' <summary>Restores the splitter's saved position now and saves it when its form closes (LayoutPath\KulKod\key.split.txt).</summary>
+        Public Sub EventObject(bolme As DevExpress.XtraEditors.SplitContainerControl, anahtar As String)
+            Dim dosya = IO.Path.Combine(_klasor, anahtar & ".split.txt")
+            Dim konum As Integer
+            If IO.File.Exists(dosya) AndAlso Integer.TryParse(IO.File.ReadAllText(dosya).Trim, konum) AndAlso konum > 0 Then bolme.SplitterPosition = konum
+            Dim form = bolme.FindForm
+            If form Is Nothing Then Return
+            AddHandler form.FormClosed, Sub()
+                                            IO.Directory.CreateDirectory(_klasor)
+                                            IO.File.WriteAllText(dosya, CStr(bolme.SplitterPosition))
+                                        End Sub
+        End Sub
     End Class
 End Namespace

@@ -6,8 +6,8 @@ Public Class FrmListStk
     Inherits ListeFormu(Of FrmListStk.StkSonuc)
 
     Public Class StkSonuc
-        Public Property StkKod As String
-        Public Property StkCinsi As String
+        Public Property STKKOD As String
+        Public Property STKCINSI As String
     End Class
 
     Public Sub New(coklu As Boolean)

@@ -1,6 +1,7 @@
-' Stand-in for DevExpress.XtraBars (BarManager toolbars): each bar shows as a ToolStrip on the
-' manager's form (inside its dock control) with one button per link. A click, PerformClick or the
-' item's shortcut pressed on the form raises ItemClick, once.
+' Stand-in for DevExpress.XtraBars (BarManager toolbars and their items): each bar shows as a ToolStrip
+' on the manager's form (inside its dock control, or its StandaloneBarDockControl) with one button per
+' link; a sub-item shows its links as a drop-down menu, a header item as a bold caption. A click,
+' PerformClick or the item's shortcut pressed on the form raises ItemClick, once.
 Imports System.ComponentModel
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors
@@ -36,6 +37,12 @@ Namespace DevExpress.XtraBars
         Caption = 1
         PaintStyle = 2
         Width = 4
+    End Enum
+
+    Public Enum BarItemLinkAlignment
+        [Default]
+        Left
+        Right
     End Enum
 
     Public Enum CheckBoxVisibility
@@ -94,6 +101,47 @@ Namespace DevExpress.XtraBars
         Public Property ItemShortcut As BarShortcut = BarShortcut.Empty
         Public ReadOnly Property ImageOptions As New BarItemImageOptions
         Public Property Manager As BarManager
+        Public Property VisibleInSearchMenu As Boolean = True
+        Public Property ShowItemShortcut As DefaultBoolean = DefaultBoolean.Default
+        Private _shortcutText As String = ""
+        Private _superTip As SuperToolTip
+        Private _alignment As BarItemLinkAlignment
+
+        Public Sub New()
+            AddHandler ImageOptions.Changed, Sub() Update()
+        End Sub
+
+        ''' <summary>The shortcut as menus and tooltips show it; the shortcut's own keys when unset.</summary>
+        Public Property ShortcutKeyDisplayString As String
+            Get
+                Return _shortcutText
+            End Get
+            Set(value As String)
+                _shortcutText = If(value, "")
+                Update()
+            End Set
+        End Property
+
+        Public Property SuperTip As SuperToolTip
+            Get
+                Return _superTip
+            End Get
+            Set(value As SuperToolTip)
+                _superTip = value
+                Update()
+            End Set
+        End Property
+
+        ''' <summary>Right puts the item's links at the far end of their bar.</summary>
+        Public Property Alignment As BarItemLinkAlignment
+            Get
+                Return _alignment
+            End Get
+            Set(value As BarItemLinkAlignment)
+                _alignment = value
+                Update()
+            End Set
+        End Property
 
         Public Property Caption As String
             Get
@@ -140,19 +188,61 @@ Namespace DevExpress.XtraBars
             Next
         End Sub
 
-        Friend Overridable Function CreateToolItem(link As LinkPersistInfo) As ToolStripItem
-            Dim button As New ToolStripButton
-            AddHandler button.Click, Sub() PerformClick()
-            Return button
+        ''' <summary>The tool item of a link: a button on a bar, a menu item in a drop-down.</summary>
+        Friend Overridable Function CreateToolItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
+            Dim t As ToolStripItem = If(inMenu, New ToolStripMenuItem, CType(New ToolStripButton, ToolStripItem))
+            AddHandler t.Click, Sub() PerformClick()
+            Return t
         End Function
+
+        ''' <summary>The shortcut's text: ShortcutKeyDisplayString, else the shortcut's keys.</summary>
+        Friend ReadOnly Property ShortcutText As String
+            Get
+                Return If(_shortcutText <> "", _shortcutText, ItemShortcut.ToString())
+            End Get
+        End Property
 
         Friend Overridable Sub UpdateToolItem(t As ToolStripItem)
             t.Text = Caption
             t.Image = ImageOptions.Image
             t.DisplayStyle = If(t.Image Is Nothing OrElse PaintStyle = BarItemPaintStyle.Caption, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.ImageAndText)
-            t.ToolTipText = ItemShortcut.ToString()
+            Dim tip = If(_superTip?.ToString(), "")
+            t.ToolTipText = If(tip <> "", tip, If(ShortcutText <> "", Caption & " (" & ShortcutText & ")", ""))
+            t.Alignment = If(_alignment = BarItemLinkAlignment.Right, ToolStripItemAlignment.Right, ToolStripItemAlignment.Left)
+            Dim menuItem = TryCast(t, ToolStripMenuItem)
+            If menuItem IsNot Nothing AndAlso ShowItemShortcut <> DefaultBoolean.False Then menuItem.ShortcutKeyDisplayString = ShortcutText
             t.Enabled = Enabled
             t.Visible = Visibility <> BarItemVisibility.Never
+        End Sub
+    End Class
+
+    ''' <summary>Fills a bar, a ribbon page or a drop-down with the tool items of links.</summary>
+    Friend NotInheritable Class BarLinks
+        ''' <summary>Removes the tool items (those of drop-downs too) and forgets them in their items.</summary>
+        Public Shared Sub Clear(items As ToolStripItemCollection)
+            For Each t In items.Cast(Of ToolStripItem).ToList()
+                Dim d = TryCast(t, ToolStripDropDownItem)
+                If d IsNot Nothing Then Clear(d.DropDownItems)
+                TryCast(t.Tag, BarItem)?.ToolItems.Remove(t)
+            Next
+            items.Clear()
+        End Sub
+
+        ''' <summary>
+        ''' Adds one tool item per shown link, following its item; a separator goes before a link that
+        ''' begins a group (and before the first one where newGroup asks).
+        ''' </summary>
+        Public Shared Sub Append(items As ToolStripItemCollection, links As IEnumerable(Of LinkPersistInfo), inMenu As Boolean, Optional newGroup As Boolean = False)
+            Dim first = True
+            For Each link In links.Where(Function(l) l.Visible AndAlso l.Item IsNot Nothing).ToList()
+                If (link.BeginGroup OrElse (first AndAlso newGroup)) AndAlso items.Count > 0 Then items.Add(New ToolStripSeparator)
+                first = False
+                Dim t = link.Item.CreateToolItem(link, inMenu)
+                t.Tag = link.Item
+                items.Add(t)
+                link.Item.ToolItems.Add(t)
+                link.Item.UpdateToolItem(t)
+            Next
         End Sub
     End Class
 
@@ -160,11 +250,66 @@ Namespace DevExpress.XtraBars
         Inherits BarItem
     End Class
 
+    ''' <summary>A text on a bar (a status or a caption); it is not clicked.</summary>
     Public Class BarStaticItem
         Inherits BarItem
 
-        Friend Overrides Function CreateToolItem(link As LinkPersistInfo) As ToolStripItem
+        Friend Overrides Function CreateToolItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
             Return New ToolStripLabel
+        End Function
+    End Class
+
+    ''' <summary>A caption that heads a group of links in a menu or a ribbon, shown bold.</summary>
+    Public Class BarHeaderItem
+        Inherits BarItem
+
+        Friend Overrides Function CreateToolItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
+            Return New ToolStripLabel With {.Font = New Font(SystemFonts.MenuFont, FontStyle.Bold), .ForeColor = SystemColors.GrayText}
+        End Function
+    End Class
+
+    ''' <summary>A menu: its links drop down under it. Opening the menu raises ItemClick.</summary>
+    Public Class BarSubItem
+        Inherits BarItem
+        Public ReadOnly Property LinksPersistInfo As New BarItemLinkCollection
+        Public Property ShowNavigationHeader As DefaultBoolean = DefaultBoolean.Default
+
+        Public Sub New()
+            AddHandler LinksPersistInfo.CollectionChanged, Sub() ToolItems.OfType(Of ToolStripDropDownItem).ToList().ForEach(AddressOf FillDropDown)
+        End Sub
+
+        Friend Overrides Function CreateToolItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
+            Dim d As ToolStripDropDownItem = If(inMenu, New ToolStripMenuItem, CType(New ToolStripDropDownButton, ToolStripDropDownItem))
+            AddHandler d.DropDownOpening, Sub() PerformClick()
+            FillDropDown(d)
+            Return d
+        End Function
+
+        Private Sub FillDropDown(d As ToolStripDropDownItem)
+            BarLinks.Clear(d.DropDownItems)
+            BarLinks.Append(d.DropDownItems, LinksPersistInfo, True)
+        End Sub
+    End Class
+
+    ''' <summary>Buttons kept together on a ribbon; the stand-in drops its ItemLinks down under it.</summary>
+    Public Class BarButtonGroup
+        Inherits BarSubItem
+
+        Public ReadOnly Property ItemLinks As BarItemLinkCollection
+            Get
+                Return LinksPersistInfo
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The links of a bar, menu or ribbon group; Add(item) links an item as the designer does.</summary>
+    Public Class BarItemLinkCollection
+        Inherits NotifyingCollection(Of LinkPersistInfo)
+
+        Public Overloads Function Add(item As BarItem, Optional beginGroup As Boolean = False) As LinkPersistInfo
+            Dim link As New LinkPersistInfo(item, beginGroup)
+            Add(link)
+            Return link
         End Function
     End Class
 
@@ -194,7 +339,8 @@ Namespace DevExpress.XtraBars
 
         Friend Overrides Sub UpdateToolItem(t As ToolStripItem)
             MyBase.UpdateToolItem(t)
-            DirectCast(t, ToolStripButton).Checked = _checked
+            If TypeOf t Is ToolStripButton Then DirectCast(t, ToolStripButton).Checked = _checked
+            If TypeOf t Is ToolStripMenuItem Then DirectCast(t, ToolStripMenuItem).Checked = _checked
         End Sub
     End Class
 
@@ -219,7 +365,7 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
-        Friend Overrides Function CreateToolItem(link As LinkPersistInfo) As ToolStripItem
+        Friend Overrides Function CreateToolItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
             Dim editor = If(Edit, New RepositoryItemTextEdit).CreateEditor()
             _editor = editor
             editor.Width = If(link.Width > 0, link.Width, EditWidth)
@@ -284,48 +430,54 @@ Namespace DevExpress.XtraBars
     ''' <summary>A toolbar; the manager shows it as a ToolStrip of its links.</summary>
     Public Class Bar
         Inherits Component
+        Private _visible As Boolean = True
         Public Property BarName As String = ""
         Public Property Text As String = ""
         Public Property DockCol As Integer
         Public Property DockRow As Integer
         Public Property DockStyle As BarDockStyle = BarDockStyle.Top
-        Public Property Visible As Boolean = True
+        Public Property FloatLocation As Point
         Public Property Manager As BarManager
+        ''' <summary>Where a bar docked Standalone is shown.</summary>
+        Public Property StandaloneBarDockControl As StandaloneBarDockControl
         Public ReadOnly Property OptionsBar As New BarOptions
-        Public ReadOnly Property LinksPersistInfo As New NotifyingCollection(Of LinkPersistInfo)
+        Public ReadOnly Property LinksPersistInfo As New BarItemLinkCollection
         Friend Strip As ToolStrip
 
         Public Sub New()
             AddHandler LinksPersistInfo.CollectionChanged, Sub() FillStrip()
         End Sub
 
+        ''' <summary>Shows or hides the bar; its dock control takes the room it needs.</summary>
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                If Strip Is Nothing Then Return
+                Strip.Visible = value
+                Manager?.SizeDocks()
+            End Set
+        End Property
+
         ''' <summary>Shows one ToolStrip item per visible link, following its item's settings.</summary>
         Friend Sub FillStrip()
             If Strip Is Nothing Then Return
-            For Each t In Strip.Items.Cast(Of ToolStripItem).ToList()
-                Items.ForEach(Sub(i) i.ToolItems.Remove(t))
-            Next
-            Strip.Items.Clear()
-            For Each link In LinksPersistInfo.Where(Function(l) l.Visible AndAlso l.Item IsNot Nothing)
-                If link.BeginGroup AndAlso Strip.Items.Count > 0 Then Strip.Items.Add(New ToolStripSeparator)
-                Dim t = link.Item.CreateToolItem(link)
-                link.Item.ToolItems.Add(t)
-                link.Item.UpdateToolItem(t)
-                Strip.Items.Add(t)
-            Next
+            BarLinks.Clear(Strip.Items)
+            BarLinks.Append(Strip.Items, LinksPersistInfo, False)
         End Sub
-
-        Private ReadOnly Property Items As List(Of BarItem)
-            Get
-                Return LinksPersistInfo.Select(Function(l) l.Item).Where(Function(i) i IsNot Nothing).ToList()
-            End Get
-        End Property
     End Class
 
     ''' <summary>The strip of the form's edge where the bars of that side are shown.</summary>
     Public Class BarDockControl
         Inherits Panel
         Public Property Manager As BarManager
+    End Class
+
+    ''' <summary>A dock control placed anywhere on the form (a panel's top); it shows the bars docked Standalone to it.</summary>
+    Public Class StandaloneBarDockControl
+        Inherits BarDockControl
     End Class
 
     ''' <summary>
@@ -365,6 +517,7 @@ Namespace DevExpress.XtraBars
                 Return _form
             End Get
             Set(value As Control)
+                If value Is _form Then Return
                 _form = value
                 If value Is Nothing Then Return
                 AddHandler value.HandleCreated, Sub() Build()
@@ -399,12 +552,23 @@ Namespace DevExpress.XtraBars
                 bar.FillStrip()
                 strip.Dock = If(sides(bar.DockStyle) = DockStyle.None, DockStyle.Top, sides(bar.DockStyle))
                 If strip.Dock = DockStyle.Left OrElse strip.Dock = DockStyle.Right Then strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
-                Dim host As Control = If(DockControls.FirstOrDefault(Function(d) d.Dock = strip.Dock), _form)
-                host.Controls.Add(strip)
+                Dim host As Control
+                If bar.DockStyle = BarDockStyle.Standalone Then
+                    host = If(bar.StandaloneBarDockControl, DockControls.OfType(Of StandaloneBarDockControl).FirstOrDefault())
+                Else
+                    host = DockControls.FirstOrDefault(Function(d) Not TypeOf d Is StandaloneBarDockControl AndAlso d.Dock = strip.Dock)
+                End If
+                Call If(host, _form).Controls.Add(strip)
             Next
+            SizeDocks()
+        End Sub
+
+        ''' <summary>Gives each dock control the room of its shown bars.</summary>
+        Friend Sub SizeDocks()
             For Each dock In DockControls
-                Dim strips = dock.Controls.OfType(Of ToolStrip)()
-                If dock.Dock = DockStyle.Top OrElse dock.Dock = DockStyle.Bottom Then dock.Height = strips.Sum(Function(s) s.Height) Else dock.Width = strips.Sum(Function(s) s.Width)
+                Dim strips = dock.Controls.OfType(Of ToolStrip)().Where(Function(s) Bars.Any(Function(b) b.Strip Is s AndAlso b.Visible)).ToList()
+                Dim horizontal = dock.Dock = DockStyle.Top OrElse dock.Dock = DockStyle.Bottom OrElse TypeOf dock Is StandaloneBarDockControl
+                If horizontal Then dock.Height = strips.Sum(Function(s) s.Height) Else dock.Width = strips.Sum(Function(s) s.Width)
             Next
         End Sub
 

@@ -19,6 +19,82 @@ Namespace DevExpress.Data
         Descending
     End Enum
 
+    Public Enum CustomSummaryProcess
+        Start
+        Calculate
+        Finalize
+    End Enum
+
+    ''' <summary>A change of a view's selection: Refresh when many rows changed at once.</summary>
+    Public Class SelectionChangedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Action As CollectionChangeAction
+        Public ReadOnly Property ControllerRow As Integer
+
+        Public Sub New()
+            Me.New(CollectionChangeAction.Refresh, Integer.MinValue)
+        End Sub
+
+        Public Sub New(action As CollectionChangeAction, controllerRow As Integer)
+            Me.Action = action
+            Me.ControllerRow = controllerRow
+        End Sub
+    End Class
+
+    Public Delegate Sub SelectionChangedEventHandler(sender As Object, e As SelectionChangedEventArgs)
+
+    ''' <summary>A row about to be deleted; Cancel keeps it.</summary>
+    Public Class RowDeletingEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Row As Object
+
+        Public Sub New(rowHandle As Integer, row As Object)
+            Me.RowHandle = rowHandle
+            Me.Row = row
+        End Sub
+    End Class
+
+    Public Delegate Sub RowDeletingEventHandler(sender As Object, e As RowDeletingEventArgs)
+
+    ''' <summary>A row just deleted: its former handle and the row object.</summary>
+    Public Class RowDeletedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Row As Object
+
+        Public Sub New(rowHandle As Integer, row As Object)
+            Me.RowHandle = rowHandle
+            Me.Row = row
+        End Sub
+    End Class
+
+    Public Delegate Sub RowDeletedEventHandler(sender As Object, e As RowDeletedEventArgs)
+
+    ''' <summary>
+    ''' One step of a custom summary: Start once, Calculate for each row (RowHandle, FieldValue),
+    ''' Finalize once; the handler leaves the result in TotalValue.
+    ''' </summary>
+    Public Class CustomSummaryEventArgs
+        Inherits EventArgs
+        Public Property Item As Object
+        Public Property SummaryProcess As CustomSummaryProcess
+        Public Property RowHandle As Integer
+        Public Property FieldValue As Object
+        Public Property TotalValue As Object
+        Public Property TotalValueReady As Boolean
+        Public ReadOnly Property IsTotalSummary As Boolean = True
+        Public ReadOnly Property IsGroupSummary As Boolean = False
+        Friend Getter As Func(Of String, Object)
+
+        ''' <summary>Another field's value in the current row.</summary>
+        Public Function GetValue(fieldName As String) As Object
+            Return Getter?.Invoke(fieldName)
+        End Function
+    End Class
+
+    Public Delegate Sub CustomSummaryEventHandler(sender As Object, e As CustomSummaryEventArgs)
+
     ''' <summary>The rows of a data source, their field values, and summaries over them.</summary>
     Friend Module DataRows
         ''' <summary>The list behind a source: a table's DefaultView, a DataSet's first table, the list itself.</summary>

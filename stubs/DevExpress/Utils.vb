@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.Utils, DevExpress.LookAndFeel and DevExpress.Data.Mask: alignment and
-' format enums, appearance objects that the stand-in editors apply to their WinForms controls, and the
-' collection that tells its owner when it changes.
+' format enums, appearance objects that the stand-in editors apply to their WinForms controls, key
+' shortcuts, super tooltips (shown as plain tooltips), and the collection that tells its owner when
+' it changes.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 
@@ -37,6 +38,88 @@ Namespace DevExpress.Utils
         BeforeText
         AfterText
     End Enum
+
+    Public Enum GroupStyle
+        [Default]
+        Standard
+        Light
+        Title
+        Card
+        Inherited
+    End Enum
+
+    Public Enum Locations
+        [Default]
+        Top
+        Bottom
+        Left
+        Right
+    End Enum
+
+    Public Enum ToolTipAnchor
+        [Default]
+        [Object]
+        Cursor
+    End Enum
+
+    ''' <summary>A key combination that presses an editor button (Alt+Enter and the like).</summary>
+    Public Class KeyShortcut
+        Public Shared ReadOnly Empty As New KeyShortcut(Keys.None)
+        Public ReadOnly Property Key As Keys
+
+        Public Sub New()
+            Me.New(Keys.None)
+        End Sub
+
+        Public Sub New(key As Keys)
+            Me.Key = key
+        End Sub
+
+        ''' <summary>True when the shortcut has a key besides the modifiers.</summary>
+        Public ReadOnly Property IsExist As Boolean
+            Get
+                Return (Key And Keys.KeyCode) <> Keys.None
+            End Get
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return If(IsExist, New KeysConverter().ConvertToString(Key), "")
+        End Function
+    End Class
+
+    ''' <summary>A line of a super tooltip; the tooltip shows the lines' texts, tags stripped.</summary>
+    Public Class BaseToolTipItem
+        Public Property Text As String = ""
+        Public Property AllowHtmlText As DefaultBoolean = DefaultBoolean.Default
+        Public Property Image As Image
+        Public ReadOnly Property Appearance As New AppearanceObject
+
+        Public Function PlainText() As String
+            Return System.Text.RegularExpressions.Regex.Replace(If(Text, ""), "<[^>]*>", "")
+        End Function
+    End Class
+
+    Public Class ToolTipItem
+        Inherits BaseToolTipItem
+    End Class
+
+    Public Class ToolTipTitleItem
+        Inherits BaseToolTipItem
+    End Class
+
+    Public Class ToolTipSeparatorItem
+        Inherits BaseToolTipItem
+    End Class
+
+    Public Class SuperToolTip
+        Public ReadOnly Property Items As New NotifyingCollection(Of BaseToolTipItem)
+        Public Property AllowHtmlText As DefaultBoolean = DefaultBoolean.Default
+
+        ''' <summary>The lines' texts as one plain tooltip text.</summary>
+        Public Overrides Function ToString() As String
+            Return String.Join(Environment.NewLine, Items.Select(Function(i) i.PlainText()).Where(Function(t) t <> ""))
+        End Function
+    End Class
 
     ''' <summary>A collection with the designer's AddRange; CollectionChanged tells the owner.</summary>
     Public Class NotifyingCollection(Of T)
@@ -92,6 +175,24 @@ Namespace DevExpress.Utils
             If TypeOf value Is Date Then Return CDate(value).ToString(If(CDate(value).TimeOfDay = TimeSpan.Zero, "d", "g"))
             Return value.ToString()
         End Function
+
+        ''' <summary>A number in a .NET or mask format ("n2", "N0", "#,##0.00"); the plain number when the format does not apply.</summary>
+        Public Shared Function FormatNumber(value As Object, format As String) As String
+            Try
+                Return Convert.ToDecimal(value).ToString(format)
+            Catch ex As FormatException
+                Return value.ToString()
+            End Try
+        End Function
+
+        ''' <summary>Typed text as a Decimal (the current culture first, then the invariant one); Nothing when it is no number.</summary>
+        Public Shared Function ParseNumber(text As String) As Object
+            Dim d As Decimal
+            Dim styles = Globalization.NumberStyles.Number Or Globalization.NumberStyles.AllowCurrencySymbol
+            If Decimal.TryParse(If(text, "").Trim(), styles, Globalization.CultureInfo.CurrentCulture, d) Then Return d
+            If Decimal.TryParse(If(text, "").Trim(), styles, Globalization.CultureInfo.InvariantCulture, d) Then Return d
+            Return Nothing
+        End Function
     End Class
 
     Public Class AppearanceOptions
@@ -121,6 +222,7 @@ Namespace DevExpress.Utils
         Private _foreColor As Color = Color.Empty
         Private _backColor As Color = Color.Empty
         Public Event Changed As EventHandler
+        Public Property BackColor2 As Color = Color.Empty
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
         Public Property BorderColor As Color
@@ -161,10 +263,66 @@ Namespace DevExpress.Utils
             If Not _foreColor.IsEmpty Then c.ForeColor = _foreColor
             If Not _backColor.IsEmpty AndAlso (_backColor <> Color.Transparent OrElse TypeOf c Is Label) Then c.BackColor = _backColor
         End Sub
+
+        ''' <summary>Takes the font, colours and alignment that another appearance sets.</summary>
+        Public Sub Combine(other As AppearanceObject)
+            If other Is Nothing Then Return
+            If other._font IsNot Nothing Then _font = other._font
+            If Not other._foreColor.IsEmpty Then _foreColor = other._foreColor
+            If Not other._backColor.IsEmpty Then _backColor = other._backColor
+            If Not other.BackColor2.IsEmpty Then BackColor2 = other.BackColor2
+            If other.TextOptions.HAlignment <> HorzAlignment.Default Then TextOptions.HAlignment = other.TextOptions.HAlignment
+            If other.TextOptions.VAlignment <> VertAlignment.Default Then TextOptions.VAlignment = other.TextOptions.VAlignment
+            If other.TextOptions.WordWrap <> WordWrap.Default Then TextOptions.WordWrap = other.TextOptions.WordWrap
+        End Sub
+
+        ''' <summary>Puts the set font and colours on a grid cell's style.</summary>
+        Public Sub ApplyTo(style As DataGridViewCellStyle)
+            If _font IsNot Nothing Then style.Font = _font
+            If Not _foreColor.IsEmpty Then style.ForeColor = _foreColor
+            If Not _backColor.IsEmpty AndAlso _backColor <> Color.Transparent Then style.BackColor = _backColor
+        End Sub
+
+        Public ReadOnly Property IsEmpty As Boolean
+            Get
+                Return _font Is Nothing AndAlso _foreColor.IsEmpty AndAlso _backColor.IsEmpty
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The appearance objects the designer writes for editor buttons' states.</summary>
+    Public Class SerializableAppearanceObject
+        Inherits AppearanceObject
+    End Class
+End Namespace
+
+Namespace DevExpress.Utils.Behaviors
+    ''' <summary>Holds the behaviours attached to controls; the program attaches none.</summary>
+    Public Class BehaviorManager
+        Inherits Component
+        Implements ISupportInitialize
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(container As IContainer)
+            container?.Add(Me)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 End Namespace
 
 Namespace DevExpress.LookAndFeel
+    ''' <summary>A control's skin settings (plain values).</summary>
+    Public Class UserLookAndFeel
+        Public Property UseDefaultLookAndFeel As Boolean = True
+        Public Property SkinName As String = ""
+    End Class
     Public Class DXSkinColors
         Public Class ForeColors
             Public Shared ReadOnly Property Question As Color = Color.FromArgb(0, 114, 198)

@@ -319,10 +319,25 @@ Public Class Session
         Dim close = Lexer.Close(t, 3), ret = t.FindIndex(close, Function(x) x.Eq("RETURN"))
         Dim asAt = t.FindIndex(close, Function(x) x.Eq("AS")), last = If(t.Last().Eq("END"), t.Count - 1, t.Count)
         If ret < 0 OrElse asAt < 0 Then Throw New SqlError(102, "The stand-in translates only functions of the form AS BEGIN RETURN expr END.")
-        Dim params = SplitArgs(t, 4, close).Select(Function(a) "p_" & t(a.A).Text.Substring(1) & " " & tr.TypeSql(a.A + If(t(a.A + 1).Eq("AS"), 2, 1), a.B))
+        Dim args = SplitArgs(t, 4, close)
+        Dim names = args.Select(Function(a) "p_" & t(a.A).Text.Substring(1)).ToList()
+        Dim types = args.Select(Function(a) tr.TypeSql(a.A + If(t(a.A + 1).Eq("AS"), 2, 1), a.B)).ToList()
         Dim body = New Translator(t, db, Function(v) "p_" & v.Substring(1)).Sql(ret + 1, last)
-        Query("CREATE OR REPLACE FUNCTION " & tr.Sql(2, 3) & "(" & String.Join(", ", params) & ") RETURNS " & tr.TypeSql(close + 2, asAt) &
-              " LANGUAGE sql STABLE AS $f$ SELECT " & body & " $f$", Sub(rd) rd.Close())
+        Dim name = tr.Sql(2, 3), returns = tr.TypeSql(close + 2, asAt)
+        Dim create = Sub(ts As List(Of String), sql As String)
+                         Query("CREATE OR REPLACE FUNCTION " & name & "(" & String.Join(", ", names.Select(Function(n, k) n & " " & ts(k))) &
+                               ") RETURNS " & returns & " LANGUAGE sql STABLE AS $f$ SELECT " & sql & " $f$", Sub(rd) rd.Close())
+                     End Sub
+        create(types, body)
+        ' SQL Server converts a number handed to a string parameter (dbo.TRK(LISTE_FIATI)); PostgreSQL does not,
+        ' so a function with string parameters also gets variants taking numbers, which call it with text.
+        Dim isText = Function(ty As String) ty.StartsWith("varchar") OrElse ty.StartsWith("char") OrElse ty = "text"
+        If types.Any(isText) Then
+            For Each num In {"numeric", "double precision"}
+                create(types.Select(Function(ty) If(isText(ty), num, ty)).ToList(),
+                       name & "(" & String.Join(", ", names.Select(Function(n, k) If(isText(types(k)), "CAST(" & n & " AS text)", n))) & ")")
+            Next
+        End If
     End Sub
 
     ''' <summary>DECLARE @a type [= expr], @b type ...</summary>
@@ -501,7 +516,7 @@ Public Class Session
             If ft Is GetType(Single) Then c.Kind = ColKind.Float : c.Size = 4
             If ft Is GetType(Guid) Then c.Kind = ColKind.Guid
             If ft Is GetType(Byte()) Then c.Kind = ColKind.VarBinaryMax
-            If ft Is GetType(Date) OrElse ft Is GetType(DateTimeOffset) Then c.Kind = If(tn = "date", ColKind.DateOnly, ColKind.DateTime2)
+            If ft Is GetType(Date) OrElse ft Is GetType(DateTimeOffset) OrElse ft Is GetType(DateOnly) Then c.Kind = If(tn = "date", ColKind.DateOnly, ColKind.DateTime2)
             If ft Is GetType(String) AndAlso m.Success AndAlso CInt(m.Groups(1).Value) <= 4000 Then c.Kind = ColKind.NVarChar : c.Size = CInt(m.Groups(1).Value)
             If ft Is GetType(Decimal) Then
                 c.Kind = ColKind.Dec
@@ -523,6 +538,7 @@ Public Class Session
                 v = NumericOku(rd, i)
             End Try
             If TypeOf v Is TimeOnly Then v = DirectCast(v, TimeOnly).ToString("HH:mm:ss.FFFFFFF", Inv)
+            If TypeOf v Is DateOnly Then v = DirectCast(v, DateOnly).ToDateTime(TimeOnly.MinValue)
             If TypeOf v Is DateTimeOffset Then v = DirectCast(v, DateTimeOffset).LocalDateTime
             If TypeOf v Is Date AndAlso CDate(v).Kind = DateTimeKind.Utc Then v = CDate(v).ToLocalTime()
             If (cols(i).Kind = ColKind.NVarChar OrElse cols(i).Kind = ColKind.NVarCharMax) AndAlso TypeOf v IsNot String Then v = Convert.ToString(v, Inv)

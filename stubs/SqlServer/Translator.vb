@@ -313,7 +313,61 @@ Public Class Translator
     End Sub
 
     Public Function Sql() As String
-        Return Sql(0, toks.Count)
+        Return If(JoinedWrite(), Sql(0, toks.Count))
+    End Function
+
+    ''' <summary>The index of the first depth-0 token in [a, b) equal to one of kws, or -1.</summary>
+    Private Function TopLevel(a As Integer, b As Integer, ParamArray kws As String()) As Integer
+        Dim depth = 0
+        For j = a To b - 1
+            If toks(j).Eq("(") Then depth += 1
+            If toks(j).Eq(")") Then depth -= 1
+            If depth = 0 AndAlso toks(j).Eq(kws) Then Return j
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' UPDATE t SET ... FROM t1 JOIN t2 ... WHERE ... and DELETE [FROM] t FROM t1 JOIN t2 ... WHERE ...: t is a table or
+    ''' an alias of the FROM list. PostgreSQL names the target once and joins the rest, so the target table is taken
+    ''' again under its own name and tied to its row in the FROM list by ctid. Nothing for other statements.
+    ''' </summary>
+    Private Function JoinedWrite() As String
+        If head <> "UPDATE" AndAlso head <> "DELETE" Then Return Nothing
+        Dim n = toks.Count, t = 1
+        If head = "DELETE" AndAlso t < n AndAlso toks(t).Eq("FROM") Then t += 1
+        If t >= n OrElse toks(t).Kind <> TokKind.Word Then Return Nothing
+        Dim setAt = If(head = "UPDATE", TopLevel(t + 1, n, "SET"), t)
+        Dim f = If(setAt < 0, -1, TopLevel(setAt + 1, n, "FROM"))
+        If f < 0 Then Return Nothing
+        Dim w = TopLevel(f + 1, n, "WHERE"), e = If(w < 0, n, w)
+        Dim target = toks(t).Parts.Last(), table As Token = Nothing, ref As String = Nothing, depth = 0
+        For j = f + 1 To e - 1
+            If toks(j).Eq("(") Then depth += 1
+            If toks(j).Eq(")") Then depth -= 1
+            If depth <> 0 OrElse Not toks(j).IsName OrElse Not (j = f + 1 OrElse toks(j - 1).Eq(",", "JOIN")) Then Continue For
+            Dim k = If(j + 1 < e AndAlso toks(j + 1).Eq("AS"), j + 2, j + 1)
+            Dim aliasTok = If(k < e AndAlso toks(k).IsName, toks(k), Nothing)
+            If (aliasTok IsNot Nothing AndAlso aliasTok.Parts.Count = 1 AndAlso aliasTok.Text.Equals(target, StringComparison.OrdinalIgnoreCase)) OrElse
+               toks(j).Parts.Last().Equals(target, StringComparison.OrdinalIgnoreCase) Then
+                table = toks(j) : ref = If(aliasTok IsNot Nothing, Q(aliasTok.Text), toks(j).Parts.Last())
+                Exit For
+            End If
+        Next
+        If table Is Nothing Then Return Nothing
+        ' the rows and new values are worked out in a subquery over the FROM list as written, where no column is ambiguous
+        Dim source = " FROM " & Sql(f + 1, e) & If(w < 0, "", " WHERE " & Sql(w + 1, n))
+        If head = "DELETE" Then Return "DELETE FROM " & NameSql(table) & " WHERE ctid IN (SELECT " & ref & ".ctid" & source & ")"
+        ' SET alias.col = expr: PostgreSQL names the column alone. A value without columns (a literal, a parameter) is set
+        ' as it is, so that it stays untyped for the column; the others come from the subquery.
+        Dim sets = SplitArgs(toks, setAt + 1, f)
+        Dim plain = Function(a As Integer, b As Integer) Enumerable.Range(a, b - a).All(
+            Function(j) toks(j).Kind <> TokKind.Word OrElse Not toks(j).IsName OrElse (j + 1 < b AndAlso toks(j + 1).Eq("(")) OrElse toks(j - 1).Eq("AS"))
+        Return "UPDATE " & NameSql(table) & " AS tsql_hedef SET " &
+            String.Join(", ", sets.Select(Function(s, k) toks(s.A).Parts.Last() & " = " & If(plain(s.A + 2, s.B), Sql(s.A + 2, s.B), "tsql_kaynak.c" & k))) &
+            " FROM (SELECT " & ref & ".ctid AS tsql_ctid" &
+            String.Concat(sets.Select(Function(s, k) If(plain(s.A + 2, s.B), "", ", " & Sql(s.A + 2, s.B) & " AS c" & k))) &
+            source & ") tsql_kaynak WHERE tsql_hedef.ctid = tsql_kaynak.tsql_ctid"
     End Function
 
     ''' <summary>PostgreSQL type for the T-SQL type written at [a, b), e.g. NVARCHAR(MAX), DECIMAL(18,4), BIT.</summary>

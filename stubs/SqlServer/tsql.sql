@@ -38,6 +38,8 @@ UPDATE pg_cast SET castcontext = 'a' WHERE castcontext = 'e'
 -- ISNULL keeps a bit a bit: ISNULL(bitcol, 0)
 CREATE OR REPLACE FUNCTION tsql.isnull(a anycompatible, b anycompatible) RETURNS anycompatible LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN a IS NULL THEN b ELSE a END';
 CREATE OR REPLACE FUNCTION tsql.isnull(a boolean, b integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN a IS NULL THEN b <> 0 ELSE a END';
+-- and a parameter's text stays a number beside a number: ISNULL('5', 0) is 5, not a bit
+CREATE OR REPLACE FUNCTION tsql.isnull(a integer, b integer) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN a IS NULL THEN b ELSE a END';
 CREATE OR REPLACE FUNCTION tsql.isnull(a text, b text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN a IS NULL THEN b ELSE a END';
 CREATE OR REPLACE FUNCTION tsql.iif(c boolean, a anycompatible, b anycompatible) RETURNS anycompatible LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN c THEN a ELSE b END';
 

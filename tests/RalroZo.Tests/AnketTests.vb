@@ -7,7 +7,7 @@ Public Class AnketTests
         Hazirla()
         Sql("DELETE FROM RALROZOBULUT..SIPMEMANKET WHERE SIPMEMANKETCARKOD LIKE 'TST-AN%'")
         Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-AN%'")
-        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN) VALUES ('TST-AN1', 'Anadolu Makine'), ('TST-AN2', 'Ege Zemin')")
+        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN) VALUES ('TST-AN1', 'Anadolu Makine'), ('TST-AN2', 'Ege Zeminsan')")
     End Sub
 
     ''' <summary>The survey list, opened as frmPanel opens it, showing only this test's customers.</summary>
@@ -52,7 +52,7 @@ Public Class AnketTests
                                                                                                         cari.Sec()
                                                                                                     End Sub)
                                                     dlg.btnCariSec.PerformClick()
-                                                    Assert.Equal("Ege Zemin", dlg.txtCariUnvan.Text)
+                                                    Assert.Equal("Ege Zeminsan", dlg.txtCariUnvan.Text)
                                                     dlg.btnOlustur.PerformClick()
                                                 End Sub)
             frm.btnSiparistenLink.PerformClick()
@@ -87,7 +87,7 @@ Public Class AnketTests
         Using frm = Liste()
             Assert.Equal({"TST-AN2", "TST-AN1"}, Kodlar(frm))
             ' Part of a title.
-            frm.txtAra.Text = "zemin"
+            frm.txtAra.Text = "zeminsan"
             Assert.Equal({"TST-AN2"}, Kodlar(frm))
             frm.txtAra.Text = "TST-AN"
             ' Awaiting answer, then answered.
@@ -116,7 +116,7 @@ Public Class AnketTests
             frm.btnDisaVer.PerformClick()
             Dim metin = File.ReadAllText(dosya)
             Assert.Contains("Anadolu Makine", metin)
-            Assert.Contains("Ege Zemin", metin)
+            Assert.Contains("Ege Zeminsan", metin)
             ' Esc closes.
             TusBas(frm, Keys.Escape)
             Assert.True(frm.IsDisposed OrElse Not frm.Visible)

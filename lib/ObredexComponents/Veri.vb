@@ -1,0 +1,96 @@
+Namespace Ortak
+    ''' <summary>
+    ''' Database helpers shared by the components and the document forms: a new connection on the
+    ''' program's database, queries with name/value parameter pairs, and null-safe reading.
+    ''' </summary>
+    Public NotInheritable Class Veri
+        Private Sub New()
+        End Sub
+
+        ''' <summary>A table of the company database, as SirketName..TABLE.</summary>
+        Public Shared Function Db(tablo As String) As String
+            Return Islemler.SirketName & ".." & tablo
+        End Function
+
+        ''' <summary>A new (closed) connection on the program's database.</summary>
+        Public Shared Function YeniBaglanti() As SqlConnection
+            Return New SqlConnection(Islemler.Command.Connection.ConnectionString)
+        End Function
+
+        ''' <summary>Sets the command's parameters from name, value pairs (Nothing goes as NULL).</summary>
+        Public Shared Sub Parametreler(kmt As SqlCommand, prm As Object())
+            kmt.Parameters.Clear()
+            For i = 0 To prm.Length - 2 Step 2
+                kmt.Parameters.AddWithValue(CStr(prm(i)), If(prm(i + 1), DBNull.Value))
+            Next
+        End Sub
+
+        ''' <summary>Runs a query on a new connection and returns its rows.</summary>
+        Public Shared Function Tablo(sql As String, ParamArray prm As Object()) As DataTable
+            Using bag = YeniBaglanti()
+                Return Tablo(New SqlCommand With {.Connection = bag}, sql, prm)
+            End Using
+        End Function
+
+        ''' <summary>Runs a query on the command (its connection and transaction) and returns its rows.</summary>
+        Public Shared Function Tablo(kmt As SqlCommand, sql As String, ParamArray prm As Object()) As DataTable
+            kmt.CommandText = sql
+            Parametreler(kmt, prm)
+            Dim dt As New DataTable
+            Using adp As New SqlDataAdapter(kmt)
+                adp.Fill(dt)
+            End Using
+            kmt.Parameters.Clear()
+            Return dt
+        End Function
+
+        ''' <summary>Runs a statement on the command and returns the first value of its result.</summary>
+        Public Shared Function Deger(kmt As SqlCommand, sql As String, ParamArray prm As Object()) As Object
+            kmt.CommandText = sql
+            Parametreler(kmt, prm)
+            Dim sonuc = kmt.ExecuteScalar()
+            kmt.Parameters.Clear()
+            Return sonuc
+        End Function
+
+        ''' <summary>Runs a statement on the command and returns the rows it changed.</summary>
+        Public Shared Function Calistir(kmt As SqlCommand, sql As String, ParamArray prm As Object()) As Integer
+            kmt.CommandText = sql
+            Parametreler(kmt, prm)
+            Dim sonuc = kmt.ExecuteNonQuery()
+            kmt.Parameters.Clear()
+            Return sonuc
+        End Function
+
+        ''' <summary>A number from a cell or editor value: empty, NULL or text that is no number give 0.</summary>
+        Public Shared Function Sayi(v As Object) As Decimal
+            If v Is Nothing OrElse IsDBNull(v) Then Return 0D
+            Dim d As Decimal
+            If TypeOf v Is String Then Return If(Decimal.TryParse(CStr(v), d), d, 0D)
+            Try
+                Return System.Convert.ToDecimal(v)
+            Catch ex As Exception
+                Return 0D
+            End Try
+        End Function
+
+        ''' <summary>Text from a cell or editor value, trimmed; NULL gives "".</summary>
+        Public Shared Function Metin(v As Object) As String
+            If v Is Nothing OrElse IsDBNull(v) Then Return ""
+            Return v.ToString.Trim
+        End Function
+
+        ''' <summary>A date from a cell or editor value; Nothing when empty or the 1900 placeholder.</summary>
+        Public Shared Function Tarih(v As Object) As Date?
+            If v Is Nothing OrElse IsDBNull(v) Then Return Nothing
+            Dim t As Date
+            If TypeOf v Is Date Then
+                t = CDate(v)
+            ElseIf Not Date.TryParse(v.ToString, t) Then
+                Return Nothing
+            End If
+            If t.Year <= 1900 Then Return Nothing
+            Return t
+        End Function
+    End Class
+End Namespace
