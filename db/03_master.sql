@@ -40,7 +40,8 @@ CREATE TABLE OBREDEXMASTER.dbo.KULKISIT (
 )
 GO
 
--- companies: edition (Enums.Uygulama, 0 = ETA) and the module switches of Islemler.Config(0).Mdl...
+-- companies: edition (Enums.Uygulama: 10 = Standart, the company tables; 0 = ETA, the Netsis tables) and the
+-- module switches of Islemler.Config(0).Mdl...
 CREATE TABLE OBREDEXMASTER.dbo.SIRKET (
     SIRKETKOD varchar(50) NOT NULL PRIMARY KEY,
     SIRKETADI nvarchar(100) DEFAULT '',

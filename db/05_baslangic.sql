@@ -4,7 +4,7 @@
 
 INSERT INTO OBREDEXMASTER.dbo.SIRKET (SIRKETKOD, SIRKETADI, UYGULAMA, MDLCARI, MDLCRM, MDLDEPO, MDLFATURA, MDLHIZLISATIS, MDLHIZMET,
     MDLIRSALIYE, MDLOBREDEXTEKLIF, MDLSATINALMATALEP, MDLSEVK, MDLSIPARISBILDIRIM, MDLURUN)
-VALUES ('RALROZO', 'RalroZo', 0, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1)
+VALUES ('RALROZO', 'RalroZo', 10, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1)
 GO
 
 -- ADMIN's mail account goes to the local SMTP server (python3 -m aiosmtpd -n -l 127.0.0.1:2525)
@@ -163,7 +163,8 @@ GO
 INSERT INTO RALROZO.dbo.PARAMETRE (PARMODUL, PARADI, PARDEGER) VALUES ('HaneBoy', 'DovizTutar', '2')
 GO
 
-INSERT INTO RALROZO.dbo.PARAMETRE (PARMODUL, PARADI, PARDEGER) VALUES ('Genel', 'IsyeriKodu', '')
+-- a new order's workplace: the company's one workplace (ISYERI MERKEZ below)
+INSERT INTO RALROZO.dbo.PARAMETRE (PARMODUL, PARADI, PARDEGER) VALUES ('Genel', 'IsyeriKodu', 'MERKEZ')
 GO
 
 -- slip types: 1 purchase opening, 2 sales opening, 3 purchase closing, 4 sales closing

@@ -972,7 +972,7 @@ Partial Public Class FrmSiparis
                                                         .STKHARDEGER4 = DtOzellik.Rows(j).Item("STKHARDEGER4").ToString.Trim,
                                                         .STKHARDEGER5 = DtOzellik.Rows(j).Item("STKHARDEGER5").ToString.Trim,
                                                         .STKHAROZELLIK = DtOzellik.Rows(j).Item("STKHAROZELLIK").ToString.Trim,
-                                                        .STKMODUL = Obredex.Enums.Moduller.Siparis
+                                                        .STKMODUL = Obredex.Enums.Moduller.Tum_Siparisler
                                                         })
                                 Next
                             End If
@@ -1110,12 +1110,12 @@ Partial Public Class FrmSiparis
                 ' the quote and request rows written above.
                 siparisResult = ManageSiparis1.CreateSiparis(siparisList)
                 mizan.Siparis(sefRefNo)
-                UserDetayTan1.Kaydet(sefRefNo, Enums.Moduller.Siparis, "", 1, com)
+                UserDetayTan1.Kaydet(sefRefNo, Enums.Moduller.Tum_Siparisler, "", 1, com)
                 If chkKesinSiparis.Checked Then
                     ' The plan is saved for any firm order when publishing is allowed. Unlike the
                     ' mandatory check, this does not depend on order type, the open/close flag or
                     ' the tab being visible.
-                    If GSatisSiparisFinansYayinIzinVer = 1 Then UserFinansTopluPlan1.Kaydet(sefRefNo, Enums.Moduller.Siparis, txtcarkod.Text.Trim, txtcarunvan.Text.Trim)
+                    If GSatisSiparisFinansYayinIzinVer = 1 Then UserFinansTopluPlan1.Kaydet(sefRefNo, Enums.Moduller.Tum_Siparisler, txtcarkod.Text.Trim, txtcarunvan.Text.Trim)
                 End If
                 tras.Commit()
                 If Baglan.State = ConnectionState.Open Then
@@ -1128,7 +1128,7 @@ Partial Public Class FrmSiparis
                 txtsipfisrefno.Text = siparisResult(0).RefNo
                 txtevrakno.Text = siparisResult(0).EvrakNo.ToString.Trim
                 Me.Text = "Sipariş (" & If(txtgcflag.Text.Trim = "1", "Alış", "Satış") & If(txtAkFlag.Text.Trim = "1", " Açma", " Kapama") & " ) (" + txtrefno.Text.Trim + ")"
-                UserFinansTopluPlan1.eskitopluplan(txtsipfisrefno.Text.Trim, Enums.Moduller.Siparis)
+                UserFinansTopluPlan1.eskitopluplan(txtsipfisrefno.Text.Trim, Enums.Moduller.Tum_Siparisler)
                 Msg.Mesaj(Msg.Saved, False)
 
                 ' This is called with Nothing because the connection is already closed. The

@@ -40,13 +40,14 @@ Partial Public Class FrmSiparisList
             ' the form is still alive.
             If Not (IsDisposed OrElse Disposing) Then
                 ' Raised while the grid takes its new data source; the Finally clears it even if
-                ' binding throws.
+                ' binding throws. The focused order's lines are then read again.
                 ListeVerisiUygulaniyor = True
                 Try
                     GridControl1.DataSource = dt
                 Finally
                     ListeVerisiUygulaniyor = False
                 End Try
+                GridView1_FocusedRowObjectChanged(FrmSipListGridView1, Nothing)
             End If
         End If
 

@@ -33,17 +33,18 @@ Public Class FrmListNCarKart
 End Class
 
 ''' <summary>
-''' Address picker: the addresses (ADRESLER, ADRKONU 1) of a card; IResult hands the chosen row
-''' back as the ADRESLER model.
+''' Address picker: the addresses (ADRESLER, ADRKONU 1) of a card, with their type's name
+''' (BASLIKTAN 2/41); IResult hands the chosen row back as the ADRESLER model.
 ''' </summary>
 Public Class FrmListCarAdres
     Inherits ListeFormu(Of Obredex.Data.Eta.Models.ModelCariGrup.ADRESLER)
 
     ''' <param name="modul">The module the list is opened from.</param>
     Public Sub New(carKod As String, modul As Integer)
-        MyBase.New("Adresler - " & carKod, "SELECT ADRMODUL, ADRKONU, ADRTIP, ADRKOD1, ADRITEMNO, ADRADRES1, ADRADRES2, ADRADRES3, ADRULKE, ADRIL, ADRILCE, ADRPOSTAKOD, ADRYETKILI, ADRTEL1 FROM " &
-                   Islemler.SirketName & "..ADRESLER WITH(NOLOCK) WHERE ADRKONU=1 AND ADRKOD1=@KOD",
-                   {"ADRADRES1", "ADRIL", "ADRILCE", "ADRYETKILI"}, "ADRTIP, ADRITEMNO", False)
+        MyBase.New("Adresler - " & carKod, "SELECT A.ADRITEMNO, A.ADRTIP, ISNULL(T.BASKOD,'') AS ADRTIPADI, A.ADRADRES1, A.ADRADRES2, A.ADRADRES3, A.ADRILCE, A.ADRIL, A.ADRULKE, A.ADRPOSTAKOD," &
+                   " A.ADRYETKILI, A.ADRTEL1, A.ADRMODUL, A.ADRKONU, A.ADRKOD1 FROM " & Islemler.SirketName & "..ADRESLER A WITH(NOLOCK) LEFT JOIN " & Islemler.SirketName &
+                   "..BASLIKTAN T WITH(NOLOCK) ON T.BASMODUL=2 AND T.BASKONU=41 AND T.BASITEMNO=A.ADRTIP WHERE A.ADRKONU=1 AND A.ADRKOD1=@KOD",
+                   {"A.ADRADRES1", "A.ADRIL", "A.ADRILCE", "A.ADRYETKILI"}, "A.ADRTIP, A.ADRITEMNO", False)
         Parametre("@KOD", If(carKod, ""))
     End Sub
 

@@ -48,6 +48,8 @@ Namespace Obredex.Enums
         UOM = 7
         Eticaret = 8
         eTransfer = 9
+        ''' <summary>The standard edition: the company tables (CARKART, STKKART ...), no Netsis tables.</summary>
+        Standart = 10
     End Enum
 
     ''' <summary>The keys of an order's SIPFISTOPLAM rows (SPTKONU): the header fields kept one row each.</summary>

@@ -214,8 +214,10 @@ Namespace Obredex.Data.Eta.Manage
                 VeriErisim.Calistir(_komut, "DELETE FROM " & tablo & " WHERE SPTREFNO=@REFNO AND SPTKONU=@KONU", "@REFNO", fis.SIPFISREFNO, "@KONU", CInt(satir(0)))
                 Dim aciklama = If(CStr(satir(1)), "").Trim
                 Dim tamSayi = CInt(satir(2)), tutar = CDec(satir(3)), oran = CDec(satir(4))
-                ' A field left empty gets no row; the form reads a missing row as empty.
-                If aciklama = "" AndAlso tamSayi = 0 AndAlso tutar = 0 AndAlso oran = 0 Then Continue For
+                ' A field left empty gets no row (the form reads a missing row as empty); the two option
+                ' indexes always get theirs, as their first option is 0.
+                Dim secim = CInt(satir(0)) = FSKYeni.IhracKaydiDurumu OrElse CInt(satir(0)) = FSKYeni.VergiKimlikTipi
+                If Not secim AndAlso aciklama = "" AndAlso tamSayi = 0 AndAlso tutar = 0 AndAlso oran = 0 Then Continue For
                 VeriErisim.Calistir(_komut, "INSERT INTO " & tablo & " (SPTREFNO,SPTKONU,SPTACIKLAMA1,SPTTAMSAYI1,SPTTUTAR,SPTORAN) VALUES (@REFNO,@KONU,@ACIKLAMA,@TAMSAYI,@TUTAR,@ORAN)",
                                     "@REFNO", fis.SIPFISREFNO, "@KONU", CInt(satir(0)), "@ACIKLAMA", aciklama, "@TAMSAYI", tamSayi, "@TUTAR", tutar, "@ORAN", oran)
             Next

@@ -3,8 +3,9 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace Obredex.Editors
     ''' <summary>
-    ''' A user's grid layouts: each column's width and position, kept per user and key in
-    ''' LayoutPath\KulKod\key.txt, one "field, width, visible index" line per column.
+    ''' A user's grid layouts: each column's width and position, kept per user, key and view in
+    ''' LayoutPath\KulKod\key.ViewName.txt (key.txt for a view without a name), one "field, width,
+    ''' visible index" line per column; so two views of a form saved under one key keep each its own.
     ''' </summary>
     Public Class SaveRestore
         Private ReadOnly _klasor As String
@@ -15,7 +16,7 @@ Namespace Obredex.Editors
 
         ''' <summary>Restores the view's saved layout now and saves it when its form closes.</summary>
         Public Sub EventObject(view As GridView, anahtar As String)
-            Dim dosya = IO.Path.Combine(_klasor, anahtar & ".txt")
+            Dim dosya = IO.Path.Combine(_klasor, anahtar & If(String.IsNullOrEmpty(view.Name), "", "." & view.Name) & ".txt")
             If IO.File.Exists(dosya) Then
                 For Each satir In IO.File.ReadAllLines(dosya)
                     Dim p = satir.Split(ControlChars.Tab)

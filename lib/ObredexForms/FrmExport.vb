@@ -44,6 +44,8 @@ Public Class FrmExport
         AddHandler cmbFormat.SelectedIndexChanged, AddressOf BicimDegisti
         AddHandler txtDosya.ButtonClick, AddressOf DosyaSec
         AddHandler btnDisaVer.Click, AddressOf DisaVer
+        ' shown with Show (not ShowDialog) the buttons' dialog results do not close the form
+        AddHandler btnKapat.Click, Sub() If Not Modal Then Close()
     End Sub
 
     Private ReadOnly Property Bicim As Tuple(Of String, String, Action(Of String))
@@ -71,6 +73,7 @@ Public Class FrmExport
             End If
             Bicim.Item3.Invoke(txtDosya.Text.Trim)
             DialogResult = DialogResult.OK
+            If Not Modal Then Close()
         Catch ex As Exception
             Msg.Hata(ex)
         End Try

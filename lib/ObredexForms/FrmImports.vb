@@ -47,6 +47,7 @@ Public Class FrmImports
         Controls.Add(lblEslesme)
         Controls.Add(alt)
         AddHandler btnSec.Click, Sub() DosyaSec()
+        AddHandler btnKapat.Click, Sub() If Not Modal Then Close()
         AddHandler btnAktar.Click, Sub()
                                        If Aktar() > 0 Then DialogResult = DialogResult.OK : Close()
                                    End Sub
@@ -136,7 +137,8 @@ Public Class FrmImports
         For Each k As DataColumn In _veri.Columns
             Dim ad = k.ColumnName.Trim
             Dim kolon = _view.Columns.FirstOrDefault(Function(c) String.Equals(c.FieldName, ad, StringComparison.OrdinalIgnoreCase))
-            If kolon Is Nothing Then kolon = _view.Columns.FirstOrDefault(Function(c) String.Equals(If(c.Caption, "").Trim, ad, StringComparison.CurrentCultureIgnoreCase))
+            If kolon Is Nothing Then kolon = _view.Columns.FirstOrDefault(Function(c) String.Equals(If(c.Caption, "").Trim, ad, StringComparison.CurrentCultureIgnoreCase) OrElse
+                                                                          String.Equals(If(c.Caption, "").Trim, ad, StringComparison.InvariantCultureIgnoreCase))
             If kolon IsNot Nothing AndAlso kolon.FieldName <> "" Then sonuc(k.ColumnName) = kolon
         Next
         Return sonuc

@@ -56,11 +56,12 @@ Public Class FrmListDizaynTip
         AddHandler Liste.CellDoubleClick, Sub() Kapat()
     End Sub
 
-    ''' <summary>Enter chooses the focused design for a preview.</summary>
+    ''' <summary>Enter chooses the focused design for a preview; Esc closes.</summary>
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
         If e.KeyCode = Keys.Enter Then _islem = Islem.Onizle
         MyBase.OnKeyDown(e)
         If e.KeyCode = Keys.Enter Then Kapat()
+        If e.KeyCode = Keys.Escape AndAlso Not Modal Then Close()
     End Sub
 
     ''' <summary>Shown without ShowDialog, the form closes itself once a design is chosen.</summary>

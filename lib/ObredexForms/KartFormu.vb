@@ -236,7 +236,7 @@ Public Class KartFormu
             End Using
             _yeni = False
             _editorler(_anahtar).Enabled = False
-            Msg.Mesaj("Kaydedildi.", False)
+            Msg.Mesaj(Msg.Saved, False)
             Return True
         Catch ex As Exception
             Msg.Hata(ex)

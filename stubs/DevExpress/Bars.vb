@@ -203,10 +203,12 @@ Namespace DevExpress.XtraBars
         End Property
 
         Friend Overridable Sub UpdateToolItem(t As ToolStripItem)
-            t.Text = Caption
+            Dim tip = If(_superTip?.ToString(), "")
+            ' An item without a caption shows its image only; the program's images are blank
+            ' placeholders, so such an item shows its tooltip's title instead.
+            t.Text = If(Caption <> "", Caption, tip.Split({Environment.NewLine}, StringSplitOptions.None)(0))
             t.Image = ImageOptions.Image
             t.DisplayStyle = If(t.Image Is Nothing OrElse PaintStyle = BarItemPaintStyle.Caption, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.ImageAndText)
-            Dim tip = If(_superTip?.ToString(), "")
             t.ToolTipText = If(tip <> "", tip, If(ShortcutText <> "", Caption & " (" & ShortcutText & ")", ""))
             t.Alignment = If(_alignment = BarItemLinkAlignment.Right, ToolStripItemAlignment.Right, ToolStripItemAlignment.Left)
             Dim menuItem = TryCast(t, ToolStripMenuItem)

@@ -296,7 +296,8 @@ Namespace DevExpress.XtraEditors
             box.Visible = style <> TextEditStyles.HideTextEditor
             box.CharacterCasing = p.CharacterCasing
             box.MaxLength = If(p.MaxLength > 0, p.MaxLength, 32767)
-            If Not box.Focused Then ShowValue()
+            ' not while the inner box's own text is being taken (the settings made on first use would put the old value back)
+            If Not box.Focused AndAlso Not IsSettingInner Then ShowValue()
         End Sub
 
         Protected Overrides Function ParseText(text As String) As Object

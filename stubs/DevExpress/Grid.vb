@@ -658,6 +658,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private _focused As Integer = InvalidRowHandle
         Private _focusedRow As Object
         Private _focusedColumn As GridColumn
+        Private _layoutKey As String
+        Private _pushing As Boolean
         Private _syncing As Boolean
         Private _filter As String = ""
         Private _findText As String = ""
@@ -824,7 +826,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             _lastSource = source
             _current = rows
             If Not sameSource Then _selected.Clear() Else _selected.RemoveWhere(Function(h) h >= rows.Count)
-            LayoutColumns()
+            If sameSource AndAlso Shown AndAlso Table.ColumnCount > 0 AndAlso LayoutKey() = _layoutKey Then UpdateRows() Else LayoutColumns()
             Dim index = _current.FindIndex(Function(r) Object.Equals(RowKey(r), focusedKey))
             If index < 0 AndAlso sameSource AndAlso _focused >= 0 Then index = Math.Min(_focused, _current.Count - 1)
             SetFocus(If(index >= 0, index, If(_current.Count > 0, 0, InvalidRowHandle)))
@@ -862,6 +864,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If t Is Nothing OrElse Not Shown Then Return
             _syncing = True
             Try
+                LeaveCurrentCell()
                 t.RowCount = 0
                 t.Columns.Clear()
                 If MultiSelect AndAlso CheckBoxSelect Then
@@ -899,10 +902,41 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Next
                 ApplyOptions()
                 If t.ColumnCount > 0 Then t.RowCount = Rows.Count
+                _layoutKey = LayoutKey()
             Finally
                 _syncing = False
             End Try
             SyncTable()
+        End Sub
+
+        ''' <summary>What the table's columns are made from; the same key lets a new read keep them.</summary>
+        Private Function LayoutKey() As String
+            Return String.Join("|", VisibleColumns.Select(Function(c) c.FieldName & ":" & c.GetCaption() & ":" & c.Width & ":" & c.SortOrder & ":" & ColumnEditable(c) & ":" & If(c.ColumnEdit Is Nothing, "", c.ColumnEdit.GetType().Name))) &
+                "|" & MultiSelect & CheckBoxSelect & String.Join(",", _fieldTypes.Select(Function(f) f.Key & f.Value.Name))
+        End Function
+
+        ''' <summary>The rows read again under the same columns: only the row count and the options change.</summary>
+        Private Sub UpdateRows()
+            Dim t = Table
+            _syncing = True
+            Try
+                If Rows.Count < t.RowCount Then LeaveCurrentCell()
+                ApplyOptions()
+                t.RowCount = Rows.Count
+                t.Invalidate()
+            Finally
+                _syncing = False
+            End Try
+            SyncTable()
+        End Sub
+
+        ''' <summary>Takes the table's current cell away before its rows change (not while a cell's value is being stored).</summary>
+        Private Sub LeaveCurrentCell()
+            If _pushing Then Return
+            Try
+                Table.CurrentCell = Nothing
+            Catch ex As Exception When TypeOf ex Is InvalidOperationException OrElse TypeOf ex Is ArgumentOutOfRangeException
+            End Try
         End Sub
 
         Private Shared Sub FillLookupItems(combo As DataGridViewComboBoxColumn, lookup As RepositoryItemLookUpEdit)
@@ -961,8 +995,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         ''' <summary>A cell edited in the table: the text is read back through the column's editor and the field's type.</summary>
         Friend Sub CellValuePushed(e As DataGridViewCellValueEventArgs)
             Dim c = Table.ColumnAt(e.ColumnIndex)
-            If c Is Nothing OrElse Not IsDataRow(e.RowIndex) Then Return
-            SetRowCellValue(e.RowIndex, c, ParseCellValue(c, e.Value))
+            If c Is Nothing OrElse Not IsDataRow(e.RowIndex) OrElse _pushing Then Return
+            _pushing = True
+            Try
+                SetRowCellValue(e.RowIndex, c, ParseCellValue(c, e.Value))
+            Finally
+                _pushing = False
+            End Try
         End Sub
 
         Private Function ParseCellValue(c As GridColumn, value As Object) As Object
@@ -1249,6 +1288,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If Not _unbound.ContainsKey(RowKey(row)) Then _unbound(RowKey(row)) = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
                 _unbound(RowKey(row))(fieldName) = value
             End If
+            ' An open editor on that cell shows the new value, so that leaving the cell does not write its old text back.
+            If Not _pushing AndAlso Shown AndAlso Table.IsCurrentCellInEditMode AndAlso Table.CurrentCell.RowIndex = rowHandle AndAlso Table.ColumnAt(Table.CurrentCell.ColumnIndex) Is column Then Table.RefreshEdit()
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, value))
             If Table IsNot Nothing AndAlso Shown AndAlso rowHandle < Table.RowCount Then Table.InvalidateRow(rowHandle)
             UpdateFooter()
@@ -1524,13 +1565,17 @@ Namespace DevExpress.XtraGrid.Views.Base
             Try
                 Dim columnIndex = t.IndexOf(_focusedColumn)
                 If columnIndex < 0 Then columnIndex = If(t.CurrentCell Is Nothing, If(t.IsSelector(0) AndAlso t.ColumnCount > 1, 1, 0), t.CurrentCell.ColumnIndex)
-                If IsDataRow(_focused) AndAlso (t.CurrentCell Is Nothing OrElse t.CurrentCell.RowIndex <> _focused OrElse t.CurrentCell.ColumnIndex <> columnIndex) Then t.CurrentCell = t(columnIndex, _focused)
+                If IsDataRow(_focused) AndAlso (t.CurrentCell Is Nothing OrElse t.CurrentCell.RowIndex <> _focused OrElse t.CurrentCell.ColumnIndex <> columnIndex) Then
+                    ' an open editor ends on its own cell first: Mono's table would write its text into the new current cell
+                    If t.IsCurrentCellInEditMode AndAlso Not _pushing Then t.EndEdit()
+                    t.CurrentCell = t(columnIndex, _focused)
+                End If
                 If MultiSelect AndAlso Not CheckBoxSelect Then
                     For Each r As DataGridViewRow In t.Rows
                         r.Selected = _selected.Contains(r.Index)
                     Next
                 End If
-            Catch ex As InvalidOperationException
+            Catch ex As Exception When TypeOf ex Is InvalidOperationException OrElse TypeOf ex Is ArgumentOutOfRangeException
             Finally
                 _syncing = False
             End Try

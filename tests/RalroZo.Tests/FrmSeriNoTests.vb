@@ -24,11 +24,13 @@ Public Class FrmSeriNoTests
 
     <Fact>
     Public Sub VerilenSeriAlanlaraAyrilir()
-        Using frm As New FrmSeriNo("TFLT2503041730122")
+        ' Shown: Load keeps the given serial's date and QR code.
+        Using frm = Ac(New FrmSeriNo("TFLT2503041730122"))
             Assert.Equal("LEVELTECH®", frm.txtMakTip.Text)
             Assert.Equal(#3/4/2025#, frm.txtTarih.EditValue)
             Assert.Equal(12, CInt(frm.txtMakNo.EditValue))
             Assert.Equal("TFLT2503041730122", frm.txtSeriNo.Text)
+            Assert.Equal("TFLT2503041730122", frm.BarCodeControl1.Text)
         End Using
     End Sub
 

@@ -41,6 +41,17 @@ Public Module Oturum
         End Using
     End Function
 
+    ''' <summary>The first column of the first row a query returns (Nothing where none), with @P0, @P1… for the values.</summary>
+    Public Function Deger(metin As String, ParamArray degerler As Object()) As Object
+        Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlCommand(metin, baglanti)
+            For i = 0 To degerler.Length - 1
+                komut.Parameters.AddWithValue("@P" & i, degerler(i))
+            Next
+            baglanti.Open()
+            Return komut.ExecuteScalar()
+        End Using
+    End Function
+
     ''' <summary>Presses a key on a control, as the keyboard does.</summary>
     Public Sub TusBas(c As Control, tus As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(tus)})
