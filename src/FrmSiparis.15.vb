@@ -252,10 +252,9 @@ Partial Public Class FrmSiparis
 
     Private Sub BarButtonItem10_ItemClick_1(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnExcel.ItemClick
         Try
-            ' Show does not wait, so the loop below runs at once over the rows present in the grid
-            ' at that moment.
+            ' The import waits for the dialog, so the loop below sees the imported rows.
             Dim frm As New TfonForms.FrmImports(FrmSipFisGridView1, Tfon.Enums.Moduller.[SatSip])
-            frm.Show()
+            frm.ShowDialog()
 
             ' YanBekle stays True for the whole loop. It is reset only when the loop ends without
             ' an exception.

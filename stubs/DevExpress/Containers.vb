@@ -457,6 +457,7 @@ Namespace DevExpress.XtraTab
         Private _shown As XtraTabPage
         Private ReadOnly _order As New List(Of XtraTabPage)
         Private _moving As Boolean
+        Private _initializing As Boolean
         Private _headerLocation As TabHeaderLocation
         Private _showTabHeader As DefaultBoolean = DefaultBoolean.Default
         Private _headerSize As Size
@@ -545,7 +546,7 @@ Namespace DevExpress.XtraTab
 
         ''' <summary>Raises SelectedPageChanged when the selected page is not the one last reported.</summary>
         Private Sub CheckSelection()
-            If _pending IsNot Nothing Then Return
+            If _pending IsNot Nothing OrElse _initializing Then Return
             Dim page = TryCast(SelectedTab, XtraTabPage)
             If page Is _shown Then Return
             Dim prev = _shown
@@ -583,10 +584,13 @@ Namespace DevExpress.XtraTab
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            _initializing = True
         End Sub
 
+        ''' <summary>The page selected while the designer sets the control up is taken as shown, without an event.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            CheckSelection()
+            _initializing = False
+            If _pending Is Nothing Then _shown = TryCast(SelectedTab, XtraTabPage)
         End Sub
     End Class
 End Namespace

@@ -311,7 +311,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Function FormatValue(value As Object) As String
             If Properties.IsNumericMask AndAlso value IsNot Nothing AndAlso IsNumeric(value) Then
-                Return CDec(value).ToString(Properties.NumericFormat.Replace("n", "N").Replace("N0", "0"))
+                Return FormatInfo.FormatNumber(value, Properties.NumericFormat.Replace("n", "N").Replace("N0", "0"))
             End If
             If Properties.DisplayFormat.FormatString <> "" AndAlso value IsNot Nothing AndAlso Not TypeOf value Is String Then Return Properties.DisplayFormat.GetDisplayText(value)
             Return MyBase.FormatValue(value)

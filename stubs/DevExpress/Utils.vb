@@ -176,9 +176,14 @@ Namespace DevExpress.Utils
             Return value.ToString()
         End Function
 
-        ''' <summary>A number in a .NET or mask format ("n2", "N0", "#,##0.00"); the plain number when the format does not apply.</summary>
+        ''' <summary>
+        ''' A number in a .NET or mask format ("n2", "N0", "#,##0.00"); the plain number when the format does
+        ''' not apply. The percent mask "P" shows the value as it is (12 → %12,00); "p" shows a fraction
+        ''' times 100 (0,12 → %12,00).
+        ''' </summary>
         Public Shared Function FormatNumber(value As Object, format As String) As String
             Try
+                If format.StartsWith("P", StringComparison.Ordinal) Then Return (Convert.ToDecimal(value) / 100D).ToString(format)
                 Return Convert.ToDecimal(value).ToString(format)
             Catch ex As FormatException
                 Return value.ToString()

@@ -196,6 +196,21 @@ Public Class SiparisBaslikTests
     End Sub
 
     <Fact>
+    Public Sub IskontoYuzdesiVeTutariBirbirineCevrilir()
+        Dim f = YeniSiparis()
+        Doldur(f, "TST-SB1")
+        Dim ayrildi = GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance)
+        ' 10 % of the 125 TL product total is 12,50; 25 TL of it is 20 %, shown as a percent.
+        f.txtIskontoYuzde.EditValue = 10D
+        ayrildi.Invoke(f.txtIskontoYuzde, {EventArgs.Empty})
+        Assert.Equal(12.5D, CDec(f.txtIskontoTutar.EditValue))
+        f.txtIskontoTutar.EditValue = 25D
+        ayrildi.Invoke(f.txtIskontoTutar, {EventArgs.Empty})
+        Assert.Equal(20D, CDec(f.txtIskontoYuzde.EditValue))
+        Assert.Equal("%20,00", f.txtIskontoYuzde.Text)
+    End Sub
+
+    <Fact>
     Public Sub TeslimatSekliYenileListeyiOkur()
         Dim f = YeniSiparis()
         Sql("INSERT INTO RALROZO..BASLIKTAN (BASMODUL, BASKONU, BASITEMNO, BASKOD) VALUES (17, 3, (SELECT MAX(BASITEMNO) + 1 FROM RALROZO..BASLIKTAN WHERE BASMODUL=17 AND BASKONU=3), 'TST-SB Teslim')")

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 Imports ObredexCommon
+Imports ObredexCommon.Obredex.Editors
 Imports ObredexCommon.Obredex.Enums
 
 ''' <summary>
@@ -14,11 +15,12 @@ Public Class SiparisListTests
     Implements IDisposable
     Private ReadOnly _eskiKisit As String = Islemler.KulInfo.KULKISITKOD
     Private ReadOnly _eskiYetki As String = Islemler.KulInfo.KULYETKIKOD
-    Private ReadOnly _eskiGoster As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = Messages.Goster
+    Private ReadOnly _eskiGoster As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult)
     Private ReadOnly R As New Dictionary(Of String, Integer)
 
     Public Sub New()
         Hazirla()
+        _eskiGoster = Messages.Goster
         Temizle()
         Sql("INSERT INTO OBREDEXMASTER..KULKISIT (KISITKOD, KISITMODUL, KISITTIP, KISITSIRA, KISITSART) VALUES ('TSTL12', @P0, 1, 1, 'CARGRUPKOD=''TSTL12''')", CInt(Moduller.SIPARIS))
         Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CARGRUPKOD) VALUES ('TST-L12-C1', 'L12 Birinci', 'TSTL12'), ('TST-L12-C2', 'L12 İkinci', 'TSTL12'), ('TST-L12-X', 'L12 Dışarıda', 'TSTL12X')")
@@ -32,6 +34,7 @@ Public Class SiparisListTests
         Har("A1", 1, "TL12-A1-1", 4, 2)
         Har("K1", 1, "TL12-K1-1", 10, 5)
         Har("K2", 1, "TL12-K2-1", 6, 5)
+        Har("X1", 1, "TL12-X1-1", 1, 1)
         Sql("INSERT INTO RALROZO..TSEVKEMRHAR (SEVKEMRTAKIPNO, SEVKHARMIKTAR) VALUES ('TL12-S1-1', 4), ('TL12-S1-1', 2)")
         Sql("INSERT INTO RALROZO..TSIPHARTOPLAM (SHTREFNO, SHTEVRAKNO2, SHTKONU, SHTACIKLAMA1) VALUES (@P0, 'TL12-S1-1', 5, 'L12 Marka')", R("S1"))
         Islemler.KulInfo.KULKISITKOD = "TSTL12"
@@ -67,13 +70,7 @@ Public Class SiparisListTests
         Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISTIPI, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISEVRAKNO1, SIPFISGENTOPLAM)" &
             " SELECT ISNULL(MAX(SIPFISREFNO),0)+1, @P0, @P1, @P2, @P3, @P4, @P5, @P6, 123.45 FROM RALROZO..SIPFIS",
             Date.Today, If(ak = 1, gc, gc + 2), carKod, unvan, gc, ak, "TL12" & ad)
-        Using baglanti As New SqlClient.SqlConnection(Islemler.Command.Connection.ConnectionString),
-              komut As New SqlClient.SqlCommand("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@E AND SIPFISCARKOD=@C", baglanti)
-            komut.Parameters.AddWithValue("@E", "TL12" & ad)
-            komut.Parameters.AddWithValue("@C", carKod)
-            baglanti.Open()
-            R(ad) = CInt(komut.ExecuteScalar)
-        End Using
+        R(ad) = Deger("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@P0 AND SIPFISCARKOD=@P1", "TL12" & ad, carKod)
     End Sub
 
     Private Sub Har(ad As String, sira As Integer, takipNo As String, miktar As Decimal, fiyat As Decimal)
@@ -81,6 +78,16 @@ Public Class SiparisListTests
             " VALUES (@P0, @P1, @P2, @P3, @P4, 'ADET', @P5, @P5, @P6, @P7, 20)",
             R(ad), sira, takipNo, "STK-" & takipNo, "Cins " & takipNo, miktar, fiyat, miktar * fiyat)
     End Sub
+
+    Private Shared Function Deger(metin As String, ParamArray degerler As Object()) As Integer
+        Using baglanti As New SqlClient.SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlClient.SqlCommand(metin, baglanti)
+            For i = 0 To degerler.Length - 1
+                komut.Parameters.AddWithValue("@P" & i, degerler(i))
+            Next
+            baglanti.Open()
+            Return CInt(komut.ExecuteScalar)
+        End Using
+    End Function
 
     ''' <summary>Clicks a frmPanel entry and gives the list it opens.</summary>
     Private Shared Function PaneldenAc(buton As Func(Of frmPanel, Button)) As FrmSiparisList
@@ -95,16 +102,17 @@ Public Class SiparisListTests
         Return Enumerable.Range(0, l.FrmSipListGridView1.RowCount).Select(Function(i) CInt(l.FrmSipListGridView1.GetRowCellValue(i, "SIPFISREFNO"))).ToList
     End Function
 
-    Private Shared Function Satir(l As FrmSiparisList, refNo As Integer) As Integer
-        Return RefNolar(l).IndexOf(refNo)
+    Private Function Satir(l As FrmSiparisList, ad As String) As Integer
+        Return RefNolar(l).IndexOf(R(ad))
     End Function
 
-    Private Shared Sub CiftTikla(c As Control)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
+    Private Shared Function Kalemler(l As FrmSiparisList) As List(Of String)
+        Dim v = l.FrmSipKalListGridView2
+        Return Enumerable.Range(0, v.RowCount).Select(Function(i) CStr(v.GetRowCellValue(i, "SIPHARSTKKOD"))).ToList
+    End Function
 
     ''' <summary>Lets the form's work (an awaited refresh, a timer) run until kosul holds, for at most saniye seconds.</summary>
-    Private Shared Function Bekle(kosul As Func(Of Boolean), Optional saniye As Double = 5) As Boolean
+    Private Shared Function Bekle(kosul As Func(Of Boolean), saniye As Double) As Boolean
         Dim bitis = Date.Now.AddSeconds(saniye)
         While Date.Now < bitis
             Application.DoEvents()
@@ -118,43 +126,45 @@ Public Class SiparisListTests
     Public Sub DortListeKullanicininSiparisleriniVeOdaktakininKalemleriniGosterir()
         Dim satisAcma = PaneldenAc(Function(p) p.btnSatisAcmaListe)
         Assert.Equal("Satış Açma Sipariş Listesi", satisAcma.Text)
+        Assert.Empty(Mesajlar)
         ' X1's customer is outside the user's restriction.
         Assert.Equal({R("S1")}, RefNolar(satisAcma))
         Assert.Equal(6D, CDec(satisAcma.FrmSipListGridView1.GetRowCellValue(0, "TOPSEVKMIKTAR")))
         Dim kalem = satisAcma.FrmSipKalListGridView2
-        Assert.Equal(2, kalem.RowCount)
-        Assert.Equal("STK-TL12-S1-1", kalem.GetRowCellValue(0, "SIPHARSTKKOD"))
+        Assert.Equal({"STK-TL12-S1-1", "STK-TL12-S1-2"}, Kalemler(satisAcma))
         Assert.Equal(6D, CDec(kalem.GetRowCellValue(0, "TOPLAMSEVK")))
-        Assert.Equal("L12 Marka", kalem.GetRowCellValue(0, "SIPHARMARKA"))
         Assert.Equal(0D, CDec(kalem.GetRowCellValue(1, "TOPLAMSEVK")))
+        Assert.Equal("L12 Marka", kalem.GetRowCellValue(0, "SIPHARMARKA"))
         satisAcma.Close()
 
         Dim satisKapama = PaneldenAc(Function(p) p.btnSatisKapamaListe)
         Assert.Equal("Satış Kapama Sipariş Listesi", satisKapama.Text)
         Assert.Equal({R("K1"), R("K2")}.OrderBy(Function(x) x), RefNolar(satisKapama).OrderBy(Function(x) x))
         ' Moving to the other order brings its lines.
-        satisKapama.FrmSipListGridView1.FocusedRowHandle = Satir(satisKapama, R("K2"))
-        Assert.Equal({"STK-TL12-K2-1"}, Enumerable.Range(0, satisKapama.FrmSipKalListGridView2.RowCount).Select(Function(i) CStr(satisKapama.FrmSipKalListGridView2.GetRowCellValue(i, "SIPHARSTKKOD"))))
+        satisKapama.FrmSipListGridView1.FocusedRowHandle = Satir(satisKapama, "K1")
+        Assert.Equal({"STK-TL12-K1-1"}, Kalemler(satisKapama))
+        satisKapama.FrmSipListGridView1.FocusedRowHandle = Satir(satisKapama, "K2")
+        Assert.Equal({"STK-TL12-K2-1"}, Kalemler(satisKapama))
         satisKapama.Close()
 
         Dim alisAcma = PaneldenAc(Function(p) p.btnAlisAcmaListe)
         Assert.Equal("Alış Açma Sipariş Listesi", alisAcma.Text)
         Assert.Equal({R("A1")}, RefNolar(alisAcma))
-        Assert.Equal("STK-TL12-A1-1", alisAcma.FrmSipKalListGridView2.GetRowCellValue(0, "SIPHARSTKKOD"))
+        Assert.Equal({"STK-TL12-A1-1"}, Kalemler(alisAcma))
         alisAcma.Close()
 
         Dim alisKapama = PaneldenAc(Function(p) p.btnAlisKapamaListe)
         Assert.Equal("Alış Kapama Sipariş Listesi", alisKapama.Text)
         Assert.Empty(RefNolar(alisKapama))
-        Assert.Equal(0, alisKapama.FrmSipKalListGridView2.RowCount)
+        Assert.Empty(Kalemler(alisKapama))
         Assert.Empty(Mesajlar)
     End Sub
 
     <Fact>
     Public Sub CiftTiklamaSiparisiFisteAcar()
         Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
-        l.FrmSipListGridView1.FocusedRowHandle = Satir(l, R("K2"))
-        CiftTikla(l.GridControl1)
+        l.FrmSipListGridView1.FocusedRowHandle = Satir(l, "K2")
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l.GridControl1, {EventArgs.Empty})
         Dim fis = Application.OpenForms.OfType(Of FrmSiparis).Single
         Assert.Equal(CStr(R("K2")), fis.txtsipfisrefno.Text)
         Assert.Equal("TST-L12-C2", fis.txtcarkod.Text)
@@ -163,15 +173,14 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub F7SecicisiOdaktakiSiparisiFiseVerir()
-        Dim fis As FrmSiparis
         Using panel = Ac(New frmPanel)
             panel.btnSatisSiparisi.PerformClick()
         End Using
-        fis = Application.OpenForms.OfType(Of FrmSiparis).Single
+        Dim fis = Application.OpenForms.OfType(Of FrmSiparis).Single
         Dim secici As FrmSiparisList = Nothing
         AcilincaYap(Of FrmSiparisList)(Sub(l)
                                            secici = l
-                                           l.FrmSipListGridView1.FocusedRowHandle = Satir(l, R("S1"))
+                                           l.FrmSipListGridView1.FocusedRowHandle = Satir(l, "S1")
                                            TusBas(l.GridControl1, Keys.Enter)
                                        End Sub)
         TusBas(fis, Keys.F7)
@@ -199,16 +208,16 @@ Public Class SiparisListTests
     End Sub
 
     <Fact>
-    Public Sub F5YenilerOdaktakiSiparisteKalirKalemleriYeniler()
+    Public Sub F5YenilerOdaktakiSipariseKalirKalemleriniYeniler()
         Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
         Dim v = l.FrmSipListGridView1
-        v.FocusedRowHandle = Satir(l, R("K1"))
-        ' A newer order of the user comes first after the refresh, so the focused order moves down a row.
+        v.FocusedRowHandle = Satir(l, "K1")
+        ' A newer order comes first after the refresh, so the focused order moves to another row.
         Fis("K3", "TST-L12-C2", "L12 İkinci", 2, 2)
         Sql("UPDATE RALROZO..SIPFIS SET SIPFISCARUNVAN='L12 Yenilendi' WHERE SIPFISREFNO=@P0", R("K1"))
         Sql("UPDATE RALROZO..SIPHAR SET SIPHARMIKTAR=12 WHERE SIPHARREFNO=@P0", R("K1"))
         TusBas(l, Keys.F5)
-        Assert.True(Bekle(Function() RefNolar(l).Contains(R("K3"))))
+        Assert.True(Bekle(Function() RefNolar(l).Contains(R("K3")), 5))
         Assert.Equal(R("K1"), CInt(v.GetFocusedRowCellValue("SIPFISREFNO")))
         Assert.Equal("L12 Yenilendi", v.GetFocusedRowCellValue("SIPFISCARUNVAN"))
         Assert.Equal(12D, CDec(l.FrmSipKalListGridView2.GetRowCellValue(0, "SIPHARMIKTAR")))
@@ -223,16 +232,16 @@ Public Class SiparisListTests
         Try
             Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
             Dim v = l.FrmSipListGridView1
-            v.FocusedRowHandle = Satir(l, R("K2"))
+            v.FocusedRowHandle = Satir(l, "K2")
             Dim otomatik = l.BarManager1.Items.OfType(Of DevExpress.XtraBars.BarCheckItem).Single
             Sql("INSERT INTO RALROZO..TSEVKEMRHAR (SEVKEMRTAKIPNO, SEVKHARMIKTAR) VALUES ('TL12-K2-1', 5)")
-            ' Off: nothing changes.
+            ' Off: the list stays as it was.
             Assert.False(Bekle(Function() CDec(v.GetFocusedRowCellValue("TOPSEVKMIKTAR")) = 5D, 1.5))
             otomatik.PerformClick()
             Assert.Equal("1;1", File.ReadAllText(ayar))
             Assert.True(Bekle(Function() CDec(v.GetFocusedRowCellValue("TOPSEVKMIKTAR")) = 5D, 3))
             Assert.Equal(R("K2"), CInt(v.GetFocusedRowCellValue("SIPFISREFNO")))
-            Assert.True(Bekle(Function() CDec(l.FrmSipKalListGridView2.GetRowCellValue(0, "TOPLAMSEVK")) = 5D, 1))
+            Assert.Equal(5D, CDec(l.FrmSipKalListGridView2.GetRowCellValue(0, "TOPLAMSEVK")))
             otomatik.PerformClick()
             Assert.Equal("0;1", File.ReadAllText(ayar))
         Finally
@@ -243,7 +252,6 @@ Public Class SiparisListTests
     <Fact>
     Public Sub YazdirPdfYazarVeYazdirildiIsaretler()
         Dim yazici = Path.Combine(Path.GetTempPath(), "TST-L12-yazici")
-        If Directory.Exists(yazici) Then Directory.Delete(yazici, True)
         Dim eski = Environment.GetEnvironmentVariable("RALROZO_PRINTER")
         Environment.SetEnvironmentVariable("RALROZO_PRINTER", yazici)
         Try
@@ -254,17 +262,127 @@ Public Class SiparisListTests
                                                               pdf = d.PdfDosyasi
                                                           End Sub)
             l.btnYazdir.PerformClick()
-            Assert.True(File.Exists(pdf))
             Assert.Equal(yazici, Path.GetDirectoryName(pdf))
-            Assert.Contains("Yazdırıldı Olarak İşaretlensin Mi ...", Mesajlar)
-            Sql("SELECT 1")
-            Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, R("S1")), "SIPFISBASFLAG2")))
+            Assert.True(New FileInfo(pdf).Length > 0)
+            Assert.Equal({"Yazdırıldı Olarak İşaretlensin Mi ..."}, Mesajlar)
+            Assert.Equal(1, Deger("SELECT SIPFISBASFLAG FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0", R("S1")))
+            ' The list is read again and shows it printed.
+            Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, "S1"), "SIPFISBASFLAG2")))
         Finally
             Environment.SetEnvironmentVariable("RALROZO_PRINTER", eski)
         End Try
     End Sub
 
     <Fact>
-    Public Sub YazdirilmisSiparisiYazdirmadanOnceSorarVazgecilince Basmaz()
+    Public Sub YazdirilmisSiparisteSorarVazgecilinceYazdirmaz()
+        Sql("UPDATE RALROZO..SIPFIS SET SIPFISBASFLAG=1 WHERE SIPFISREFNO=@P0", R("S1"))
+        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim sorulan As New List(Of String)
+        Messages.Goster = Function(sahip, metin, baslik, tus, ikon)
+                              sorulan.Add(metin)
+                              Return DialogResult.No
+                          End Function
+        ' A design dialog opened in spite of the answer is recorded and closed.
+        Dim acilan As Form = Nothing
+        Dim kapat As EventHandler = Sub()
+                                        acilan = Application.OpenForms.OfType(Of ObredexForms.FrmListDizaynTip).FirstOrDefault
+                                        If acilan IsNot Nothing Then acilan.DialogResult = DialogResult.Cancel
+                                    End Sub
+        AddHandler Application.Idle, kapat
+        Try
+            l.btnYazdir.PerformClick()
+        Finally
+            RemoveHandler Application.Idle, kapat
+        End Try
+        Assert.Equal({"Yazdırmak İstediğiniz Sipariş Daha Önce Yazdırılmış." & vbCrLf & "Yinede Yazdırmak İstediğinizden Emin misiniz ..."}, sorulan)
+        Assert.Null(acilan)
+    End Sub
+
+    ''' <summary>In the sales closing list from frmPanel, selects the named orders, clicks the button and confirms its dialog T.</summary>
+    Private Function KapamaSiparisleriniIsle(Of T As ObredexComponents.FrmEvrakOlustur)(buton As Func(Of FrmSiparisList, DevExpress.XtraBars.BarButtonItem), ParamArray adlar As String()) As FrmSiparisList
+        Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
+        Dim v = l.FrmSipListGridView1
+        v.ClearSelection()
+        For Each ad In adlar
+            v.SelectRow(Satir(l, ad))
+        Next
+        AcilincaYap(Of T)(Sub(d) d.Onayla())
+        buton(l).PerformClick()
+        Return l
+    End Function
+
+    <Fact>
+    Public Sub SeciliIkiKapamaSiparisiFaturalanirListeFaturalasmisGosterir()
+        Dim l = KapamaSiparisleriniIsle(Of ObredexFaturaForms.FrmFaturalastirma)(Function(f) f.btnFaturalastir, "K1", "K2")
+        ' One invoice for each order (their customers differ), each with its order's line.
+        Assert.Equal(2, Deger("SELECT COUNT(*) FROM RALROZO..FATFIS WHERE FATFISCARKOD LIKE 'TST-L12-%'"))
+        For Each ad In {"K1", "K2"}
+            Assert.Equal(1, Deger("SELECT COUNT(*) FROM RALROZO..FATHAR WHERE FATHARSIPREFNO=@P0 AND FATHARREFNO=(SELECT SIPFISFATREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad)))
+            Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, ad), "SIPFISFATFLAG2")))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SeciliIkiKapamaSiparisiIrsaliyelesirListeIrsaliyelesmisGosterir()
+        Dim l = KapamaSiparisleriniIsle(Of ObredexIrsaliyeForms.FrmIrsaliyestir)(Function(f) f.btnIrsaliyelestir, "K1", "K2")
+        Assert.Equal(2, Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD LIKE 'TST-L12-%'"))
+        For Each ad In {"K1", "K2"}
+            Assert.Equal(1, Deger("SELECT COUNT(*) FROM RALROZO..IRSHAR WHERE IRSHARSIPREFNO=@P0 AND IRSHARREFNO=(SELECT SIPFISIRSREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad)))
+            Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, ad), "SIPFISIRSFLAG2")))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FisVeKalemListesiDisaVerilir()
+        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim metinler As New List(Of String)
+        For Each buton In {l.btnFisListDisaVer, l.BarButtonItem3}
+            Dim dosya = Path.Combine(Path.GetTempPath(), "TST-L12-" & buton.Name & ".csv")
+            File.Delete(dosya)
+            AcilincaYap(Of ObredexForms.FrmExport)(Sub(dlg)
+                                                       dlg.cmbFormat.SelectedItem = "CSV"
+                                                       dlg.txtDosya.Text = dosya
+                                                       dlg.btnDisaVer.PerformClick()
+                                                   End Sub)
+            buton.PerformClick()
+            metinler.Add(File.ReadAllText(dosya))
+        Next
+        Assert.Contains("TL12S1", metinler(0))
+        Assert.Contains("L12 Birinci", metinler(0))
+        Assert.DoesNotContain("TL12X1", metinler(0))
+        Assert.Contains("STK-TL12-S1-1", metinler(1))
+        Assert.Contains("STK-TL12-S1-2", metinler(1))
+        Assert.Contains("L12 Marka", metinler(1))
+    End Sub
+
+    <Fact>
+    Public Sub FiyatYetkisiOlmayanFiyatSutunlariniGormez()
+        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Assert.True(l.colSIPFISGENTOPLAM.Visible)
+        Assert.True(l.colSIPHARFIYAT.Visible)
+        l.Close()
+        ' The listing right only.
+        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-L12', 'Siparis', 'SiparisListesi')")
+        Islemler.KulInfo.KULYETKIKOD = "TST-L12"
+        l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Assert.Equal({R("S1")}, RefNolar(l))
+        Assert.False(l.colSIPFISGENTOPLAM.Visible)
+        Assert.False(l.colSIPHARFIYAT.Visible)
+        Assert.True(l.FrmSipKalListGridView2.Columns.ColumnByFieldName("SIPHARMIKTAR").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ListeYetkisiOlmayanReddedilir()
+        ' Purchasing rights only: the sales list is refused, on F5 too.
+        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-L12', 'Satinalma', '*')")
+        Islemler.KulInfo.KULYETKIKOD = "TST-L12"
+        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim red = "Bu işlem için yetkiniz bulunmamaktadır ..." & vbCrLf & "(Sipariş: SiparisListesi)"
+        Assert.Equal({red}, Mesajlar)
+        Assert.Equal(0, l.FrmSipListGridView1.RowCount)
+        Assert.Empty(l.BarManager1.Items.OfType(Of DevExpress.XtraBars.BarCheckItem))
+        TusBas(l, Keys.F5)
+        Assert.Equal({red, red}, Mesajlar)
+        Assert.Equal(0, l.FrmSipListGridView1.RowCount)
     End Sub
 End Class
