@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts PostgreSQL and the SQL Server stand-in (127.0.0.1:14330) where they are not running (a stand-in
 # older than its build is restarted), and loads db/*.sql through the stand-in where the databases are
-# missing or were loaded from other db/*.sql files. Expects a built solution.
+# missing, and always under CI. Expects a built solution.
 set -euo pipefail
 cd "$(dirname "$0")/.."
 port=14330
@@ -27,12 +27,11 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
   for _ in $(seq 60); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.5; done
   (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null || { tail -20 /tmp/ralrozo-sqlserver.log; exit 1; }
 fi
-# The databases carry the checksum of the files they were loaded from (the company schema's comment).
-sum=$(cat db/*.sql | sha1sum | cut -c1-40)
+# A database that people work in is kept as it is (a schema change goes to db/*.sql and, by hand, to the
+# running database); CI (CI=true) always starts from db/*.sql.
 if [ "$(psql -qtAX -d ralrozo -c "SELECT count(*) FROM pg_namespace WHERE nspname IN ('ralrozo','obredexmaster','ralrozobulut')")" != 3 ] ||
-   [ "$(psql -qtAX -d ralrozo -c "SELECT obj_description('ralrozo'::regnamespace)")" != "$sum" ]; then
+   [ "${CI:-}" = true ]; then
   psql -qtAX -d ralrozo -c "SET client_min_messages TO warning" -c "DROP SCHEMA IF EXISTS ralrozo, obredexmaster, ralrozobulut CASCADE"
   MONO_IOMAP=all mono db/Yukleyici/bin/Release/Yukleyici.exe \
     "Data Source=127.0.0.1,$port;Initial Catalog=master;User ID=sa;Password=ralrozo" db/*.sql
-  psql -qtAX -d ralrozo -c "COMMENT ON SCHEMA ralrozo IS '$sum'"
 fi

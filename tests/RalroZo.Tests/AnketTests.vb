@@ -80,6 +80,19 @@ Public Class AnketTests
     End Sub
 
     <Fact>
+    Public Sub BilinmeyenCaridenCikilincaBirKezUyarilir()
+        Using dlg = Ac(New FrmAnketLinkOlustur)
+            dlg.Activate()
+            dlg.txtCariKod.Focus()
+            Application.DoEvents()
+            dlg.txtCariKod.Text = "TST-ANYOK"
+            dlg.cmbDil.Focus()
+            Application.DoEvents()
+            Assert.Equal({"Cari bulunamadı."}, Mesajlar)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ListeAranirSuzulurYenilenirKopyalanirVeDisaVerilir()
         AnketBulutHelper.EnsureSurveyForCustomer("TST-AN1")
         AnketBulutHelper.EnsureSurveyForCustomer("TST-AN2", "en", "servis")

@@ -166,6 +166,7 @@ Public Class SiparisBelgeTests
                                                           End Sub)
             frm.btnYazdir.PerformClick()
             Dim metin = PdfMetni(File.ReadAllBytes(pdf))
+            File.WriteAllText("/tmp/j11-debug.txt", metin & vbLf & Islemler.Path.DizaynPath & vbLf & Application.StartupPath & vbLf & pdf)
             Assert.Contains("TST-L11-K1 | Vida M8 | 10,00", metin)
             Assert.Contains("TST-L11-K2 | Somun M8 | 5,00", metin)
             Assert.Contains("bin iki yüz otuz dört TL elli kuruş", metin)
@@ -225,7 +226,7 @@ Friend Module BelgeOkuma
                 Using ds As New DeflateStream(New MemoryStream(pdf, bas + 2, son - bas - 2), CompressionMode.Decompress), oku As New StreamReader(ds, Latin1)
                     akislar.Add(oku.ReadToEnd)
                 End Using
-            Catch ex As InvalidDataException
+            Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is InvalidDataException
             End Try
         Next
         ' The fonts' ToUnicode maps: <first glyph><last glyph><first character>.

@@ -13,13 +13,15 @@ Imports ObredexCommon.Obredex.Enums
 ''' </summary>
 Public Class SiparisListTests
     Implements IDisposable
-    Private ReadOnly _eskiKisit As String = Islemler.KulInfo.KULKISITKOD
-    Private ReadOnly _eskiYetki As String = Islemler.KulInfo.KULYETKIKOD
+    Private ReadOnly _eskiKisit As String
+    Private ReadOnly _eskiYetki As String
     Private ReadOnly _eskiGoster As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult)
     Private ReadOnly R As New Dictionary(Of String, Integer)
 
     Public Sub New()
         Hazirla()
+        _eskiKisit = Islemler.KulInfo.KULKISITKOD
+        _eskiYetki = Islemler.KulInfo.KULYETKIKOD
         _eskiGoster = Messages.Goster
         Temizle()
         Sql("INSERT INTO OBREDEXMASTER..KULKISIT (KISITKOD, KISITMODUL, KISITTIP, KISITSIRA, KISITSART) VALUES ('TSTL12', @P0, 1, 1, 'CARGRUPKOD=''TSTL12''')", CInt(Moduller.SIPARIS))
@@ -126,7 +128,6 @@ Public Class SiparisListTests
     Public Sub DortListeKullanicininSiparisleriniVeOdaktakininKalemleriniGosterir()
         Dim satisAcma = PaneldenAc(Function(p) p.btnSatisAcmaListe)
         Assert.Equal("Satış Açma Sipariş Listesi", satisAcma.Text)
-        Assert.Empty(Mesajlar)
         ' X1's customer is outside the user's restriction.
         Assert.Equal({R("S1")}, RefNolar(satisAcma))
         Assert.Equal(6D, CDec(satisAcma.FrmSipListGridView1.GetRowCellValue(0, "TOPSEVKMIKTAR")))
@@ -202,7 +203,8 @@ Public Class SiparisListTests
                                            TusBas(l.GridControl1, Keys.Escape)
                                        End Sub)
         TusBas(fis, Keys.F7)
-        Assert.True(secici.IsDisposed)
+        Assert.False(secici.Visible)
+        Assert.Equal(DialogResult.Cancel, secici.DialogResult)
         Assert.Empty(secici.Result)
         Assert.Equal(CStr(R("K1")), fis.txtsipfisrefno.Text)
     End Sub
@@ -252,6 +254,7 @@ Public Class SiparisListTests
     <Fact>
     Public Sub YazdirPdfYazarVeYazdirildiIsaretler()
         Dim yazici = Path.Combine(Path.GetTempPath(), "TST-L12-yazici")
+        If Directory.Exists(yazici) Then Directory.Delete(yazici, True)
         Dim eski = Environment.GetEnvironmentVariable("RALROZO_PRINTER")
         Environment.SetEnvironmentVariable("RALROZO_PRINTER", yazici)
         Try

@@ -168,20 +168,21 @@ Friend Module PostaKutusu
 
     ''' <summary>Headers, HTML text and attachments of a received mail (the parts System.Net.Mail writes).</summary>
     Function Oku(veri As Byte()) As Posta
-        Dim ham = Latin1.GetString(veri)
+        ' the Maildir keeps the lines with LF endings
+        Dim ham = Latin1.GetString(veri).Replace(vbCrLf, vbLf)
         Dim posta As New Posta
-        Dim basliklar = Regex.Replace(ham.Substring(0, ham.IndexOf(vbCrLf & vbCrLf)), "\r\n[ \t]+", " ")
+        Dim basliklar = Regex.Replace(ham.Substring(0, ham.IndexOf(vbLf & vbLf)), "\n[ \t]+", " ")
         posta.Konu = Baslik(basliklar, "Subject")
         posta.Alicilar = Baslik(basliklar, "To").Split(","c).Select(Function(a) a.Trim).ToList
         Dim sinirlar = Regex.Matches(ham, "boundary=""?([^"";\r\n]+)").Cast(Of Match).Select(Function(m) Regex.Escape(m.Groups(1).Value))
-        For Each parca In Regex.Split(ham, "\r\n--(?:" & String.Join("|", sinirlar) & ")(?:--)?\r\n")
-            Dim ayrim = parca.IndexOf(vbCrLf & vbCrLf)
+        For Each parca In Regex.Split(ham, "\n--(?:" & String.Join("|", sinirlar) & ")(?:--)?\n")
+            Dim ayrim = parca.IndexOf(vbLf & vbLf)
             If ayrim < 0 Then Continue For
-            Dim bas = Regex.Replace(parca.Substring(0, ayrim), "\r\n[ \t]+", " ")
-            Dim govde = parca.Substring(ayrim + 4)
+            Dim bas = Regex.Replace(parca.Substring(0, ayrim), "\n[ \t]+", " ")
+            Dim govde = parca.Substring(ayrim + 2)
             Dim kodlama = Regex.Match(bas, "content-transfer-encoding:\s*(\S+)", RegexOptions.IgnoreCase).Groups(1).Value.ToLowerInvariant
             Dim baytlar = If(kodlama = "base64", System.Convert.FromBase64String(Regex.Replace(govde, "\s", "")),
-                             If(kodlama = "quoted-printable", Latin1.GetBytes(Regex.Replace(Regex.Replace(govde, "=\r\n", ""), "=([0-9A-F]{2})", Function(m) ChrW(System.Convert.ToInt32(m.Groups(1).Value, 16)).ToString)), Latin1.GetBytes(govde)))
+                             If(kodlama = "quoted-printable", Latin1.GetBytes(Regex.Replace(Regex.Replace(govde, "=\n", ""), "=([0-9A-F]{2})", Function(m) ChrW(System.Convert.ToInt32(m.Groups(1).Value, 16)).ToString)), Latin1.GetBytes(govde)))
             Dim ad = Regex.Match(bas, "filename=""?([^"";\r\n]+)", RegexOptions.IgnoreCase)
             If ad.Success Then
                 posta.Ekler(ad.Groups(1).Value) = baytlar
@@ -195,7 +196,7 @@ Friend Module PostaKutusu
 
     ''' <summary>A header's value, its encoded words (RFC 2047, as System.Net.Mail writes them) decoded.</summary>
     Private Function Baslik(basliklar As String, ad As String) As String
-        Dim deger = Regex.Match(basliklar, "^" & ad & ":[ \t]*(.*)$", RegexOptions.Multiline Or RegexOptions.IgnoreCase).Groups(1).Value.TrimEnd(ChrW(13))
+        Dim deger = Regex.Match(basliklar, "^" & ad & ":[ \t]*(.*)$", RegexOptions.Multiline Or RegexOptions.IgnoreCase).Groups(1).Value
         deger = Regex.Replace(deger, "\?=\s+=\?", "?==?")
         Return Regex.Replace(deger, "=\?([^?]+)\?([QqBb])\?([^?]*)\?=",
                              Function(m)

@@ -1,0 +1,370 @@
+Imports System.IO
+Imports NPOI.XSSF.UserModel
+Imports ObredexCommon
+
+''' <summary>
+''' The line tools of the order slip (FrmSiparis) opened from frmPanel: code cells and their
+''' pickers, the price fetch, unit conversion, the grid's bar buttons (insert, delete, paste,
+''' import, copy, move, export) and line attributes saved with the order.
+''' </summary>
+Public Class SiparisKalemAraclariTests
+    Implements IDisposable
+
+    Private Const AcmaRef As Integer = 8010001
+
+    Public Sub New()
+        Hazirla()
+        Temizle()
+        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CARLISFIYNO) VALUES ('TST-L10-M1', 'L10 Birinci Ltd', 'TST-L10-FL'), ('TST-L10-M2', 'L10 İkinci AŞ', '')")
+        Sql("INSERT INTO RALROZO..STKKART (STKKOD, STKCINSI, STKBIRIM, STKOTOCIKFIY, STKBIRIM2, STKBRM2CAR, STKBRM2BOL) VALUES " &
+            "('TST-L10-V', 'L10 Vida', 'ADET', 'SS', 'KOLI', 1, 12), ('TST-L10-S', 'L10 Somun', 'ADET', '', '', 0, 0), ('TST-L10-P', 'L10 Pul', 'KG', '', '', 0, 0), ('TST-L10-K', 'L10 Koli', 'ADET', '', '', 0, 0)")
+        Sql("INSERT INTO RALROZO..STKBARKOD (STKBARKOD, STKBARSTKKOD) VALUES ('TST-L10-B1', 'TST-L10-S')")
+        Sql("INSERT INTO RALROZO..STKDETAY (STKDETTIP, STKDETSKOD, STKDETBKOD) VALUES (1, 'TST-L10-P', 'TST-L10-OZ1')")
+        Sql("INSERT INTO RALROZO..HIZMET (HIZKOD, HIZADI, HIZBIRIM, HIZBRMFIYAT) VALUES ('TST-L10-H', 'L10 Montaj', 'SAAT', 150)")
+        Sql("INSERT INTO RALROZO..PARTI (PARTIKAYPROG, PARTIKAYKOD, PARTIKOD) VALUES (1, 'TST-L10-V', 'TST-L10-LOT1'), (1, 'TST-L10-V', 'TST-L10-LOT2')")
+        Sql("INSERT INTO RALROZO..DEPO (DEPKOD, DEPADI) VALUES ('TST-L10-D', 'L10 Depo')")
+    End Sub
+
+    Private Shared Sub Temizle()
+        Sql("DELETE FROM RALROZO..TSTKHAROZELLIK WHERE STKHAROZSTKKOD LIKE 'TST-L10%'")
+        Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARREFNO IN (SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L10%')")
+        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L10%'")
+        For Each t In {"CARKART WHERE CARKOD", "STKKART WHERE STKKOD", "STKBARKOD WHERE STKBARSTKKOD", "STKDETAY WHERE STKDETSKOD", "HIZMET WHERE HIZKOD",
+                       "STKHAR WHERE STKHARSTKKOD", "STKFIYAT WHERE STKFIYSTKKOD", "CARFIYAT WHERE CARFIYSTKKOD", "PARTI WHERE PARTIKAYKOD", "DEPO WHERE DEPKOD"}
+            Sql("DELETE FROM RALROZO.." & t & " LIKE 'TST-L10%'")
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.OfType(Of FrmSiparis).ToList
+            f.Dispose()
+        Next
+        Temizle()
+    End Sub
+
+    ''' <summary>A new sales order slip as frmPanel's "Satış Siparişi" opens it, with a customer typed in.</summary>
+    Private Shared Function YeniSiparis(Optional cari As String = "TST-L10-M1") As FrmSiparis
+        Using panel = Ac(New frmPanel)
+            panel.btnSatisSiparisi.PerformClick()
+        End Using
+        Dim f = Application.OpenForms.OfType(Of FrmSiparis).Last
+        f.txtcarkod.Text = cari
+        TusBas(f.txtcarkod, Keys.Enter)
+        f.txtodemesekli.SelectedIndex = 1
+        Mesajlar.Clear()
+        Return f
+    End Function
+
+    ''' <summary>Types a value into a line's cell, as the grid's editor does.</summary>
+    Private Shared Sub Yaz(f As FrmSiparis, satir As Integer, alan As String, deger As Object)
+        f.FrmSipFisGridView1.FocusedRowHandle = satir
+        f.FrmSipFisGridView1.SetRowCellValue(satir, alan, deger)
+    End Sub
+
+    Private Shared Function Hucre(f As FrmSiparis, satir As Integer, alan As String) As String
+        Return f.FrmSipFisGridView1.GetRowCellValue(satir, alan).ToString
+    End Function
+
+    Private Shared Function Sayi(f As FrmSiparis, satir As Integer, alan As String) As Decimal
+        Dim d = f.FrmSipFisGridView1.GetRowCellValue(satir, alan)
+        Return If(IsDBNull(d), 0D, CDec(d))
+    End Function
+
+    ''' <summary>The lines with a code, as "code:quantity:name".</summary>
+    Private Shared Function Satirlar(f As FrmSiparis) As String()
+        Dim v = f.FrmSipFisGridView1
+        Return Enumerable.Range(0, v.DataRowCount).Where(Function(i) v.GetRowCellValue(i, "SIPHARSTKKOD").ToString <> "").
+            Select(Function(i) v.GetRowCellValue(i, "SIPHARSTKKOD").ToString & ":" & Sayi(f, i, "SIPHARMIKTAR").ToString("0.##") & ":" & v.GetRowCellValue(i, "SIPHARSTKCINS").ToString).ToArray
+    End Function
+
+    ''' <summary>In a picker's list, chooses the row whose column holds the value (Enter); Esc when none.</summary>
+    Private Shared Sub Sec(p As Form, liste As DataGridView, kolon As String, deger As String)
+        Dim satir = liste.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) r.Cells(kolon).Value.ToString.Trim = deger)
+        If satir IsNot Nothing Then liste.CurrentCell = satir.Cells(0)
+        TusBas(p, If(satir Is Nothing, Keys.Escape, Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub EslesmeyenKodStokListesiniMetniyleAcar()
+        Dim f = YeniSiparis()
+        Dim arama As String = Nothing, satirSayisi = -1
+        AcilincaYap(Of ObredexStokForms.FrmListStk)(Sub(p)
+                                                         arama = p.txtAra.Text
+                                                         satirSayisi = p.Liste.Rows.Count
+                                                         TusBas(p, Keys.Escape)
+                                                     End Sub)
+        ' Neither a card nor a barcode nor a detail code: the picker opens with the text; closed
+        ' without a choice, the line gets no card.
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-YOK")
+        Assert.Equal("TST-L10-YOK", arama)
+        Assert.Equal(0, satirSayisi)
+        Assert.Equal("", Hucre(f, 0, "SIPHARSTKCINS"))
+    End Sub
+
+    <Fact>
+    Public Sub BarkodOzelKodVeHizmetKoduSatiriDoldurur()
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARBARKOD", "TST-L10-B1")
+        Yaz(f, 1, "SIPHAROZDESKOD", "TST-L10-OZ1")
+        Yaz(f, 2, "SIPHARKODTIP", 2)
+        Yaz(f, 2, "SIPHARSTKKOD", "TST-L10-H")
+        ' A barcode typed in the code cell goes to the barcode cell and fills the line from it.
+        Yaz(f, 3, "SIPHARSTKKOD", "TST-L10-B1")
+        Assert.Equal({"TST-L10-S:0:L10 Somun", "TST-L10-P:0:L10 Pul", "TST-L10-H:0:L10 Montaj", "TST-L10-S:0:L10 Somun"}, Satirlar(f))
+        Assert.Equal({"TST-L10-B1", "KG", "SAAT", "TST-L10-B1"}, {Hucre(f, 0, "SIPHARBARKOD"), Hucre(f, 1, "SIPHARSTKBRM"), Hucre(f, 2, "SIPHARSTKBRM"), Hucre(f, 3, "SIPHARBARKOD")})
+        Assert.Equal(150D, Sayi(f, 2, "SIPHARFIYAT"))
+        ' The code cell's button opens the list of the line's code type: services here.
+        AcilincaYap(Of ObredexForms.FrmListHizmet)(Sub(p) Sec(p, p.Liste, "HIZKOD", "TST-L10-H"))
+        Yaz(f, 4, "SIPHARKODTIP", 2)
+        f.FrmSipFisGridView1.PressCellButton(4, "SIPHARSTKKOD", 0)
+        Assert.Equal("L10 Montaj", Hucre(f, 4, "SIPHARSTKCINS"))
+    End Sub
+
+    <Fact>
+    Public Sub SatirSecicileriSecileniYazar()
+        Dim f = YeniSiparis()
+        Dim v = f.FrmSipFisGridView1
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V")
+        AcilincaYap(Of ObredexStokForms.FrmListParti)(Sub(p) Sec(p, p.Liste, "PARTIKOD", "TST-L10-LOT2"))
+        v.PressCellButton(0, "SIPHARPARTINO", 0)
+        AcilincaYap(Of ObredexStokForms.FrmListStk)(Sub(p) Sec(p, p.Liste, "STKKOD", "TST-L10-K"))
+        v.PressCellButton(0, "SIPHARAMBALAJ", 0)
+        AcilincaYap(Of ObredexForms.FrmListDepo)(Sub(p) Sec(p, p.Liste, "DEPKOD", "TST-L10-D"))
+        v.PressCellButton(0, "SIPHARDEPOKOD", 0)
+        AcilincaYap(Of ObredexForms.FrmListDovizTur)(Sub(p) Sec(p, p.Liste, "DOVTURKOD", "SATIS"))
+        v.PressCellButton(0, "SIPHARDOVTUR", 0)
+        Assert.Equal({"TST-L10-LOT2", "TST-L10-K", "TST-L10-D", "SATIS"},
+                     {Hucre(f, 0, "SIPHARPARTINO"), Hucre(f, 0, "SIPHARAMBALAJ"), Hucre(f, 0, "SIPHARDEPOKOD"), Hucre(f, 0, "SIPHARDOVTUR")})
+        ' A lot typed on an empty line brings its card; the warehouse picker closed without a
+        ' choice empties the cell.
+        Yaz(f, 1, "SIPHARPARTINO", "TST-L10-LOT1")
+        Assert.Equal("L10 Vida", Hucre(f, 1, "SIPHARSTKCINS"))
+        AcilincaYap(Of ObredexForms.FrmListDepo)(Sub(p) TusBas(p, Keys.Escape))
+        v.PressCellButton(0, "SIPHARDEPOKOD", 0)
+        Assert.Equal("", Hucre(f, 0, "SIPHARDEPOKOD"))
+    End Sub
+
+    <Fact>
+    Public Sub TakipNoAcikSiparisSatiriniVeBasliginiGetirir()
+        Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISKESINFLAG, SIPFISTESLIMFLAG, SIPFISACIKLAMA1, SIPFISADRES1) " &
+            "VALUES (@P0, 'TST-L10-M2', 'L10 İkinci AŞ', 2, 1, 1, 0, 'Peşin', 'L10 Sokak 5')", AcmaRef)
+        Sql("INSERT INTO RALROZO..SIPHAR (SIPHARREFNO, SIPHARSIRANO, SIPHARGCFLAG, SIPHARAKFLAG, SIPHARCARKOD, SIPHARTAKIPNO, SIPHARSTKKOD, SIPHARSTKCINS, SIPHARSTKBRM, SIPHARMIKTAR, SIPHARKALMIKTAR, SIPHARFIYAT, SIPHARTUTAR) " &
+            "VALUES (@P0, 1, 2, 1, 'TST-L10-M2', 'TST-L10-T1', 'TST-L10-V', 'L10 Vida', 'ADET', 10, 6, 4, 40), (@P0, 2, 2, 1, 'TST-L10-M2', 'TST-L10-T2', 'TST-L10-S', 'L10 Somun', 'ADET', 5, 5, 2, 10)", AcmaRef)
+        ' A closing slip, as the order-line list opens it.
+        Dim k As New FrmSiparis
+        k.Yeni(CInt(Deger("SELECT TOP 1 SIPGENFTNO FROM RALROZO..SIPGENFISTIP WHERE SIPGENFTTIP=2 AND SIPGENFTACKAPA=2")))
+        Ac(k)
+        k.txtcarkod.Text = "TST-L10-M2"
+        TusBas(k.txtcarkod, Keys.Enter)
+        Assert.Equal("Sipariş (Satış Kapama )", k.Text)
+        ' The tracking number's button lists the customer's waiting lines; the chosen one comes
+        ' in with what is left of it, and the opening order's header follows.
+        AcilincaYap(Of FrmSiparisKalemList)(Sub(l)
+                                                 Dim g = l.GridViewSipKalList
+                                                 Dim i = Enumerable.Range(0, g.RowCount).First(Function(r) g.GetRowCellValue(r, "SIPHARTAKIPNO").ToString = "TST-L10-T1")
+                                                 g.FocusedRowHandle = i
+                                                 g.SelectRow(i)
+                                                 TusBas(l.GridControl2, Keys.Enter)
+                                             End Sub)
+        k.FrmSipFisGridView1.PressCellButton(0, "SIPHARTAKIPNO", 0)
+        Assert.Equal({"TST-L10-T1", "TST-L10-V", "L10 Vida"}, {Hucre(k, 0, "SIPHARTAKIPNO"), Hucre(k, 0, "SIPHARSTKKOD"), Hucre(k, 0, "SIPHARSTKCINS")})
+        Assert.Equal({6D, 4D}, {Sayi(k, 0, "SIPHARMIKTAR"), Sayi(k, 0, "SIPHARFIYAT")})
+        Assert.Equal({"Peşin", "L10 Sokak 5"}, {k.txtodemesekli.Text, k.txtSevkAdres.Text})
+        ' A tracking number typed in the cell does the same.
+        Yaz(k, 1, "SIPHARTAKIPNO", "TST-L10-T2")
+        Assert.Equal({"TST-L10-S", "5"}, {Hucre(k, 1, "SIPHARSTKKOD"), Sayi(k, 1, "SIPHARMIKTAR").ToString("0.##")})
+    End Sub
+
+    <Fact>
+    Public Sub FiyatTipiSatirFiyatiniGecmistenVeFiyatListesindenGetirir()
+        ' Selling history 10 (January), 14 (March), 12 (February), buying 9 (April): the last
+        ' selling price is 14. The card's selling price type SS fetches it as the code is typed.
+        Sql("INSERT INTO RALROZO..STKHAR (STKHARREFNO, STKHARTAR, STKHARSTKKOD, STKHARGCFLAG, STKHARDOVKOD, STKHARFIYAT) VALUES " &
+            "(1, '20240110', 'TST-L10-V', 2, '', 10), (2, '20240310', 'TST-L10-V', 2, '', 14), (3, '20240210', 'TST-L10-V', 2, '', 12), (4, '20240410', 'TST-L10-V', 1, '', 9)")
+        Sql("INSERT INTO RALROZO..STKFIYAT (STKFIYSTKKOD, STKFIYNO, STKFIYTUTAR, STKFIYISKYUZ1, STKFIYISKYUZ2) VALUES ('TST-L10-V', 3, 25, 10, 5)")
+        Sql("INSERT INTO RALROZO..CARFIYAT (CARFIYKOD, CARFIYSTKTIP, CARFIYSTKKOD, CARFIYISKYUZ1, CARFIYISKYUZ2) VALUES ('TST-L10-FL', 2, 'TST-L10-V', 20, 0)")
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V")
+        Yaz(f, 0, "SIPHARMIKTAR", 2D)
+        Assert.Equal("SS", Hucre(f, 0, "SIPHARFIYTIP"))
+        Assert.Equal({14D, 28D}, {Sayi(f, 0, "SIPHARFIYAT"), Sayi(f, 0, "SIPHARTUTAR")})
+        ' Average of the selling prices: (10 + 14 + 12) / 3 = 12.
+        Yaz(f, 0, "SIPHARFIYTIP", "YOS")
+        Assert.Equal(12D, Sayi(f, 0, "SIPHARFIYAT"))
+        ' The price type button: price list 3 gives 25; the customer's price list (CARLISFIYNO)
+        ' puts its discounts 20 / 0 instead of the list's 10 / 5: 2 x 25 x 20 % = 10.
+        AcilincaYap(Of ObredexForms.FrmListStkFiyat)(Sub(p) Sec(p, p.Liste, "STKFIYNO", "3"))
+        f.FrmSipFisGridView1.PressCellButton(0, "SIPHARFIYTIP", 0)
+        Assert.Equal("3", Hucre(f, 0, "SIPHARFIYTIP"))
+        Assert.Equal({25D, 20D, 0D, 10D}, {Sayi(f, 0, "SIPHARFIYAT"), Sayi(f, 0, "SIPHARISKYUZ1"), Sayi(f, 0, "SIPHARISKYUZ2"), Sayi(f, 0, "SIPHARISKYTUT1")})
+    End Sub
+
+    <Fact>
+    Public Sub BulunamayanFiyatListesiBildirilirFiyatKalir()
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-S")
+        Yaz(f, 0, "SIPHARFIYAT", 8D)
+        Yaz(f, 0, "SIPHARFIYTIP", "7")
+        Assert.Equal({"7 Nolu Fiyat Bulunamadı ..."}, Mesajlar)
+        Assert.Equal(8D, Sayi(f, 0, "SIPHARFIYAT"))
+    End Sub
+
+    <Fact>
+    Public Sub IkinciBirimMiktariBirinciyeCevrilirVeTersi()
+        ' TST-L10-V: 1 KOLI = 12 ADET (STKBRM2CAR 1, STKBRM2BOL 12).
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V")
+        Yaz(f, 0, "SIPHARMIKTAR2", 2D)
+        Assert.Equal(24D, Sayi(f, 0, "SIPHARMIKTAR"))
+        Yaz(f, 1, "SIPHARSTKKOD", "TST-L10-V")
+        Yaz(f, 1, "SIPHARMIKTAR", 36D)
+        Assert.Equal(3D, Sayi(f, 1, "SIPHARMIKTAR2"))
+        ' A card without a second unit converts nothing.
+        Yaz(f, 2, "SIPHARSTKKOD", "TST-L10-S")
+        Yaz(f, 2, "SIPHARMIKTAR", 5D)
+        Assert.Equal(0D, Sayi(f, 2, "SIPHARMIKTAR2"))
+    End Sub
+
+    <Fact>
+    Public Sub YapistirPanodakiKodVeMiktarlariGetirir()
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V")
+        Yaz(f, 0, "SIPHARMIKTAR", 1D)
+        Clipboard.SetText("TST-L10-S" & vbTab & "3" & vbCrLf & "TST-L10-P" & vbTab & "7" & vbCrLf)
+        f.FrmSipFisGridView1.FocusedRowHandle = 1
+        f.BarButtonItem1.PerformClick()
+        Assert.Equal({"TST-L10-V:1:L10 Vida", "TST-L10-S:3:L10 Somun", "TST-L10-P:7:L10 Pul"}, Satirlar(f))
+        Assert.Equal("KG", Hucre(f, 2, "SIPHARSTKBRM"))
+    End Sub
+
+    <Fact>
+    Public Sub DisardanAlXlsxSatirlariniKartlariylaGetirir()
+        Dim dosya = Path.Combine(Path.GetTempPath(), "TST-L10-aktar.xlsx")
+        Dim kitap As New XSSFWorkbook
+        Dim sayfa = kitap.CreateSheet("Satırlar")
+        Dim baslik = sayfa.CreateRow(0)
+        baslik.CreateCell(0).SetCellValue("Ürün Kodu")
+        baslik.CreateCell(1).SetCellValue("Miktar")
+        Dim kodlar = {"TST-L10-V", "TST-L10-S", "TST-L10-P"}, miktarlar = {4.0, 6.0, 2.5}
+        For i = 0 To 2
+            Dim r = sayfa.CreateRow(i + 1)
+            r.CreateCell(0).SetCellValue(kodlar(i))
+            r.CreateCell(1).SetCellValue(miktarlar(i))
+        Next
+        Using fs As New FileStream(dosya, FileMode.Create)
+            kitap.Write(fs)
+        End Using
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-S")
+        Yaz(f, 0, "SIPHARMIKTAR", 1D)
+        ' "Dışardan Al": the file is chosen in the open-file dialog, then "Aktar".
+        Dim bekle As EventHandler = Nothing
+        bekle = Sub()
+                    Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Text = "Aktarılacak Dosya")
+                    If d Is Nothing Then Return
+                    RemoveHandler Application.Idle, bekle
+                    Dim kontroller = Alt(d).ToList
+                    kontroller.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("*")).Text = dosya
+                    kontroller.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                    AcilincaYap(Of ObredexForms.FrmImports)(Sub(imp) imp.btnAktar.PerformClick())
+                End Sub
+        AddHandler Application.Idle, bekle
+        f.btnExcel.PerformClick()
+        Assert.Equal({"TST-L10-S:1:L10 Somun", "TST-L10-V:4:L10 Vida", "TST-L10-S:6:L10 Somun", "TST-L10-P:2,5:L10 Pul"}, Satirlar(f))
+        Assert.Equal("KG", Hucre(f, 3, "SIPHARSTKBRM"))
+    End Sub
+
+    Private Shared Iterator Function Alt(c As Control) As IEnumerable(Of Control)
+        For Each x As Control In c.Controls
+            Yield x
+            For Each y In Alt(x)
+                Yield y
+            Next
+        Next
+    End Function
+
+    <Fact>
+    Public Sub KopyalaVeSatirYukariAsagiTasir()
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V") : Yaz(f, 0, "SIPHARMIKTAR", 1D)
+        Yaz(f, 1, "SIPHARSTKKOD", "TST-L10-S") : Yaz(f, 1, "SIPHARMIKTAR", 2D)
+        Yaz(f, 2, "SIPHARSTKKOD", "TST-L10-P") : Yaz(f, 2, "SIPHARMIKTAR", 3D)
+        f.FrmSipFisGridView1.FocusedRowHandle = 0
+        f.btnCopy.PerformClick()
+        Assert.Equal({"TST-L10-V:1:L10 Vida", "TST-L10-V:1:L10 Vida", "TST-L10-S:2:L10 Somun", "TST-L10-P:3:L10 Pul"}, Satirlar(f))
+        Assert.Equal(1, f.FrmSipFisGridView1.FocusedRowHandle)
+        ' Alt+W moves the focused line up, Alt+S down; the focus follows it.
+        f.FrmSipFisGridView1.FocusedRowHandle = 3
+        TusBas(f, Keys.Alt Or Keys.W)
+        Assert.Equal({"TST-L10-V:1:L10 Vida", "TST-L10-V:1:L10 Vida", "TST-L10-P:3:L10 Pul", "TST-L10-S:2:L10 Somun"}, Satirlar(f))
+        Assert.Equal(2, f.FrmSipFisGridView1.FocusedRowHandle)
+        f.FrmSipFisGridView1.FocusedRowHandle = 0
+        TusBas(f, Keys.Alt Or Keys.S)
+        TusBas(f, Keys.Alt Or Keys.S)
+        Assert.Equal({"TST-L10-V:1:L10 Vida", "TST-L10-P:3:L10 Pul", "TST-L10-V:1:L10 Vida", "TST-L10-S:2:L10 Somun"}, Satirlar(f))
+        Assert.Equal(2, f.FrmSipFisGridView1.FocusedRowHandle)
+    End Sub
+
+    <Fact>
+    Public Sub SatirEklenirSilinirTeslimEdilenSilinmez()
+        Dim f = YeniSiparis()
+        Dim v = f.FrmSipFisGridView1
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V")
+        Yaz(f, 1, "SIPHARSTKKOD", "TST-L10-S")
+        Dim sayi = v.DataRowCount
+        ' "Satır Ekle" puts an empty line in front of the focused one.
+        v.FocusedRowHandle = 1
+        f.BarButtonItem7.PerformClick()
+        Assert.Equal(sayi + 1, v.DataRowCount)
+        Assert.Equal({"", "TST-L10-S"}, {Hucre(f, 1, "SIPHARSTKKOD"), Hucre(f, 2, "SIPHARSTKKOD")})
+        v.FocusedRowHandle = 1
+        f.BarButtonItem8.PerformClick()
+        Assert.Equal(sayi, v.DataRowCount)
+        Assert.Equal({"TST-L10-V:0:L10 Vida", "TST-L10-S:0:L10 Somun"}, Satirlar(f))
+        ' A delivered line stays.
+        v.SetRowCellValue(0, "SIPHARTESFLAG2", True)
+        v.FocusedRowHandle = 0
+        f.BarButtonItem8.PerformClick()
+        Assert.Equal({"Teslim edilmiş satırlar silinemez!"}, Mesajlar)
+        Assert.Equal(sayi, v.DataRowCount)
+    End Sub
+
+    <Fact>
+    Public Sub DisaVerSatirlariDosyayaYazar()
+        Dim dosya = Path.Combine(Path.GetTempPath(), "TST-L10-satirlar.csv")
+        File.Delete(dosya)
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-P")
+        f.btnExport.PerformClick()
+        Dim d = Application.OpenForms.OfType(Of ObredexForms.FrmExport).Last
+        d.cmbFormat.SelectedItem = "CSV"
+        d.txtDosya.Text = dosya
+        d.btnDisaVer.PerformClick()
+        Dim metin = File.ReadAllText(dosya)
+        Assert.Contains("Ürün Kodu", metin)
+        Assert.Contains("TST-L10-P", metin)
+        Assert.Contains("L10 Pul", metin)
+    End Sub
+
+    <Fact>
+    Public Sub SatirOzellikleriSiparisleKaydedilir()
+        Dim f = YeniSiparis()
+        Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-V")
+        Yaz(f, 0, "SIPHARMIKTAR", 3D)
+        Yaz(f, 0, "SIPHARFIYAT", 5D)
+        AcilincaYap(Of ObredexForms.FrmOzellik)(Sub(o)
+                                                     DirectCast(o.Liste.DataSource, DataTable).Rows.Add("Renk", "Siyah", "", "", "", "", "TST-L10-V")
+                                                     o.btnTamam.PerformClick()
+                                                 End Sub)
+        f.FrmSipFisGridView1.PressCellButton(0, "SIPHARSTKOZELLIK", 0)
+        f.btnKaydet.PerformClick()
+        Assert.Contains("Kayıt Başarıyla Kaydedildi ...", Mesajlar)
+        Dim refNo = CInt(f.txtsipfisrefno.Text)
+        Assert.Equal("Siyah", Deger("SELECT STKHARDEGER FROM RALROZO..TSTKHAROZELLIK WHERE STKFISID=@P0 AND STKHAROZSTKKOD='TST-L10-V' AND STKHAROZELLIK='Renk'", refNo))
+        ' Opened again, the order shows them.
+        Dim g As New FrmSiparis
+        g.Eski(refNo)
+        Assert.Equal({"Renk:Siyah"}, g.DtOzellik.Rows.Cast(Of DataRow).Select(Function(r) r("STKHAROZELLIK").ToString.Trim & ":" & r("STKHARDEGER").ToString.Trim).ToArray)
+        g.Dispose()
+    End Sub
+End Class
