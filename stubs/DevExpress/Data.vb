@@ -133,7 +133,9 @@ Namespace DevExpress.Data
             Dim drv = TryCast(row, DataRowView)
             If drv IsNot Nothing Then
                 If Not drv.Row.Table.Columns.Contains(field) Then Return False
-                drv.Row(field) = If(value, DBNull.Value)
+                ' An empty text in a field of another type is its null, as the grid's data controller converts it.
+                Dim bos = TypeOf value Is String AndAlso CStr(value).Trim() = "" AndAlso drv.Row.Table.Columns(field).DataType IsNot GetType(String)
+                drv.Row(field) = If(bos, DBNull.Value, If(value, DBNull.Value))
                 Return True
             End If
             Dim p = If(row Is Nothing, Nothing, TypeDescriptor.GetProperties(row).Find(field, True))

@@ -166,7 +166,6 @@ Public Class SiparisBelgeTests
                                                           End Sub)
             frm.btnYazdir.PerformClick()
             Dim metin = PdfMetni(File.ReadAllBytes(pdf))
-            File.WriteAllText("/tmp/j11-debug.txt", metin & vbLf & Islemler.Path.DizaynPath & vbLf & Application.StartupPath & vbLf & pdf)
             Assert.Contains("TST-L11-K1 | Vida M8 | 10,00", metin)
             Assert.Contains("TST-L11-K2 | Somun M8 | 5,00", metin)
             Assert.Contains("bin iki yüz otuz dört TL elli kuruş", metin)
@@ -238,9 +237,10 @@ Friend Module BelgeOkuma
         Next
         Dim parcalar As New List(Of String)
         For Each akis In akislar
-            For Each m As Match In Regex.Matches(akis, "<([0-9A-F]*)> Tj|\(((?:\\.|[^\\)])*)\) Tj")
+            For Each m As Match In Regex.Matches(akis, "<([0-9A-F\s]*)> Tj|\(((?:\\.|[^\\)])*)\) Tj")
                 If m.Groups(1).Success Then
-                    parcalar.Add(String.Concat(Enumerable.Range(0, m.Groups(1).Length \ 4).Select(Function(i) harita(System.Convert.ToInt32(m.Groups(1).Value.Substring(i * 4, 4), 16)))))
+                    Dim hex = Regex.Replace(m.Groups(1).Value, "\s", "")
+                    parcalar.Add(String.Concat(Enumerable.Range(0, hex.Length \ 4).Select(Function(i) harita(System.Convert.ToInt32(hex.Substring(i * 4, 4), 16)))))
                 Else
                     parcalar.Add(Regex.Replace(m.Groups(2).Value, "\\([0-7]{1,3}|.)", Function(k) If(Char.IsDigit(k.Groups(1).Value(0)), ChrW(System.Convert.ToInt32(k.Groups(1).Value, 8)).ToString, k.Groups(1).Value)))
                 End If

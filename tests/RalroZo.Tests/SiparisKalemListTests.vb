@@ -63,8 +63,8 @@ Public Class SiparisKalemListTests
     ''' with lines {tracking no, stock, quantity, delivered quantity}.
     ''' </summary>
     Private Sub Fis(ad As String, carKod As String, unvan As String, gc As Integer, ak As Integer, kesin As Integer, ParamArray satirlar As Object()())
-        Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISTIPI, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISKESINFLAG, SIPFISEVRAKNO1)" &
-            " SELECT ISNULL(MAX(SIPFISREFNO),0)+1, @P0, @P1, @P2, @P3, @P4, @P5, @P6, @P7 FROM RALROZO..SIPFIS",
+        Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISTIPI, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISKESINFLAG, SIPFISEVRAKNO1, SIPFISACIKLAMA1)" &
+            " SELECT ISNULL(MAX(SIPFISREFNO),0)+1, @P0, @P1, @P2, @P3, @P4, @P5, @P6, @P7, 'Peşin' FROM RALROZO..SIPFIS",
             Date.Today, If(ak = 1, gc, gc + 2), carKod, unvan, gc, ak, kesin, "TSTKL" & ad)
         R(ad) = CInt(Deger("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@P0", "TSTKL" & ad))
         For i = 0 To satirlar.Length - 1
@@ -88,6 +88,7 @@ Public Class SiparisKalemListTests
                                   If frm Is Nothing Then Return
                                   saat.Stop()
                                   Try
+                                      Application.DoEvents()
                                       islem(frm)
                                   Catch ex As Exception
                                       _hatalar.Add(ex)
