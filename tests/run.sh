@@ -5,6 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build RalroZo.sln -c Release -nologo -v q
 bash db/hazirla.sh
+bash stubs/Smtp/smtp.sh
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
   n=90; while [ -e /tmp/.X$n-lock ]; do n=$((n+1)); done
