@@ -237,6 +237,10 @@ IF NOT EXISTS (SELECT 1 FROM " & Islemler.SirketName & ".INFORMATION_SCHEMA.COLU
         ListeyiYukle()
     End Sub
 
+    Private Sub btnKapat_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnKapat.ItemClick
+        Close()
+    End Sub
+
     Private Sub btnDisaVer_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnDisaVer.ItemClick
 
         Try

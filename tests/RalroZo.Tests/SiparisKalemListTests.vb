@@ -182,13 +182,14 @@ Public Class SiparisKalemListTests
     Public Sub KapamaIkiCarininKalemleriniReddeder()
         Dim kl = PaneldenAc()
         Sec(kl.GridViewSipKalList, "TST-KL-A1", "TST-KL-B1")
+        Dim fisler = Application.OpenForms.OfType(Of FrmSiparis).Count
         Dim tipSoruldu = False
         Acilinca(Of ObredexStokForms.FrmSipFisTipList)(Sub(d) tipSoruldu = True)
         kl.btnSiparisKapama.PerformClick()
         Application.DoEvents()
         Assert.Equal({"Seçmiş Olduğunuz Cari Bilgileri Uyumsuz ..."}, Mesajlar)
         Assert.False(tipSoruldu)
-        Assert.Empty(Application.OpenForms.OfType(Of FrmSiparis))
+        Assert.Equal(fisler, Application.OpenForms.OfType(Of FrmSiparis).Count)
     End Sub
 
     <Fact>
@@ -214,9 +215,10 @@ Public Class SiparisKalemListTests
     Public Sub DepoTalebiKaydedilirAyniMiktarIkinciTalepReddedilir()
         Dim kl = PaneldenAc()
         Sec(kl.GridViewSipKalList, "TST-KL-A1")
+        Dim vardi = Application.OpenForms.OfType(Of ObredexStokForms.FrmDepoTalep).ToList
         kl.btnDepoTalep.PerformClick()
         Application.DoEvents()
-        Dim dt = Application.OpenForms.OfType(Of ObredexStokForms.FrmDepoTalep).Single
+        Dim dt = Application.OpenForms.OfType(Of ObredexStokForms.FrmDepoTalep).Except(vardi).Single
         Assert.Equal("TST-KL-A1", dt.Liste.Rows(0).Cells("TAKIPNO").Value)
         Assert.Equal(10D, CDec(dt.Liste.Rows(0).Cells("MIKTAR").Value))
         dt.btnKaydet.PerformClick()
@@ -225,7 +227,7 @@ Public Class SiparisKalemListTests
         kl.btnDepoTalep.PerformClick()
         Application.DoEvents()
         Assert.Equal({"Takip No: TST-KL-A1 için zaten depo talebi mevcut!"}, Mesajlar)
-        Assert.Empty(Application.OpenForms.OfType(Of ObredexStokForms.FrmDepoTalep))
+        Assert.Empty(Application.OpenForms.OfType(Of ObredexStokForms.FrmDepoTalep).Except(vardi))
         Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..TDEPTALHAR WHERE TALHARTAKIPNO='TST-KL-A1'")))
     End Sub
 
