@@ -14,8 +14,6 @@ Public Class MusteriSikayetTests
     Private ReadOnly _eskiKisit As String = Islemler.KulInfo.KULKISITKOD
     Private ReadOnly _dokuman As String = Path.Combine(Path.GetTempPath(), "TST-SK-dokuman")
     Private ReadOnly R As New Dictionary(Of String, Integer)
-    Private ReadOnly _saatler As New List(Of Timer)
-    Private ReadOnly _hatalar As New List(Of Exception)
 
     Public Sub New()
         Hazirla()
@@ -33,13 +31,10 @@ Public Class MusteriSikayetTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Islemler.KulInfo.KULKISITKOD = _eskiKisit
         Islemler.Path.SiparisSikayetPath = Nothing
-        For Each s In _saatler
-            s.Dispose()
-        Next
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is FrmMusteriSikayetList OrElse TypeOf x Is FrmMusteriSikayet).ToList
             f.Dispose()
         Next
-        Assert.Empty(_hatalar)
+        AcilincaBitir()
     End Sub
 
     Private Shared Sub Temizle()
@@ -72,28 +67,6 @@ Public Class MusteriSikayetTests
         Return CInt(Deger("SELECT SIPSKREFNO FROM RALROZO..SIPSIKAYET WHERE SIPSKEVRAKNO=@P0", evrakNo))
     End Function
 
-    ''' <summary>
-    ''' Once a dialog of type T is shown, does what a user would there. A timer watches, so dialogs
-    ''' opened from dialogs are seen too; a dialog that islem leaves open is cancelled.
-    ''' </summary>
-    Private Sub Acilinca(Of T As Form)(islem As Action(Of T))
-        Dim saat As New Timer With {.Interval = 50}
-        _saatler.Add(saat)
-        AddHandler saat.Tick, Sub()
-                                  Dim frm = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.IsDisposed)
-                                  If frm Is Nothing Then Return
-                                  saat.Stop()
-                                  Try
-                                      Application.DoEvents()
-                                      islem(frm)
-                                  Catch ex As Exception
-                                      _hatalar.Add(ex)
-                                  Finally
-                                      If frm.Visible AndAlso frm.DialogResult = DialogResult.None Then frm.DialogResult = DialogResult.Cancel
-                                  End Try
-                              End Sub
-        saat.Start()
-    End Sub
 
     ''' <summary>The list as frmPanel's "Müşteri Şikayetleri" opens it.</summary>
     Private Shared Function PaneldenAc() As FrmMusteriSikayetList

@@ -68,4 +68,42 @@ Public Module Oturum
                 End Sub
         AddHandler Application.Idle, bekle
     End Sub
+
+    Private ReadOnly _saatler As New List(Of Timer)
+    Private ReadOnly _hatalar As New List(Of Exception)
+
+    ''' <summary>
+    ''' Once a dialog of type T is shown, does what a user would there. A timer watches, so dialogs
+    ''' opened from dialogs are seen too; a dialog that islem leaves open is cancelled. A test class
+    ''' calls AcilincaBitir when it ends.
+    ''' </summary>
+    Public Sub Acilinca(Of T As Form)(islem As Action(Of T))
+        Dim saat As New Timer With {.Interval = 50}
+        _saatler.Add(saat)
+        AddHandler saat.Tick, Sub()
+                                  Dim frm = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.IsDisposed)
+                                  If frm Is Nothing Then Return
+                                  saat.Stop()
+                                  Try
+                                      Application.DoEvents()
+                                      islem(frm)
+                                  Catch ex As Exception
+                                      _hatalar.Add(ex)
+                                  Finally
+                                      If frm.Visible AndAlso frm.DialogResult = DialogResult.None Then frm.DialogResult = DialogResult.Cancel
+                                  End Try
+                              End Sub
+        saat.Start()
+    End Sub
+
+    ''' <summary>Stops the watchers Acilinca started and fails with what their actions threw.</summary>
+    Public Sub AcilincaBitir()
+        For Each s In _saatler
+            s.Dispose()
+        Next
+        _saatler.Clear()
+        Dim hatalar = _hatalar.ToList
+        _hatalar.Clear()
+        Assert.Empty(hatalar)
+    End Sub
 End Module

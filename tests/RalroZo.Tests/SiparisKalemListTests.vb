@@ -15,8 +15,6 @@ Public Class SiparisKalemListTests
     Implements IDisposable
     Private ReadOnly _eskiKisit As String = Islemler.KulInfo.KULKISITKOD
     Private ReadOnly R As New Dictionary(Of String, Integer)
-    Private ReadOnly _saatler As New List(Of Timer)
-    Private ReadOnly _hatalar As New List(Of Exception)
 
     Public Sub New()
         Hazirla()
@@ -35,13 +33,10 @@ Public Class SiparisKalemListTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Islemler.KulInfo.KULKISITKOD = _eskiKisit
-        For Each s In _saatler
-            s.Dispose()
-        Next
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is FrmSiparisKalemList OrElse TypeOf x Is FrmSiparis OrElse TypeOf x Is ObredexStokForms.FrmDepoTalep).ToList
             f.Dispose()
         Next
-        Assert.Empty(_hatalar)
+        AcilincaBitir()
     End Sub
 
     Private Shared Sub Temizle()
@@ -76,28 +71,6 @@ Public Class SiparisKalemListTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Once a dialog of type T is shown, does what a user would there. A timer watches, so dialogs
-    ''' opened from dialogs are seen too; a dialog that islem leaves open is cancelled.
-    ''' </summary>
-    Private Sub Acilinca(Of T As Form)(islem As Action(Of T))
-        Dim saat As New Timer With {.Interval = 50}
-        _saatler.Add(saat)
-        AddHandler saat.Tick, Sub()
-                                  Dim frm = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.IsDisposed)
-                                  If frm Is Nothing Then Return
-                                  saat.Stop()
-                                  Try
-                                      Application.DoEvents()
-                                      islem(frm)
-                                  Catch ex As Exception
-                                      _hatalar.Add(ex)
-                                  Finally
-                                      If frm.Visible AndAlso frm.DialogResult = DialogResult.None Then frm.DialogResult = DialogResult.Cancel
-                                  End Try
-                              End Sub
-        saat.Start()
-    End Sub
 
     ''' <summary>The work list as frmPanel's "Sipariş Kalemleri" opens it.</summary>
     Private Shared Function PaneldenAc() As FrmSiparisKalemList
