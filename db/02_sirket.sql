@@ -769,11 +769,11 @@ GO
 -- with @PARAM1)
 CREATE TABLE RALROZO.dbo.OBREDEX_DESIGN (
     DESID int NOT NULL IDENTITY(1,1) PRIMARY KEY,
-    DESMODUL int DEFAULT 0,
     DESNAME nvarchar(100) DEFAULT '',
+    DESQUERY nvarchar(max) DEFAULT '',
     DESPATH nvarchar(260) DEFAULT '',
     DESTIP varchar(20) DEFAULT '',
-    DESQUERY nvarchar(max) DEFAULT ''
+    DESMODUL int DEFAULT 0
 )
 GO
 

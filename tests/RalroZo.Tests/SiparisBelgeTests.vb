@@ -11,8 +11,12 @@ Imports ObredexCommon
 ''' (customers and stock cards TST-L11-*, orders 91110xx) and opens it as the lists do (Eski).
 ''' </summary>
 Public Class SiparisBelgeTests
+    Implements IDisposable
+
     Public Sub New()
         Hazirla()
+        ' The design folder beside the program (RalroZo.exe), not beside the test runner, holds the shipped mail templates.
+        Islemler.Path.DizaynPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Dizayn")
         Sql("DELETE FROM RALROZO..TEKAKTILG WHERE TEKAKTILGREFNO IN (SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L11-%')")
         Sql("DELETE FROM RALROZO..TEKAKT WHERE TEKAKTREFNO IN (SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L11-%')")
         Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARCARKOD LIKE 'TST-L11-%'")
@@ -29,6 +33,11 @@ Public Class SiparisBelgeTests
         Sql("DELETE FROM RALROZO..STKKART WHERE STKKOD LIKE 'TST-L11-%'")
         Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN) VALUES ('TST-L11-C1', 'L11 Birinci Ltd'), ('TST-L11-C2', 'L11 Numune AŞ')")
         Sql("INSERT INTO RALROZO..STKKART (STKKOD, STKCINSI, STKBIRIM) VALUES ('TST-L11-K1', 'Vida M8', 'ADET'), ('TST-L11-K2', 'Somun M8', 'ADET'), ('TST-L11-K3', 'Pul M8', 'ADET')")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Islemler.Path.DizaynPath = Nothing
+        AcilincaBitir()
     End Sub
 
     ''' <summary>A firm sales opening order of TST-L11-C1: 10 x K1 at 100 and 5 x K2 at 46.90 (1,234.50).</summary>
@@ -69,8 +78,8 @@ Public Class SiparisBelgeTests
 
     ''' <summary>Presses the key on the slip, picks the first slip type and confirms the document with F2.</summary>
     Private Shared Sub BelgeYap(Of TTip As Form, TOlustur As ObredexComponents.FrmEvrakOlustur)(frm As FrmSiparis, tus As Keys)
-        AcilincaYap(Of TTip)(Sub(tip) TusBas(tip, Keys.Enter))
-        AcilincaYap(Of TOlustur)(Sub(olustur) TusBas(olustur, Keys.F2))
+        Acilinca(Of TTip)(Sub(tip) TusBas(tip, Keys.Enter))
+        Acilinca(Of TOlustur)(Sub(olustur) TusBas(olustur, Keys.F2))
         TusBas(frm, tus)
         Application.DoEvents()
     End Sub
@@ -129,7 +138,7 @@ Public Class SiparisBelgeTests
     Public Sub FisTipiSecilmezseIrsaliyeYazilmaz()
         Siparis(9111006, "TST-L11-S6")
         Using frm = SiparisAc(9111006)
-            AcilincaYap(Of ObredexIrsaliyeForms.FrmIrsFisTipList)(Sub(tip) TusBas(tip, Keys.Escape))
+            Acilinca(Of ObredexIrsaliyeForms.FrmIrsFisTipList)(Sub(tip) TusBas(tip, Keys.Escape))
             TusBas(frm, Keys.F5)
             Assert.False(frm.chkIrsaliye.Checked)
             Assert.Equal(0, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD='TST-L11-C1'")))
@@ -142,10 +151,10 @@ Public Class SiparisBelgeTests
         Siparis(9111004, "TST-L11-S4")
         Using frm = SiparisAc(9111004)
             Dim satirlar As List(Of String) = Nothing
-            AcilincaYap(Of ObredexUretimForms.FrmRecete)(Sub(recete)
-                                                             satirlar = recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList
-                                                             recete.btnKaydet.PerformClick()
-                                                         End Sub)
+            Acilinca(Of ObredexUretimForms.FrmRecete)(Sub(recete)
+                                                          satirlar = recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList
+                                                          recete.btnKaydet.PerformClick()
+                                                      End Sub)
             frm.btnReceteOlustur.PerformClick()
             ' The first line stands for the order's product (a stock card made under the order number); the others are its parts.
             Assert.Equal({"1 TST-L11-S4", "1.2 TST-L11-K2"}, satirlar)
@@ -160,10 +169,10 @@ Public Class SiparisBelgeTests
         Siparis(9111005, "TST-L11-S5")
         Using frm = SiparisAc(9111005)
             Dim pdf As String = Nothing
-            AcilincaYap(Of ObredexForms.FrmListDizaynTip)(Sub(dizayn)
-                                                              dizayn.btnYazdir.PerformClick()
-                                                              pdf = dizayn.PdfDosyasi
-                                                          End Sub)
+            Acilinca(Of ObredexForms.FrmListDizaynTip)(Sub(dizayn)
+                                                           dizayn.btnYazdir.PerformClick()
+                                                           pdf = dizayn.PdfDosyasi
+                                                       End Sub)
             frm.btnYazdir.PerformClick()
             Dim metin = PdfMetni(File.ReadAllBytes(pdf))
             Assert.Contains("TST-L11-K1 | Vida M8 | 10,00", metin)
@@ -177,6 +186,7 @@ Public Class SiparisBelgeTests
     <Fact>
     Public Sub NumuneOnayliIlkSiparisKaydindaMailGider()
         Sql("INSERT INTO RALROZO..TCARGENEL (GENCARKOD, GENMODUL, GENKONU, GENINT) VALUES ('TST-L11-C2', 2, 1, 1)")
+        Dim eski = Deger("SELECT PARDEGER FROM RALROZO..PARAMETRE WHERE PARMODUL='Siparis' AND PARADI='GNumuneOnayZorunlu'")
         Sql("DELETE FROM RALROZO..PARAMETRE WHERE PARMODUL='Siparis' AND PARADI='GNumuneOnayZorunlu'")
         Sql("INSERT INTO RALROZO..PARAMETRE (PARMODUL, PARADI, PARDEGER) VALUES ('Siparis', 'GNumuneOnayZorunlu', '1')")
         Try
@@ -207,6 +217,7 @@ Public Class SiparisBelgeTests
             End Using
         Finally
             Sql("DELETE FROM RALROZO..PARAMETRE WHERE PARMODUL='Siparis' AND PARADI='GNumuneOnayZorunlu'")
+            If eski IsNot Nothing Then Sql("INSERT INTO RALROZO..PARAMETRE (PARMODUL, PARADI, PARDEGER) VALUES ('Siparis', 'GNumuneOnayZorunlu', @P0)", eski)
         End Try
     End Sub
 End Class

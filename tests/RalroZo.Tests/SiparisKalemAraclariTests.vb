@@ -43,12 +43,12 @@ Public Class SiparisKalemAraclariTests
     End Sub
 
     ''' <summary>A new sales order slip as frmPanel's "Satış Siparişi" opens it, with a customer typed in.</summary>
-    Private Shared Function YeniSiparis(Optional cari As String = "TST-L10-M1") As FrmSiparis
+    Private Shared Function YeniSiparis() As FrmSiparis
         Using panel = Ac(New frmPanel)
             panel.btnSatisSiparisi.PerformClick()
         End Using
         Dim f = Application.OpenForms.OfType(Of FrmSiparis).Last
-        f.txtcarkod.Text = cari
+        f.txtcarkod.Text = "TST-L10-M1"
         TusBas(f.txtcarkod, Keys.Enter)
         f.txtodemesekli.SelectedIndex = 1
         Mesajlar.Clear()
@@ -257,31 +257,24 @@ Public Class SiparisKalemAraclariTests
         Dim f = YeniSiparis()
         Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-S")
         Yaz(f, 0, "SIPHARMIKTAR", 1D)
-        ' "Dışardan Al": the file is chosen in the open-file dialog, then "Aktar".
+        ' "Dışardan Al": the open-file dialog (Mono's own) is closed, the file is loaded as its
+        ' choice would load it, then "Aktar".
         Dim bekle As EventHandler = Nothing
         bekle = Sub()
                     Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Text = "Aktarılacak Dosya")
                     If d Is Nothing Then Return
                     RemoveHandler Application.Idle, bekle
-                    Dim kontroller = Alt(d).ToList
-                    kontroller.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("*")).Text = dosya
-                    kontroller.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                    AcilincaYap(Of ObredexForms.FrmImports)(Sub(imp) imp.btnAktar.PerformClick())
+                    d.DialogResult = DialogResult.Cancel
+                    AcilincaYap(Of ObredexForms.FrmImports)(Sub(imp)
+                                                                 imp.Yukle(dosya)
+                                                                 imp.btnAktar.PerformClick()
+                                                             End Sub)
                 End Sub
         AddHandler Application.Idle, bekle
         f.btnExcel.PerformClick()
         Assert.Equal({"TST-L10-S:1:L10 Somun", "TST-L10-V:4:L10 Vida", "TST-L10-S:6:L10 Somun", "TST-L10-P:2,5:L10 Pul"}, Satirlar(f))
         Assert.Equal("KG", Hucre(f, 3, "SIPHARSTKBRM"))
     End Sub
-
-    Private Shared Iterator Function Alt(c As Control) As IEnumerable(Of Control)
-        For Each x As Control In c.Controls
-            Yield x
-            For Each y In Alt(x)
-                Yield y
-            Next
-        Next
-    End Function
 
     <Fact>
     Public Sub KopyalaVeSatirYukariAsagiTasir()

@@ -10,8 +10,12 @@ Imports ObredexCommon
 ''' and the activity written; mail templates; the refused send. Customer TST-L15-C1, order 9115001.
 ''' </summary>
 Public Class TopluMailTests
+    Implements IDisposable
+
     Public Sub New()
         Hazirla()
+        ' The design folder beside the program (RalroZo.exe), not beside the test runner, holds the shipped mail templates.
+        Islemler.Path.DizaynPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Dizayn")
         Sql("DELETE FROM RALROZO..TEKAKTILG WHERE TEKAKTILGREFNO=9115001")
         Sql("DELETE FROM RALROZO..TEKAKT WHERE TEKAKTREFNO=9115001")
         Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARREFNO=9115001")
@@ -22,6 +26,11 @@ Public Class TopluMailTests
             " VALUES (9115001, '20250311', 2, 1, 'TST-L15-S1', 'TST-L15-C1', 'L15 Birinci Ltd', 1, 260)")
         Sql("INSERT INTO RALROZO..SIPHAR (SIPHARREFNO, SIPHARSIRANO, SIPHARCARKOD, SIPHARKODTIP, SIPHARSTKKOD, SIPHARSTKCINS, SIPHARSTKBRM, SIPHARMIKTAR, SIPHARFIYAT, SIPHARTUTAR)" &
             " VALUES (9115001, 1, 'TST-L15-C1', 1, 'TST-L15-K1', 'Conta', 'ADET', 20, 8, 160), (9115001, 2, 'TST-L15-C1', 1, 'TST-L15-K2', 'Rondela', 'ADET', 50, 2, 100)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Islemler.Path.DizaynPath = Nothing
+        AcilincaBitir()
     End Sub
 
     ''' <summary>The customer's order as frmPanel's "Toplu Mail" hands it in, with the codes of the message.</summary>
@@ -68,9 +77,11 @@ Public Class TopluMailTests
     <Fact>
     Public Sub SeciliSatiraPdfliMailGiderEtkinlikYazilir()
         Dim konu = "TST-L15 " & Guid.NewGuid.ToString("N")
+        Dim sonMesaj = Path.Combine(Application.StartupPath, "MailMessage.html")
+        File.Delete(sonMesaj)
         Dim frm As FrmTopluMail = Nothing, hata As Exception = Nothing
-        ' The form waits 30 s after each mail, as written: it sends from a thread of its own, and
-        ' the test goes on once the activity of the mail is written.
+        ' The form waits 30 s after each mail, as written: it sends from a thread of its own, the test
+        ' reads what it did once the mail's activity is written, then cuts the pause short.
         Dim gonderen As New Thread(Sub()
                                        Try
                                            frm = Ac(New FrmTopluMail(Liste))
@@ -78,25 +89,32 @@ Public Class TopluMailTests
                                            frm.SimpleButton1.PerformClick()
                                        Catch ex As Exception
                                            hata = ex
+                                       Finally
+                                           frm?.Dispose()
                                        End Try
                                    End Sub) With {.IsBackground = True}
         gonderen.SetApartmentState(ApartmentState.STA)
         gonderen.Start()
-        Dim mail = PostaKutusu.Bekle(konu)
-        Dim son = Date.Now.AddSeconds(20)
-        While Etkinlikler() = 0 AndAlso hata Is Nothing AndAlso Date.Now < son
-            Thread.Sleep(200)
-        End While
-        Assert.Null(hata)
-        Assert.Equal({"l15-birinci@ralrozo.test"}, mail.Alicilar)
-        Assert.Contains("Sayın L15 Birinci Ltd, TST-L15-S1 numaralı siparişinizin formu ektedir. Mart teslimatı ADMIN", mail.Html)
-        Dim pdf = PdfMetni(mail.Ekler("Teklif.pdf"))
-        Assert.Contains("TST-L15-K1 | Conta | 20,00", pdf)
-        Assert.Contains("TST-L15-K2 | Rondela | 50,00", pdf)
-        Assert.Equal("Gönderme Başarılı", Mesaj(frm))
-        Assert.Equal(1, Etkinlikler())
-        ' The message is kept beside the program as the next form's default.
-        Assert.Contains("{KOD4} [KOD3]", File.ReadAllText(Path.Combine(Application.StartupPath, "MailMessage.html")))
+        Try
+            Dim mail = PostaKutusu.Bekle(konu)
+            Dim son = Date.Now.AddSeconds(20)
+            While Etkinlikler() = 0 AndAlso hata Is Nothing AndAlso Date.Now < son
+                Thread.Sleep(200)
+            End While
+            Assert.Null(hata)
+            Assert.Equal("Gönderme Başarılı", Mesaj(frm))
+            Assert.Equal(1, Etkinlikler())
+            Assert.Equal({"l15-birinci@ralrozo.test"}, mail.Alicilar)
+            Assert.Contains("Sayın L15 Birinci Ltd, TST-L15-S1 numaralı siparişinizin formu ektedir. Mart teslimatı ADMIN", mail.Html)
+            Dim pdf = PdfMetni(mail.Ekler("Teklif.pdf"))
+            Assert.Contains("TST-L15-K1 | Conta | 20,00", pdf)
+            Assert.Contains("TST-L15-K2 | Rondela | 50,00", pdf)
+            ' The message is kept beside the program as the next form's default.
+            Assert.Contains("{KOD4} [KOD3]", File.ReadAllText(sonMesaj))
+        Finally
+            gonderen.Interrupt()
+            gonderen.Join(10000)
+        End Try
     End Sub
 
     <Fact>
@@ -116,10 +134,13 @@ Public Class TopluMailTests
         Dim dosya = Path.Combine(Islemler.Path.DizaynPath, "MailSablonlari", ad & ".snx")
         Try
             Using frm = KullaniciModu()
-                AcilincaYap(Of Form)(Sub(kutu)
-                                         kutu.Controls("txtInput").Text = ad
-                                         kutu.DialogResult = DialogResult.OK
-                                     End Sub)
+                Acilinca(Of Form)(Sub(kutu)
+                                      kutu.Controls("txtInput").Text = ad
+                                      kutu.DialogResult = DialogResult.OK
+                                  End Sub)
+                ' The lookup has chosen the only template; with it and its name cleared, "Yeni" asks a new name.
+                frm.txtDizaynName.EditValue = Nothing
+                frm.txtMailSablonAdi.Text = ""
                 frm.btnMailSablonYeni.PerformClick()
                 Assert.Equal("", File.ReadAllText(dosya))
                 frm.txtMesaj.HtmlText = "<p>KOD1 siparişi için numune onayı: {KOD4}</p>"
