@@ -8,7 +8,7 @@ Imports ObredexCommon
 ''' <summary>
 ''' What a saved order hands on (issue 11): delivery note (F5) and invoice (Shift+F5) with their link
 ''' buttons, the recipe, the print and the sample-approval mail. Each test makes its own order
-''' (customers and stock cards TST-L11-*, orders 91110xx) and opens it as the lists do (Eski).
+''' (customers and stock cards TST-L11-*, orders numbered after the highest, as the program numbers them) and opens it as the lists do (Eski).
 ''' </summary>
 Public Class SiparisBelgeTests
     Implements IDisposable
@@ -41,7 +41,8 @@ Public Class SiparisBelgeTests
     End Sub
 
     ''' <summary>A firm sales opening order of TST-L11-C1: 10 x K1 at 100 and 5 x K2 at 46.90 (1,234.50).</summary>
-    Private Shared Sub Siparis(refNo As Integer, evrakNo As String, Optional fatFlag As Integer = 0)
+    Private Shared Function Siparis(evrakNo As String, Optional fatFlag As Integer = 0) As Integer
+        Dim refNo = CInt(Deger("SELECT ISNULL(MAX(SIPFISREFNO), 0) + 1 FROM RALROZO..SIPFIS"))
         Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISTIPI, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISEVRAKNO1, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISISYKOD," &
             " SIPFISKESINFLAG, SIPFISFATFLAG, SIPFISARATOPLAM, SIPFISGENTOPLAM) VALUES (@P0, '20250310', 2, 2, 1, @P1, 'TST-L11-C1', 'L11 Birinci Ltd', 'MERKEZ', 1, @P2, 1234.5, 1234.5)",
             refNo, evrakNo, fatFlag)
@@ -51,23 +52,14 @@ Public Class SiparisBelgeTests
                 " VALUES (@P0, @P1, '20250310', 2, 2, 1, 'TST-L11-C1', @P2, @P3, 1, @P4, @P5, 'ADET', @P6, @P6, @P7, @P7, @P8, @P8)",
                 refNo, s(0), evrakNo, evrakNo & "-" & CStr(s(0)), s(1), s(2), s(3), s(4), CDec(s(3)) * CDec(s(4)))
         Next
-    End Sub
+        Return refNo
+    End Function
 
     ''' <summary>The order opened as the order list opens it.</summary>
     Private Shared Function SiparisAc(refNo As Integer) As FrmSiparis
         Dim frm As New FrmSiparis
         frm.Eski(refNo)
         Return Oturum.Ac(frm)
-    End Function
-
-    Private Shared Function Deger(sorgu As String, ParamArray degerler As Object()) As Object
-        Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlCommand(sorgu, baglanti)
-            For i = 0 To degerler.Length - 1
-                komut.Parameters.AddWithValue("@P" & i, degerler(i))
-            Next
-            baglanti.Open()
-            Return komut.ExecuteScalar()
-        End Using
     End Function
 
     ''' <summary>Delivered quantities of the order's lines, in line order.</summary>
@@ -86,16 +78,16 @@ Public Class SiparisBelgeTests
 
     <Fact>
     Public Sub F5IrsaliyeYazarSiparisiIsaretlerBaglantiButonuAcar()
-        Siparis(9111001, "TST-L11-S1")
-        Using frm = SiparisAc(9111001)
+        Dim refNo = Siparis("TST-L11-S1")
+        Using frm = SiparisAc(refNo)
             BelgeYap(Of ObredexIrsaliyeForms.FrmIrsFisTipList, ObredexIrsaliyeForms.FrmIrsaliyestir)(frm, Keys.F5)
             Assert.True(frm.chkIrsaliye.Checked)
             Dim irsRef = CInt(Deger("SELECT IRSFISREFNO FROM RALROZO..IRSFIS WHERE IRSFISCARKOD='TST-L11-C1'"))
             Assert.Equal(1234.5D, CDec(Deger("SELECT IRSFISGENTOPLAM FROM RALROZO..IRSFIS WHERE IRSFISREFNO=@P0", irsRef)))
-            Assert.Equal(irsRef, CInt(Deger("SELECT SIPFISIRSREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=9111001 AND SIPFISIRSFLAG=1 AND SIPFISTESLIMFLAG=1")))
-            Assert.Equal({10D, 5D}, Teslimler(9111001))
+            Assert.Equal(irsRef, CInt(Deger("SELECT SIPFISIRSREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0 AND SIPFISIRSFLAG=1 AND SIPFISTESLIMFLAG=1", refNo)))
+            Assert.Equal({10D, 5D}, Teslimler(refNo))
             ' Opened again, the slip links the delivery note; its first button shows it with the lines.
-            frm.Eski(9111001)
+            frm.Eski(refNo)
             Assert.Equal(CStr(irsRef), frm.txtIrsNo.Text)
             frm.txtIrsNo.PerformClick(frm.txtIrsNo.Properties.Buttons(0))
             Using irs = Application.OpenForms.OfType(Of ObredexIrsaliyeForms.FrmIrsaliye).Single
@@ -106,15 +98,15 @@ Public Class SiparisBelgeTests
 
     <Fact>
     Public Sub ShiftF5FaturaYazarSiparisiIsaretlerBaglantiButonuAcar()
-        Siparis(9111002, "TST-L11-S2")
-        Using frm = SiparisAc(9111002)
+        Dim refNo = Siparis("TST-L11-S2")
+        Using frm = SiparisAc(refNo)
             BelgeYap(Of ObredexFaturaForms.FrmFatFisTipList, ObredexFaturaForms.FrmFaturalastirma)(frm, Keys.Shift Or Keys.F5)
             Assert.True(frm.chkFatura.Checked)
             Dim fatRef = CInt(Deger("SELECT FATFISREFNO FROM RALROZO..FATFIS WHERE FATFISCARKOD='TST-L11-C1'"))
-            Assert.Equal(fatRef, CInt(Deger("SELECT SIPFISFATREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=9111002 AND SIPFISFATFLAG=1")))
-            Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATHAR WHERE FATHARREFNO=@P0 AND FATHARSIPREFNO=9111002", fatRef)))
-            Assert.Equal({10D, 5D}, Teslimler(9111002))
-            frm.Eski(9111002)
+            Assert.Equal(fatRef, CInt(Deger("SELECT SIPFISFATREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0 AND SIPFISFATFLAG=1", refNo)))
+            Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATHAR WHERE FATHARREFNO=@P0 AND FATHARSIPREFNO=@P1", fatRef, refNo)))
+            Assert.Equal({10D, 5D}, Teslimler(refNo))
+            frm.Eski(refNo)
             frm.txtFatNo.PerformClick(frm.txtFatNo.Properties.Buttons(0))
             Using fat = Application.OpenForms.OfType(Of ObredexFaturaForms.FrmFatura).Single
                 Assert.Equal(2, fat.Satirlar.Rows.Count)
@@ -125,8 +117,8 @@ Public Class SiparisBelgeTests
 
     <Fact>
     Public Sub FaturalanmisSiparisTekrarFaturalanmaz()
-        Siparis(9111003, "TST-L11-S3", fatFlag:=1)
-        Using frm = SiparisAc(9111003)
+        Dim refNo = Siparis("TST-L11-S3", fatFlag:=1)
+        Using frm = SiparisAc(refNo)
             TusBas(frm, Keys.Shift Or Keys.F5)
             Assert.Contains("Bu Siparişin Faturası Bulunmaktadır ...", Mesajlar)
             Assert.Empty(Application.OpenForms.OfType(Of ObredexFaturaForms.FrmFatFisTipList))
@@ -136,20 +128,20 @@ Public Class SiparisBelgeTests
 
     <Fact>
     Public Sub FisTipiSecilmezseIrsaliyeYazilmaz()
-        Siparis(9111006, "TST-L11-S6")
-        Using frm = SiparisAc(9111006)
+        Dim refNo = Siparis("TST-L11-S6")
+        Using frm = SiparisAc(refNo)
             Acilinca(Of ObredexIrsaliyeForms.FrmIrsFisTipList)(Sub(tip) TusBas(tip, Keys.Escape))
             TusBas(frm, Keys.F5)
             Assert.False(frm.chkIrsaliye.Checked)
             Assert.Equal(0, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD='TST-L11-C1'")))
-            Assert.Equal({0D, 0D}, Teslimler(9111006))
+            Assert.Equal({0D, 0D}, Teslimler(refNo))
         End Using
     End Sub
 
     <Fact>
     Public Sub ReceteSiparisKalemlerindenKurulurKaydedilir()
-        Siparis(9111004, "TST-L11-S4")
-        Using frm = SiparisAc(9111004)
+        Dim refNo = Siparis("TST-L11-S4")
+        Using frm = SiparisAc(refNo)
             Dim satirlar As List(Of String) = Nothing
             Acilinca(Of ObredexUretimForms.FrmRecete)(Sub(recete)
                                                           satirlar = recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList
@@ -166,8 +158,8 @@ Public Class SiparisBelgeTests
 
     <Fact>
     Public Sub YazdirPdfeSatirlariVeYaziylaToplamiYazar()
-        Siparis(9111005, "TST-L11-S5")
-        Using frm = SiparisAc(9111005)
+        Dim refNo = Siparis("TST-L11-S5")
+        Using frm = SiparisAc(refNo)
             Dim pdf As String = Nothing
             Acilinca(Of ObredexForms.FrmListDizaynTip)(Sub(dizayn)
                                                            dizayn.btnYazdir.PerformClick()
@@ -179,7 +171,7 @@ Public Class SiparisBelgeTests
             Assert.Contains("TST-L11-K2 | Somun M8 | 5,00", metin)
             Assert.Contains("bin iki yüz otuz dört TL elli kuruş", metin)
             ' After the print the slip asks to mark the order printed.
-            Assert.Equal(1, CInt(Deger("SELECT SIPFISBASFLAG FROM RALROZO..SIPFIS WHERE SIPFISREFNO=9111005")))
+            Assert.Equal(1, CInt(Deger("SELECT SIPFISBASFLAG FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0", refNo)))
         End Using
     End Sub
 

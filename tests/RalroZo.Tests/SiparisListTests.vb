@@ -72,7 +72,7 @@ Public Class SiparisListTests
         Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISTIPI, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISEVRAKNO1, SIPFISGENTOPLAM)" &
             " SELECT ISNULL(MAX(SIPFISREFNO),0)+1, @P0, @P1, @P2, @P3, @P4, @P5, @P6, 123.45 FROM RALROZO..SIPFIS",
             Date.Today, If(ak = 1, gc, gc + 2), carKod, unvan, gc, ak, "TL12" & ad)
-        R(ad) = Deger("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@P0 AND SIPFISCARKOD=@P1", "TL12" & ad, carKod)
+        R(ad) = CInt(Deger("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@P0 AND SIPFISCARKOD=@P1", "TL12" & ad, carKod))
     End Sub
 
     Private Sub Har(ad As String, sira As Integer, takipNo As String, miktar As Decimal, fiyat As Decimal)
@@ -80,16 +80,6 @@ Public Class SiparisListTests
             " VALUES (@P0, @P1, @P2, @P3, @P4, 'ADET', @P5, @P5, @P6, @P7, 20)",
             R(ad), sira, takipNo, "STK-" & takipNo, "Cins " & takipNo, miktar, fiyat, miktar * fiyat)
     End Sub
-
-    Private Shared Function Deger(metin As String, ParamArray degerler As Object()) As Integer
-        Using baglanti As New SqlClient.SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlClient.SqlCommand(metin, baglanti)
-            For i = 0 To degerler.Length - 1
-                komut.Parameters.AddWithValue("@P" & i, degerler(i))
-            Next
-            baglanti.Open()
-            Return CInt(komut.ExecuteScalar)
-        End Using
-    End Function
 
     ''' <summary>Clicks a frmPanel entry and gives the list it opens.</summary>
     Private Shared Function PaneldenAc(buton As Func(Of frmPanel, Button)) As FrmSiparisList
@@ -268,7 +258,7 @@ Public Class SiparisListTests
             Assert.Equal(yazici, Path.GetDirectoryName(pdf))
             Assert.True(New FileInfo(pdf).Length > 0)
             Assert.Equal({"Yazdırıldı Olarak İşaretlensin Mi ..."}, Mesajlar)
-            Assert.Equal(1, Deger("SELECT SIPFISBASFLAG FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0", R("S1")))
+            Assert.Equal(1, CInt(Deger("SELECT SIPFISBASFLAG FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0", R("S1"))))
             ' The list is read again and shows it printed.
             Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, "S1"), "SIPFISBASFLAG2")))
         Finally
@@ -318,9 +308,9 @@ Public Class SiparisListTests
     Public Sub SeciliIkiKapamaSiparisiFaturalanirListeFaturalasmisGosterir()
         Dim l = KapamaSiparisleriniIsle(Of ObredexFaturaForms.FrmFaturalastirma)(Function(f) f.btnFaturalastir, "K1", "K2")
         ' One invoice for each order (their customers differ), each with its order's line.
-        Assert.Equal(2, Deger("SELECT COUNT(*) FROM RALROZO..FATFIS WHERE FATFISCARKOD LIKE 'TST-L12-%'"))
+        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATFIS WHERE FATFISCARKOD LIKE 'TST-L12-%'")))
         For Each ad In {"K1", "K2"}
-            Assert.Equal(1, Deger("SELECT COUNT(*) FROM RALROZO..FATHAR WHERE FATHARSIPREFNO=@P0 AND FATHARREFNO=(SELECT SIPFISFATREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad)))
+            Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATHAR WHERE FATHARSIPREFNO=@P0 AND FATHARREFNO=(SELECT SIPFISFATREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad))))
             Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, ad), "SIPFISFATFLAG2")))
         Next
     End Sub
@@ -328,9 +318,9 @@ Public Class SiparisListTests
     <Fact>
     Public Sub SeciliIkiKapamaSiparisiIrsaliyelesirListeIrsaliyelesmisGosterir()
         Dim l = KapamaSiparisleriniIsle(Of ObredexIrsaliyeForms.FrmIrsaliyestir)(Function(f) f.btnIrsaliyelestir, "K1", "K2")
-        Assert.Equal(2, Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD LIKE 'TST-L12-%'"))
+        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD LIKE 'TST-L12-%'")))
         For Each ad In {"K1", "K2"}
-            Assert.Equal(1, Deger("SELECT COUNT(*) FROM RALROZO..IRSHAR WHERE IRSHARSIPREFNO=@P0 AND IRSHARREFNO=(SELECT SIPFISIRSREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad)))
+            Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSHAR WHERE IRSHARSIPREFNO=@P0 AND IRSHARREFNO=(SELECT SIPFISIRSREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad))))
             Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, ad), "SIPFISIRSFLAG2")))
         Next
     End Sub

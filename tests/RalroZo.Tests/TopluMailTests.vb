@@ -7,25 +7,29 @@ Imports ObredexCommon
 
 ''' <summary>
 ''' The bulk mail form (issue 15): one mail per selected row with the design's PDF, the codes filled
-''' and the activity written; mail templates; the refused send. Customer TST-L15-C1, order 9115001.
+''' and the activity written; mail templates; the refused send. Customer TST-L15-C1 and its order.
 ''' </summary>
 Public Class TopluMailTests
     Implements IDisposable
+    Private Shared _refNo As Integer
 
     Public Sub New()
         Hazirla()
         ' The design folder beside the program (RalroZo.exe), not beside the test runner, holds the shipped mail templates.
         Islemler.Path.DizaynPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Dizayn")
-        Sql("DELETE FROM RALROZO..TEKAKTILG WHERE TEKAKTILGREFNO=9115001")
-        Sql("DELETE FROM RALROZO..TEKAKT WHERE TEKAKTREFNO=9115001")
-        Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARREFNO=9115001")
-        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISREFNO=9115001")
+        Dim eskiler = "SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L15-%'"
+        Sql("DELETE FROM RALROZO..TEKAKTILG WHERE TEKAKTILGREFNO IN (" & eskiler & ")")
+        Sql("DELETE FROM RALROZO..TEKAKT WHERE TEKAKTREFNO IN (" & eskiler & ")")
+        Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARREFNO IN (" & eskiler & ")")
+        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L15-%'")
         Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-L15-%'")
         Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CAREPOSTA) VALUES ('TST-L15-C1', 'L15 Birinci Ltd', 'l15-birinci@ralrozo.test')")
+        ' Numbered after the highest order, as the program numbers them.
+        _refNo = CInt(Deger("SELECT ISNULL(MAX(SIPFISREFNO), 0) + 1 FROM RALROZO..SIPFIS"))
         Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISEVRAKNO1, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISKESINFLAG, SIPFISGENTOPLAM)" &
-            " VALUES (9115001, '20250311', 2, 1, 'TST-L15-S1', 'TST-L15-C1', 'L15 Birinci Ltd', 1, 260)")
+            " VALUES (@P0, '20250311', 2, 1, 'TST-L15-S1', 'TST-L15-C1', 'L15 Birinci Ltd', 1, 260)", _refNo)
         Sql("INSERT INTO RALROZO..SIPHAR (SIPHARREFNO, SIPHARSIRANO, SIPHARCARKOD, SIPHARKODTIP, SIPHARSTKKOD, SIPHARSTKCINS, SIPHARSTKBRM, SIPHARMIKTAR, SIPHARFIYAT, SIPHARTUTAR)" &
-            " VALUES (9115001, 1, 'TST-L15-C1', 1, 'TST-L15-K1', 'Conta', 'ADET', 20, 8, 160), (9115001, 2, 'TST-L15-C1', 1, 'TST-L15-K2', 'Rondela', 'ADET', 50, 2, 100)")
+            " VALUES (@P0, 1, 'TST-L15-C1', 1, 'TST-L15-K1', 'Conta', 'ADET', 20, 8, 160), (@P0, 2, 'TST-L15-C1', 1, 'TST-L15-K2', 'Rondela', 'ADET', 50, 2, 100)", _refNo)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -36,7 +40,7 @@ Public Class TopluMailTests
     ''' <summary>The customer's order as frmPanel's "Toplu Mail" hands it in, with the codes of the message.</summary>
     Private Shared Function Liste() As List(Of FrmTopluMail.TopluMailModel)
         Return New List(Of FrmTopluMail.TopluMailModel) From {New FrmTopluMail.TopluMailModel With {
-            .MusteriKodu = "TST-L15-C1", .MusteriUnvani = "L15 Birinci Ltd", .Adres = "l15-birinci@ralrozo.test", .TekRefNo = 9115001,
+            .MusteriKodu = "TST-L15-C1", .MusteriUnvani = "L15 Birinci Ltd", .Adres = "l15-birinci@ralrozo.test", .TekRefNo = _refNo,
             .KOD1 = "TST-L15-S1", .KOD2 = "L15 Birinci Ltd", .KOD3 = "ADMIN", .KOD4 = "Mart teslimatı"}}
     End Function
 
@@ -67,7 +71,8 @@ Public Class TopluMailTests
     Private Shared Function Etkinlikler() As Integer
         Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString),
               komut As New SqlCommand("SELECT COUNT(*) FROM RALROZO..TEKAKT T INNER JOIN RALROZO..TEKAKTILG I ON I.TEKAKTILGREFNO=T.TEKAKTREFNO AND I.TEKAKTILGSIRANO=T.TEKAKTSIRANO" &
-                                      " AND I.TEKAKTILGMODUL=T.TEKAKTMODUL WHERE T.TEKAKTREFNO=9115001 AND T.TEKAKTMODUL=@M", baglanti)
+                                      " AND I.TEKAKTILGMODUL=T.TEKAKTMODUL WHERE T.TEKAKTREFNO=@R AND T.TEKAKTMODUL=@M", baglanti)
+            komut.Parameters.AddWithValue("@R", _refNo)
             komut.Parameters.AddWithValue("@M", CInt(Obredex.Enums.Moduller.Siparisler))
             baglanti.Open()
             Return CInt(komut.ExecuteScalar())
