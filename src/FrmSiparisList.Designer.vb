@@ -1030,7 +1030,7 @@ Partial Class FrmSiparisList
         'colSIPHARKODTIPI
         '
         Me.colSIPHARKODTIPI.Caption = "Kod Tipi"
-        Me.colSIPHARKODTIPI.FieldName = "SIPHARKODTIPI"
+        Me.colSIPHARKODTIPI.FieldName = "SIPHARKODTIP"
         Me.colSIPHARKODTIPI.Name = "colSIPHARKODTIPI"
         Me.colSIPHARKODTIPI.Visible = True
         Me.colSIPHARKODTIPI.VisibleIndex = 0

@@ -126,6 +126,7 @@ Public Class SiparisListTests
         Assert.Equal(6D, CDec(kalem.GetRowCellValue(0, "TOPLAMSEVK")))
         Assert.Equal(0D, CDec(kalem.GetRowCellValue(1, "TOPLAMSEVK")))
         Assert.Equal("L12 Marka", kalem.GetRowCellValue(0, "SIPHARMARKA"))
+        Assert.Equal("Stok Kartı", kalem.GetRowCellDisplayText(0, satisAcma.colSIPHARKODTIPI))
         satisAcma.Close()
 
         Dim satisKapama = PaneldenAc(Function(p) p.btnSatisKapamaListe)
