@@ -68,16 +68,6 @@ Public Class MusteriSikayetTests
     End Function
 
 
-    ''' <summary>The list as frmPanel's "Müşteri Şikayetleri" opens it.</summary>
-    Private Shared Function PaneldenAc() As FrmMusteriSikayetList
-        Using panel = Ac(New frmPanel)
-            panel.btnSikayetler.PerformClick()
-        End Using
-        Application.DoEvents()
-        Mesajlar.Clear()
-        Return Application.OpenForms.OfType(Of FrmMusteriSikayetList).Last
-    End Function
-
     Private Shared Function Numaralar(l As FrmMusteriSikayetList) As List(Of String)
         Return Enumerable.Range(0, l.GridViewList.RowCount).Select(Function(i) l.GridViewList.GetRowCellValue(i, "SIPSKEVRAKNO").ToString).ToList
     End Function
@@ -101,7 +91,7 @@ Public Class MusteriSikayetTests
 
     <Fact>
     Public Sub KalemdenGirilenSikayetKalemDegerleriyleKaydedilirListedeGorunur()
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Assert.Equal("Müşteri Şikayet Listesi (Tümü)", l.Text)
         Assert.Empty(Numaralar(l))
         Dim secici = "", doldurulan = "", uyarilar As String() = Nothing, klasor = ""
@@ -142,7 +132,7 @@ Public Class MusteriSikayetTests
         Sikayet(no, 2, "TST-SK1", "SK Birinci Ltd", "Yeni")
         Directory.CreateDirectory(Path.Combine(_dokuman, no))
         File.WriteAllText(Path.Combine(_dokuman, no, "foto.txt"), "x")
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         l.GridViewList.FocusedRowHandle = Numaralar(l).IndexOf(no)
         Dim yuklenen = "", dosyalar As String() = Nothing
         Acilinca(Of FrmMusteriSikayet)(Sub(f)
@@ -167,7 +157,7 @@ Public Class MusteriSikayetTests
 
     <Fact>
     Public Sub CarisizSikayetKaydedilmez()
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Dim uyarilar As String() = Nothing
         Acilinca(Of FrmMusteriSikayet)(Sub(f)
                                            f.txtStkKod.Text = "TST-SKV"
@@ -184,7 +174,7 @@ Public Class MusteriSikayetTests
     Public Sub KalemdekiAcikMiktardanBuyukSikayetKaydedilmez()
         Sikayet("SKY-TST-SK-Y1", 2, "TST-SK1", "SK Birinci Ltd", "Yeni")
         Sql("UPDATE RALROZO..SIPSIKAYET SET SIPSKSIPTAKIPNO='TST-SK-T1', SIPSKMIKTAR=7 WHERE SIPSKEVRAKNO='SKY-TST-SK-Y1'")
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Dim acik = "", uyarilar As String() = Nothing
         Acilinca(Of FrmMusteriSikayet)(Sub(f)
                                            KalemSec(f, "TST-SK-T1")
@@ -215,7 +205,7 @@ Public Class MusteriSikayetTests
                 End While
             End Using
         End Using
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Dim no = "", unvan = "", cins = ""
         Acilinca(Of FrmMusteriSikayet)(Sub(f)
                                            f.txtCariKod.Text = "TST-SK2"
@@ -247,7 +237,7 @@ Public Class MusteriSikayetTests
         Assert.Equal({"SKY-TST-SK-S1"}, Numaralar(satis))
         Assert.Equal("Müşteri Şikayet Listesi (Alış)", alis.Text)
         Assert.Equal({"SKY-TST-SK-A1"}, Numaralar(alis))
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Assert.Equal({"SKY-TST-SK-A1", "SKY-TST-SK-S1"}, Numaralar(l).OrderBy(Function(n) n))
         l.cmbDurumFiltre.SelectedItem = "İncelemede"
         Assert.Equal({"SKY-TST-SK-A1"}, Numaralar(l))
@@ -263,7 +253,7 @@ Public Class MusteriSikayetTests
     <Fact>
     Public Sub SecimModundakiListeSecilenSikayetiGirisFormunaYukler()
         Sikayet("SKY-TST-SK-S1", 2, "TST-SK1", "SK Birinci Ltd", "İncelemede")
-        Dim l = PaneldenAc()
+        Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Dim secici = "", yuklenen = ""
         Acilinca(Of FrmMusteriSikayet)(Sub(f)
                                            Acilinca(Of FrmMusteriSikayetList)(Sub(p)

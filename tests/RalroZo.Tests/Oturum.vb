@@ -30,6 +30,22 @@ Public Module Oturum
         Return frm
     End Function
 
+    ''' <summary>Clicks a frmPanel entry, as a user does, and gives the form of type T it opened.</summary>
+    Public Function PaneldenAc(Of T As Form)(buton As Func(Of frmPanel, Button)) As T
+        Using panel = Ac(New frmPanel)
+            buton(panel).PerformClick()
+        End Using
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of T).Last
+    End Function
+
+    ''' <summary>Types a customer code into an order slip and presses Enter, then picks the first payment method.</summary>
+    Public Sub Cari(f As FrmSiparis, kod As String)
+        f.txtcarkod.Text = kod
+        TusBas(f.txtcarkod, Keys.Enter)
+        f.txtodemesekli.SelectedIndex = 1
+    End Sub
+
     ''' <summary>Runs SQL on the program's connection string, with @P0, @P1… for the values.</summary>
     Public Function Sql(metin As String, ParamArray degerler As Object()) As Integer
         Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlCommand(metin, baglanti)

@@ -48,19 +48,12 @@ Public Class SiparisBaslikTests
 
     ''' <summary>A new sales order slip as frmPanel's "Satış Siparişi" opens it.</summary>
     Private Shared Function YeniSiparis() As FrmSiparis
-        Using panel = Ac(New frmPanel)
-            panel.btnSatisSiparisi.PerformClick()
-        End Using
-        Application.DoEvents()
-        Mesajlar.Clear()
-        Return Application.OpenForms.OfType(Of FrmSiparis).Last
+        Return PaneldenAc(Of FrmSiparis)(Function(p) p.btnSatisSiparisi)
     End Function
 
     ''' <summary>Customer by code and Enter, a payment method, one line.</summary>
     Private Shared Sub Doldur(f As FrmSiparis, carKod As String)
-        f.txtcarkod.Text = carKod
-        TusBas(f.txtcarkod, Keys.Enter)
-        f.txtodemesekli.SelectedIndex = 1
+        Cari(f, carKod)
         Dim v = f.FrmSipFisGridView1
         v.FocusedRowHandle = 0
         v.SetRowCellValue(0, "SIPHARSTKKOD", "TST-SBV")

@@ -30,20 +30,8 @@ Public Class SiparisGirisTests
 
     ''' <summary>A new order slip as frmPanel's entry opens it.</summary>
     Private Shared Function PaneldenYeni(satis As Boolean) As FrmSiparis
-        Using panel = Ac(New frmPanel)
-            If satis Then panel.btnSatisSiparisi.PerformClick() Else panel.btnAlisSiparisi.PerformClick()
-        End Using
-        Application.DoEvents()
-        Mesajlar.Clear()
-        Return Application.OpenForms.OfType(Of FrmSiparis).Last
+        Return PaneldenAc(Of FrmSiparis)(Function(p) If(satis, p.btnSatisSiparisi, p.btnAlisSiparisi))
     End Function
-
-    ''' <summary>Types a customer code and presses Enter, then picks the first payment method.</summary>
-    Private Shared Sub Cari(f As FrmSiparis, kod As String)
-        f.txtcarkod.Text = kod
-        TusBas(f.txtcarkod, Keys.Enter)
-        f.txtodemesekli.SelectedIndex = 1
-    End Sub
 
     ''' <summary>Types a line: stock code, quantity, then the TL price or the currency and its price.</summary>
     Private Shared Sub Satir(f As FrmSiparis, i As Integer, kod As String, miktar As Decimal, fiyat As Decimal, Optional dovKod As String = "")

@@ -44,13 +44,8 @@ Public Class SiparisKalemAraclariTests
 
     ''' <summary>A new sales order slip as frmPanel's "Satış Siparişi" opens it, with a customer typed in.</summary>
     Private Shared Function YeniSiparis() As FrmSiparis
-        Using panel = Ac(New frmPanel)
-            panel.btnSatisSiparisi.PerformClick()
-        End Using
-        Dim f = Application.OpenForms.OfType(Of FrmSiparis).Last
-        f.txtcarkod.Text = "TST-L10-M1"
-        TusBas(f.txtcarkod, Keys.Enter)
-        f.txtodemesekli.SelectedIndex = 1
+        Dim f = PaneldenAc(Of FrmSiparis)(Function(p) p.btnSatisSiparisi)
+        Cari(f, "TST-L10-M1")
         Mesajlar.Clear()
         Return f
     End Function

@@ -72,16 +72,6 @@ Public Class SiparisKalemListTests
     End Sub
 
 
-    ''' <summary>The work list as frmPanel's "Sipariş Kalemleri" opens it.</summary>
-    Private Shared Function PaneldenAc() As FrmSiparisKalemList
-        Using panel = Ac(New frmPanel)
-            panel.btnSiparisKalemleri.PerformClick()
-        End Using
-        Application.DoEvents()
-        Mesajlar.Clear()
-        Return Application.OpenForms.OfType(Of FrmSiparisKalemList).Last
-    End Function
-
     Private Shared Function Takipler(v As GridView) As List(Of String)
         Return Enumerable.Range(0, v.RowCount).Select(Function(i) v.GetRowCellValue(i, "SIPHARTAKIPNO").ToString.Trim).ToList
     End Function
@@ -110,7 +100,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub PaneldenBekleyenKalemleriSecilenlerinToplamiylaListeler()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         Assert.Equal("Satış Açma - Bekleyen Sipariş Kalem Listesi", kl.Text)
         Dim v = kl.GridViewSipKalList
         ' Open, definite, undelivered sales lines only.
@@ -128,7 +118,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub KapamaSecilenKalemlerleKapamaFisiAcarKaydedilinceListedenCikar()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         Sec(kl.GridViewSipKalList, "TST-KL-A1", "TST-KL-A2")
         Dim tipler As Integer = -1
         Acilinca(Of ObredexStokForms.FrmSipFisTipList)(Sub(d)
@@ -153,7 +143,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub KapamaIkiCarininKalemleriniReddeder()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         Sec(kl.GridViewSipKalList, "TST-KL-A1", "TST-KL-B1")
         Dim fisler = Application.OpenForms.OfType(Of FrmSiparis).Count
         Dim tipSoruldu = False
@@ -171,7 +161,7 @@ Public Class SiparisKalemListTests
         Sql("DELETE FROM RALROZO..PARAMETRE WHERE PARMODUL='Siparis' AND PARADI='GNumuneOnayZorunlu'")
         Sql("INSERT INTO RALROZO..PARAMETRE (PARMODUL, PARADI, PARDEGER) VALUES ('Siparis', 'GNumuneOnayZorunlu', '1')")
         Try
-            Dim kl = PaneldenAc()
+            Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
             Sec(kl.GridViewSipKalList, "TST-KL-A1")
             Dim tipSoruldu = False
             Acilinca(Of ObredexStokForms.FrmSipFisTipList)(Sub(d) tipSoruldu = True)
@@ -186,7 +176,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub DepoTalebiKaydedilirAyniMiktarIkinciTalepReddedilir()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         Sec(kl.GridViewSipKalList, "TST-KL-A1")
         Dim vardi = Application.OpenForms.OfType(Of ObredexStokForms.FrmDepoTalep).ToList
         kl.btnDepoTalep.PerformClick()
@@ -206,7 +196,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub DurumBildirIkiDurumKalemGecmisindeGorunur()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         kl.GridViewSipKalList.FocusedRowHandle = Takipler(kl.GridViewSipKalList).IndexOf("TST-KL-A1")
         Dim baslik = "", satirlar = 0, secimsiz As String() = Nothing
         Dim gecmis As New List(Of String)
@@ -247,7 +237,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub DurumEkraniF7IleBaskaSiparisSecerDuzenleSiparisiAcar()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         kl.GridViewSipKalList.FocusedRowHandle = Takipler(kl.GridViewSipKalList).IndexOf("TST-KL-A1")
         Dim secici = "", araclar = True, yuklenen = "", acilan = ""
         Acilinca(Of FrmSiparisKalemDurum)(Sub(d)
@@ -276,7 +266,7 @@ Public Class SiparisKalemListTests
 
     <Fact>
     Public Sub CiftTiklamaSiparisiAcar()
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         kl.GridViewSipKalList.FocusedRowHandle = Takipler(kl.GridViewSipKalList).IndexOf("TST-KL-B1")
         Dim acilan = ""
         Acilinca(Of FrmSiparis)(Sub(f)
@@ -291,7 +281,7 @@ Public Class SiparisKalemListTests
     Public Sub DisaVerListedekiKalemleriYazar()
         Dim dosya = Path.Combine(Path.GetTempPath(), "TST-KL-kalemler.csv")
         File.Delete(dosya)
-        Dim kl = PaneldenAc()
+        Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
         Acilinca(Of ObredexForms.FrmExport)(Sub(d)
                                                 d.cmbFormat.SelectedItem = "CSV"
                                                 d.txtDosya.Text = dosya

@@ -81,15 +81,6 @@ Public Class SiparisListTests
             R(ad), sira, takipNo, "STK-" & takipNo, "Cins " & takipNo, miktar, fiyat, miktar * fiyat)
     End Sub
 
-    ''' <summary>Clicks a frmPanel entry and gives the list it opens.</summary>
-    Private Shared Function PaneldenAc(buton As Func(Of frmPanel, Button)) As FrmSiparisList
-        Using panel = Ac(New frmPanel)
-            buton(panel).PerformClick()
-        End Using
-        Application.DoEvents()
-        Return Application.OpenForms.OfType(Of FrmSiparisList).Last
-    End Function
-
     Private Shared Function RefNolar(l As FrmSiparisList) As List(Of Integer)
         Return Enumerable.Range(0, l.FrmSipListGridView1.RowCount).Select(Function(i) CInt(l.FrmSipListGridView1.GetRowCellValue(i, "SIPFISREFNO"))).ToList
     End Function
@@ -116,7 +107,7 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub DortListeKullanicininSiparisleriniVeOdaktakininKalemleriniGosterir()
-        Dim satisAcma = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim satisAcma = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Assert.Equal("Satış Açma Sipariş Listesi", satisAcma.Text)
         ' X1's customer is outside the user's restriction.
         Assert.Equal({R("S1")}, RefNolar(satisAcma))
@@ -129,7 +120,7 @@ Public Class SiparisListTests
         Assert.Equal("Stok Kartı", kalem.GetRowCellDisplayText(0, satisAcma.colSIPHARKODTIPI))
         satisAcma.Close()
 
-        Dim satisKapama = PaneldenAc(Function(p) p.btnSatisKapamaListe)
+        Dim satisKapama = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisKapamaListe)
         Assert.Equal("Satış Kapama Sipariş Listesi", satisKapama.Text)
         Assert.Equal({R("K1"), R("K2")}.OrderBy(Function(x) x), RefNolar(satisKapama).OrderBy(Function(x) x))
         ' Moving to the other order brings its lines.
@@ -139,13 +130,13 @@ Public Class SiparisListTests
         Assert.Equal({"STK-TL12-K2-1"}, Kalemler(satisKapama))
         satisKapama.Close()
 
-        Dim alisAcma = PaneldenAc(Function(p) p.btnAlisAcmaListe)
+        Dim alisAcma = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnAlisAcmaListe)
         Assert.Equal("Alış Açma Sipariş Listesi", alisAcma.Text)
         Assert.Equal({R("A1")}, RefNolar(alisAcma))
         Assert.Equal({"STK-TL12-A1-1"}, Kalemler(alisAcma))
         alisAcma.Close()
 
-        Dim alisKapama = PaneldenAc(Function(p) p.btnAlisKapamaListe)
+        Dim alisKapama = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnAlisKapamaListe)
         Assert.Equal("Alış Kapama Sipariş Listesi", alisKapama.Text)
         Assert.Empty(RefNolar(alisKapama))
         Assert.Empty(Kalemler(alisKapama))
@@ -154,7 +145,7 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub CiftTiklamaSiparisiFisteAcar()
-        Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisKapamaListe)
         l.FrmSipListGridView1.FocusedRowHandle = Satir(l, "K2")
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l.GridControl1, {EventArgs.Empty})
         Dim fis = Application.OpenForms.OfType(Of FrmSiparis).Single
@@ -202,7 +193,7 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub F5YenilerOdaktakiSipariseKalirKalemleriniYeniler()
-        Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisKapamaListe)
         Dim v = l.FrmSipListGridView1
         v.FocusedRowHandle = Satir(l, "K1")
         ' A newer order comes first after the refresh, so the focused order moves to another row.
@@ -223,7 +214,7 @@ Public Class SiparisListTests
         Directory.CreateDirectory(Path.GetDirectoryName(ayar))
         File.WriteAllText(ayar, "0;1")
         Try
-            Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
+            Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisKapamaListe)
             Dim v = l.FrmSipListGridView1
             v.FocusedRowHandle = Satir(l, "K2")
             Dim otomatik = l.BarManager1.Items.OfType(Of DevExpress.XtraBars.BarCheckItem).Single
@@ -249,7 +240,7 @@ Public Class SiparisListTests
         Dim eski = Environment.GetEnvironmentVariable("RALROZO_PRINTER")
         Environment.SetEnvironmentVariable("RALROZO_PRINTER", yazici)
         Try
-            Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+            Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
             Dim pdf As String = Nothing
             AcilincaYap(Of ObredexForms.FrmListDizaynTip)(Sub(d)
                                                               d.Sec(ObredexForms.FrmListDizaynTip.Islem.Yazdir)
@@ -270,7 +261,7 @@ Public Class SiparisListTests
     <Fact>
     Public Sub YazdirilmisSiparisteSorarVazgecilinceYazdirmaz()
         Sql("UPDATE RALROZO..SIPFIS SET SIPFISBASFLAG=1 WHERE SIPFISREFNO=@P0", R("S1"))
-        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Dim sorulan As New List(Of String)
         Messages.Goster = Function(sahip, metin, baslik, tus, ikon)
                               sorulan.Add(metin)
@@ -294,7 +285,7 @@ Public Class SiparisListTests
 
     ''' <summary>In the sales closing list from frmPanel, selects the named orders, clicks the button and confirms its dialog T.</summary>
     Private Function KapamaSiparisleriniIsle(Of T As ObredexComponents.FrmEvrakOlustur)(buton As Func(Of FrmSiparisList, DevExpress.XtraBars.BarButtonItem), ParamArray adlar As String()) As FrmSiparisList
-        Dim l = PaneldenAc(Function(p) p.btnSatisKapamaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisKapamaListe)
         Dim v = l.FrmSipListGridView1
         v.ClearSelection()
         For Each ad In adlar
@@ -328,7 +319,7 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub FisVeKalemListesiDisaVerilir()
-        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Dim metinler As New List(Of String)
         For Each buton In {l.btnFisListDisaVer, l.BarButtonItem3}
             Dim dosya = Path.Combine(Path.GetTempPath(), "TST-L12-" & buton.Name & ".csv")
@@ -351,14 +342,14 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub FiyatYetkisiOlmayanFiyatSutunlariniGormez()
-        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Assert.True(l.colSIPFISGENTOPLAM.Visible)
         Assert.True(l.colSIPHARFIYAT.Visible)
         l.Close()
         ' The listing right only.
         Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-L12', 'Siparis', 'SiparisListesi')")
         Islemler.KulInfo.KULYETKIKOD = "TST-L12"
-        l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Assert.Equal({R("S1")}, RefNolar(l))
         Assert.False(l.colSIPFISGENTOPLAM.Visible)
         Assert.False(l.colSIPHARFIYAT.Visible)
@@ -370,7 +361,7 @@ Public Class SiparisListTests
         ' Purchasing rights only: the sales list is refused, on F5 too.
         Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-L12', 'Satinalma', '*')")
         Islemler.KulInfo.KULYETKIKOD = "TST-L12"
-        Dim l = PaneldenAc(Function(p) p.btnSatisAcmaListe)
+        Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Dim red = "Bu işlem için yetkiniz bulunmamaktadır ..." & vbCrLf & "(Sipariş: SiparisListesi)"
         Assert.Equal({red}, Mesajlar)
         Assert.Equal(0, l.FrmSipListGridView1.RowCount)
