@@ -121,11 +121,7 @@ Public Class AnketTests
             ' Export to a file of the chosen format.
             Dim dosya = Path.Combine(Path.GetTempPath(), "anketler-test.csv")
             File.Delete(dosya)
-            AcilincaYap(Of ObredexForms.FrmExport)(Sub(dlg)
-                                                       dlg.cmbFormat.SelectedItem = "CSV"
-                                                       dlg.txtDosya.Text = dosya
-                                                       dlg.btnDisaVer.PerformClick()
-                                                   End Sub)
+            AcilincaYap(CsvOlarak(dosya))
             frm.btnDisaVer.PerformClick()
             Dim metin = File.ReadAllText(dosya)
             Assert.Contains("Anadolu Makine", metin)

@@ -100,11 +100,7 @@ Public Class FrmListSipCarTests
         Dim baslik As String = Nothing, kodlar As List(Of String) = Nothing
         PaneldenAc(Function(p) p.btnSipCarSatis,
                    Sub(f)
-                       AcilincaYap(Of ObredexForms.FrmExport)(Sub(dlg)
-                                                                  dlg.cmbFormat.SelectedItem = "CSV"
-                                                                  dlg.txtDosya.Text = dosya
-                                                                  dlg.btnDisaVer.PerformClick()
-                                                              End Sub)
+                       AcilincaYap(CsvOlarak(dosya))
                        f.GroupControl1.PerformClick(f.GroupControl1.CustomHeaderButtons(0))
                        f.Close()
                    End Sub, baslik, kodlar)

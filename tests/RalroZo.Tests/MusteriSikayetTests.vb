@@ -277,11 +277,7 @@ Public Class MusteriSikayetTests
         Dim dosya = Path.Combine(Path.GetTempPath(), "TST-SK-sikayetler.csv")
         File.Delete(dosya)
         Dim l = Ac(New FrmMusteriSikayetList(FrmSiparisKalemList.GC.Satis))
-        Acilinca(Of ObredexForms.FrmExport)(Sub(d)
-                                                d.cmbFormat.SelectedItem = "CSV"
-                                                d.txtDosya.Text = dosya
-                                                d.btnDisaVer.PerformClick()
-                                            End Sub)
+        Acilinca(CsvOlarak(dosya))
         l.btnDisaVer.PerformClick()
         Dim metin = File.ReadAllText(dosya)
         Assert.Contains("SKY-TST-SK-S1", metin)

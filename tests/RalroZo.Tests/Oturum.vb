@@ -46,6 +46,15 @@ Public Module Oturum
         f.txtodemesekli.SelectedIndex = 1
     End Sub
 
+    ''' <summary>What a user does in the export dialog to write the rows shown as CSV into dosya.</summary>
+    Public Function CsvOlarak(dosya As String) As Action(Of ObredexForms.FrmExport)
+        Return Sub(d)
+                   d.cmbFormat.SelectedItem = "CSV"
+                   d.txtDosya.Text = dosya
+                   d.btnDisaVer.PerformClick()
+               End Sub
+    End Function
+
     ''' <summary>Runs SQL on the program's connection string, with @P0, @P1… for the values.</summary>
     Public Function Sql(metin As String, ParamArray degerler As Object()) As Integer
         Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), komut As New SqlCommand(metin, baglanti)

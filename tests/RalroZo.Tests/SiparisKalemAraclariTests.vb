@@ -324,10 +324,7 @@ Public Class SiparisKalemAraclariTests
         Dim f = YeniSiparis()
         Yaz(f, 0, "SIPHARSTKKOD", "TST-L10-P")
         f.btnExport.PerformClick()
-        Dim d = Application.OpenForms.OfType(Of ObredexForms.FrmExport).Last
-        d.cmbFormat.SelectedItem = "CSV"
-        d.txtDosya.Text = dosya
-        d.btnDisaVer.PerformClick()
+        CsvOlarak(dosya)(Application.OpenForms.OfType(Of ObredexForms.FrmExport).Last)
         Dim metin = File.ReadAllText(dosya)
         Assert.Contains("Ürün Kodu", metin)
         Assert.Contains("TST-L10-P", metin)

@@ -282,11 +282,7 @@ Public Class SiparisKalemListTests
         Dim dosya = Path.Combine(Path.GetTempPath(), "TST-KL-kalemler.csv")
         File.Delete(dosya)
         Dim kl = PaneldenAc(Of FrmSiparisKalemList)(Function(p) p.btnSiparisKalemleri)
-        Acilinca(Of ObredexForms.FrmExport)(Sub(d)
-                                                d.cmbFormat.SelectedItem = "CSV"
-                                                d.txtDosya.Text = dosya
-                                                d.btnDisaVer.PerformClick()
-                                            End Sub)
+        Acilinca(CsvOlarak(dosya))
         kl.BarButtonItem3.PerformClick()
         Dim metin = File.ReadAllText(dosya)
         Assert.Contains("TST-KL-A1", metin)

@@ -324,11 +324,7 @@ Public Class SiparisListTests
         For Each buton In {l.btnFisListDisaVer, l.BarButtonItem3}
             Dim dosya = Path.Combine(Path.GetTempPath(), "TST-L12-" & buton.Name & ".csv")
             File.Delete(dosya)
-            AcilincaYap(Of ObredexForms.FrmExport)(Sub(dlg)
-                                                       dlg.cmbFormat.SelectedItem = "CSV"
-                                                       dlg.txtDosya.Text = dosya
-                                                       dlg.btnDisaVer.PerformClick()
-                                                   End Sub)
+            AcilincaYap(CsvOlarak(dosya))
             buton.PerformClick()
             metinler.Add(File.ReadAllText(dosya))
         Next
