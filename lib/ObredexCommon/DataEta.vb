@@ -3,20 +3,21 @@ Imports ObredexCommon.Obredex.Enums
 
 Namespace Obredex.Data.Eta
     ''' <summary>
-    ''' Runs the data layer's SQL on a caller's command: every statement gets a command of its own on
-    ''' the same connection and inside the same transaction, so the caller's text and parameters stay
-    ''' as they were. Values go as parameters given in name/value pairs.
+    ''' Runs the data layer's SQL (and the components library's, through its Ortak.Veri) on a caller's
+    ''' command: every statement gets a command of its own on the same connection and inside the same
+    ''' transaction, so the caller's text and parameters stay as they were. Values go as parameters
+    ''' given in name/value pairs.
     ''' </summary>
-    Friend NotInheritable Class VeriErisim
+    Public NotInheritable Class VeriErisim
         Private Sub New()
         End Sub
 
         ''' <summary>A company table as SirketName..TABLE.</summary>
-        Friend Shared Function Sirket(tablo As String) As String
+        Public Shared Function Sirket(tablo As String) As String
             Return Islemler.SirketName & ".." & tablo
         End Function
 
-        Friend Shared Function Komut(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As SqlCommand
+        Public Shared Function Komut(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As SqlCommand
             If kaynak Is Nothing OrElse kaynak.Connection Is Nothing Then Throw New InvalidOperationException("Veritabanı bağlantısı yok.")
             If kaynak.Connection.State = ConnectionState.Closed Then kaynak.Connection.Open()
             Dim yeni As New SqlCommand(sql, kaynak.Connection, Islem(kaynak)) With {.CommandTimeout = kaynak.CommandTimeout}
@@ -32,21 +33,21 @@ Namespace Obredex.Data.Eta
             Return kaynak.Transaction
         End Function
 
-        Friend Shared Function Calistir(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As Integer
+        Public Shared Function Calistir(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As Integer
             Using komut = VeriErisim.Komut(kaynak, sql, degerler)
                 Return komut.ExecuteNonQuery()
             End Using
         End Function
 
         ''' <summary>The first column of the first row; Nothing for no row or NULL.</summary>
-        Friend Shared Function Deger(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As Object
+        Public Shared Function Deger(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As Object
             Using komut = VeriErisim.Komut(kaynak, sql, degerler)
                 Dim sonuc = komut.ExecuteScalar()
                 Return If(IsDBNull(sonuc), Nothing, sonuc)
             End Using
         End Function
 
-        Friend Shared Function Tablo(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As DataTable
+        Public Shared Function Tablo(kaynak As SqlCommand, sql As String, ParamArray degerler() As Object) As DataTable
             Using komut = VeriErisim.Komut(kaynak, sql, degerler), adp As New SqlDataAdapter(komut)
                 Dim dt As New DataTable
                 adp.Fill(dt)

@@ -9,21 +9,13 @@ Namespace Ortak
 
         ''' <summary>A table of the company database, as SirketName..TABLE.</summary>
         Public Shared Function Db(tablo As String) As String
-            Return Islemler.SirketName & ".." & tablo
+            Return Obredex.Data.Eta.VeriErisim.Sirket(tablo)
         End Function
 
         ''' <summary>A new (closed) connection on the program's database.</summary>
         Public Shared Function YeniBaglanti() As SqlConnection
             Return New SqlConnection(Islemler.Command.Connection.ConnectionString)
         End Function
-
-        ''' <summary>Sets the command's parameters from name, value pairs (Nothing goes as NULL).</summary>
-        Public Shared Sub Parametreler(kmt As SqlCommand, prm As Object())
-            kmt.Parameters.Clear()
-            For i = 0 To prm.Length - 2 Step 2
-                kmt.Parameters.AddWithValue(CStr(prm(i)), If(prm(i + 1), DBNull.Value))
-            Next
-        End Sub
 
         ''' <summary>Runs a query on a new connection and returns its rows.</summary>
         Public Shared Function Tablo(sql As String, ParamArray prm As Object()) As DataTable
@@ -32,34 +24,19 @@ Namespace Ortak
             End Using
         End Function
 
-        ''' <summary>Runs a query on the command (its connection and transaction) and returns its rows.</summary>
+        ''' <summary>Runs a query on the command's connection and transaction and returns its rows.</summary>
         Public Shared Function Tablo(kmt As SqlCommand, sql As String, ParamArray prm As Object()) As DataTable
-            kmt.CommandText = sql
-            Parametreler(kmt, prm)
-            Dim dt As New DataTable
-            Using adp As New SqlDataAdapter(kmt)
-                adp.Fill(dt)
-            End Using
-            kmt.Parameters.Clear()
-            Return dt
+            Return Obredex.Data.Eta.VeriErisim.Tablo(kmt, sql, prm)
         End Function
 
-        ''' <summary>Runs a statement on the command and returns the first value of its result.</summary>
+        ''' <summary>Runs a statement on the command's connection and transaction and returns the first value of its result (Nothing for none or NULL).</summary>
         Public Shared Function Deger(kmt As SqlCommand, sql As String, ParamArray prm As Object()) As Object
-            kmt.CommandText = sql
-            Parametreler(kmt, prm)
-            Dim sonuc = kmt.ExecuteScalar()
-            kmt.Parameters.Clear()
-            Return sonuc
+            Return Obredex.Data.Eta.VeriErisim.Deger(kmt, sql, prm)
         End Function
 
-        ''' <summary>Runs a statement on the command and returns the rows it changed.</summary>
+        ''' <summary>Runs a statement on the command's connection and transaction and returns the rows it changed.</summary>
         Public Shared Function Calistir(kmt As SqlCommand, sql As String, ParamArray prm As Object()) As Integer
-            kmt.CommandText = sql
-            Parametreler(kmt, prm)
-            Dim sonuc = kmt.ExecuteNonQuery()
-            kmt.Parameters.Clear()
-            Return sonuc
+            Return Obredex.Data.Eta.VeriErisim.Calistir(kmt, sql, prm)
         End Function
 
         ''' <summary>A number from a cell or editor value: empty, NULL or text that is no number give 0.</summary>
