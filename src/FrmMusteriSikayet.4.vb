@@ -121,17 +121,12 @@ Partial Public Class FrmMusteriSikayet
    End Sub
 
    ''' <summary>
-   ''' Order-linked complaints take "SKY-" plus the tracking number. Otherwise the number is "SKY-",
-   ''' the four-digit year of txtTarih and a five-digit sequence, 13 characters in all. For example,
+   ''' Every new complaint, order-linked or not, takes a number of its own: "SKY-", the four-digit
+   ''' year of txtTarih and a five-digit sequence, 13 characters in all. For example,
    ''' if the highest 2024 number is SKY-202400041, this returns SKY-202400042. The year comes from
    ''' the form date, not today, so txtTarih must be set first.
    ''' </summary>
    Private Function SikayetNoOlustur(takipNo As String) As String
-      takipNo = takipNo.Trim()
-      If takipNo <> "" AndAlso takipNo <> "0" Then
-         Return "SKY-" & takipNo
-      End If
-
       Dim yil As String = txtTarih.DateTime.Year.ToString()
       Try
 

@@ -94,12 +94,12 @@ AND SABITKONU=9"
             For i As Integer = 0 To FrmSipFisGridView1.RowCount - 1
                 Dim stkkod = If(FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKKOD") Is Nothing, "", FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKKOD").ToString.Trim)
                 If stkkod <> "" Then
-                    ' When the first grid row has a stock code, it produces the header line for
-                    ' the order product (key 0, parent "1", quantity 1) instead of its own item.
+                    ' When the first grid row has a stock code, it also produces the header line
+                    ' for the order product (key 0, parent "1", quantity 1) before its own item.
                     ' When that row's code is blank, no header line is added.
                     If i = 0 Then
                         sirdetay.Add(New ModelUretimGrup.TURTRECDETAY() With {.URTRECKOD = txtevrakno.Text.Trim, .URTRECKEY = 0, .URTRECPARENT = "1", .URTRECSATIRTIP = 1, .URTRECSTKKOD = txtevrakno.Text.Trim, .URTRECSTKCINS = If((txtevrakno.Text.Trim & " - " & txtcarunvan.Text.Trim).Length > 80, (txtevrakno.Text.Trim & " - " & txtcarunvan.Text.Trim).Substring(0, 79), txtevrakno.Text.Trim & " - " & txtcarunvan.Text.Trim), .URTRECSTKBRM = "ADET", .URTRECSTKGRUP = "", .URTRECMIKTAR = 1, .URTRECMIKTAR2 = 0, .URTRECMIKTAR3 = 0, .URTRECEN = 0, .URTRECBOY = 0, .URTRECKALINLIK = 0, .URTRECKALITE = "", .URTRECACIKLAMA = "", .URTRECISTASYON = "", .URTRECOPR = "", .URTRECOPRSURE = 0, .URTRECSETUPSURE = 0, .URTRECOPRMALIYET = "", .URTRECFASONMALIYET = ""})
-                    Else
+                    End If
                         ' A new table per row keeps values from one component's recipe from
                         ' carrying over to the next.
                         Dim dt As New DataTable
@@ -122,7 +122,6 @@ AND SABITKONU=9"
                         ' that have a recipe of their own get line type 2 and copy its quality,
                         ' description, station and operation. Other items get type 1 and blanks.
                         sirdetay.Add(New ModelUretimGrup.TURTRECDETAY() With {.URTRECKOD = txtevrakno.Text.Trim, .URTRECKEY = "1", .URTRECPARENT = "1." & (i + 1).ToString, .URTRECSATIRTIP = If(reckodvarmi > 0, 2, 1), .URTRECSTKKOD = FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKKOD"), .URTRECSTKCINS = FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKCINS"), .URTRECSTKBRM = FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKBRM"), .URTRECSTKGRUP = "", .URTRECMIKTAR = FrmSipFisGridView1.GetRowCellValue(i, "SIPHARMIKTAR"), .URTRECMIKTAR2 = 0, .URTRECMIKTAR3 = 0, .URTRECEN = 0, .URTRECBOY = 0, .URTRECKALINLIK = 0, .URTRECKALITE = If(dt.Rows.Count > 0, dt.Rows(0)("URTRECKALITE"), ""), .URTRECACIKLAMA = If(dt.Rows.Count > 0, dt.Rows(0)("URTRECACIKLAMA"), ""), .URTRECISTASYON = If(dt.Rows.Count > 0, dt.Rows(0)("URTRECISTASYON"), ""), .URTRECOPR = If(dt.Rows.Count > 0, dt.Rows(0)("URTRECOPR"), ""), .URTRECOPRSURE = 0, .URTRECSETUPSURE = 0, .URTRECOPRMALIYET = "", .URTRECFASONMALIYET = ""})
-                    End If
                 End If
             Next
             sirkart.URTRECKOD = txtevrakno.Text.Trim

@@ -468,8 +468,6 @@ Partial Public Class FrmTopluMail
             ' Lets the wait form paint before the blocking send starts.
             Application.DoEvents()
 
-            ' The message is kept as the next form's default (read in New).
-            My.Computer.FileSystem.WriteAllText(Path, txtMesaj.HtmlText, False)
             gonder()
 
         Catch ex As Exception

@@ -56,14 +56,14 @@ Namespace Obredex.Forms
             End If
         End Sub
 
-        ''' <summary>Reads the rows that hold the search text in one of the search columns.</summary>
+        ''' <summary>Reads the rows that hold the search text in one of the search columns; a "*" in it stands for any text, as on the slip.</summary>
         Public Sub Listele()
             Dim sql = _sorgu
             Dim ara = txtAra.Text.Trim
             If ara <> "" Then sql &= " AND (" & String.Join(" OR ", _araKolonlari.Select(Function(k) k & " LIKE @ARA")) & ")"
             sql &= " ORDER BY " & _siralama
             Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), adp As New SqlDataAdapter(sql, baglanti)
-                If ara <> "" Then adp.SelectCommand.Parameters.AddWithValue("@ARA", "%" & ara & "%")
+                If ara <> "" Then adp.SelectCommand.Parameters.AddWithValue("@ARA", "%" & ara.Replace("*", "%") & "%")
                 For Each p In _parametreler
                     adp.SelectCommand.Parameters.AddWithValue(p.Key, p.Value)
                 Next

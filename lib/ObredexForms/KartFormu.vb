@@ -97,7 +97,7 @@ Public Class KartFormu
 
     Private Sub Editorler()
         _panel.SuspendLayout()
-        _panel.RowCount = _alanlar.Count
+        _panel.RowCount = _alanlar.Count + 1 ' the empty last row takes the height left, so each caption stays on its editor's row
         For Each a In _alanlar
             Dim kolon = _sema.Columns(a.Key)
             Dim ed As Control

@@ -732,6 +732,21 @@ Namespace DevExpress.XtraEditors
             MyBase.OnButtonClick(e)
         End Sub
 
+        ''' <summary>
+        ''' Ctrl+Delete or Ctrl+0 empties the value (EditValue Nothing), as do Delete and Backspace,
+        ''' which clear the shown text; not while read-only or when Properties.AllowNullInput is False.
+        ''' </summary>
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If {Keys.Control Or Keys.Delete, Keys.Control Or Keys.D0, Keys.Control Or Keys.NumPad0, Keys.Delete, Keys.Back}.Contains(e.KeyData) AndAlso
+               Not Properties.ReadOnly AndAlso Properties.AllowNullInput <> DefaultBoolean.False Then
+                e.Handled = True
+                e.SuppressKeyPress = True
+                EditValue = Nothing
+                Return
+            End If
+            MyBase.OnKeyDown(e)
+        End Sub
+
         Public Function GetColumnValue(fieldName As String) As Object
             Return DataRows.Value(GetSelectedDataRow(), fieldName)
         End Function

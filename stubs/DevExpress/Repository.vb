@@ -424,6 +424,8 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property NullText As String = ""
         Public Property NullValuePrompt As String = ""
         Public Property UseMaskAsDisplayFormat As Boolean
+        ''' <summary>False stops the keys that empty the value (a lookup's Ctrl+Delete, Ctrl+0).</summary>
+        Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
         Private _casing As CharacterCasing = CharacterCasing.Normal
         Private _maxLength As Integer
 
@@ -582,7 +584,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property MinValue As Decimal
         Public Property MaxValue As Decimal
         Public Property IsFloatValue As Boolean = True
-        Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
 
         ''' <summary>A value kept within MinValue..MaxValue when a range is set.</summary>
         Public Function Limit(value As Decimal) As Decimal

@@ -94,10 +94,10 @@ Public Class MusteriSikayetTests
         Dim l = PaneldenAc(Of FrmMusteriSikayetList)(Function(p) p.btnSikayetler)
         Assert.Equal("Müşteri Şikayet Listesi (Tümü)", l.Text)
         Assert.Empty(Numaralar(l))
-        Dim secici = "", doldurulan = "", uyarilar As String() = Nothing, klasor = ""
+        Dim secici = "", doldurulan = "", uyarilar As String() = Nothing, klasor = "", no = "", ikinci = "", acik = ""
         Acilinca(Of FrmMusteriSikayet)(Sub(f)
                                            KalemSec(f, "TST-SK-T1", secici)
-                                           doldurulan = String.Join(" ", f.txtSikRefNo.Text, f.txtSipRefNo.Text, f.txtTakipNo.Text, f.txtCariKod.Text, f.txtCariUnvan.Text, f.txtStkKod.Text,
+                                           doldurulan = String.Join(" ", f.txtSipRefNo.Text, f.txtTakipNo.Text, f.txtCariKod.Text, f.txtCariUnvan.Text, f.txtStkKod.Text,
                                                                     f.txtStkCins.Text, f.txtBirim.Text, f.txtPartiNo.Text, f.txtSipMiktar.Value.ToString("0"), f.txtTesMiktar.Value.ToString("0"),
                                                                     f.txtAcikMiktar.Value.ToString("0"), f.txtUrunFiyati.Value.ToString("0"), f.Text)
                                            f.txtSikMiktar.Value = 2
@@ -105,14 +105,23 @@ Public Class MusteriSikayetTests
                                            f.txtSikayetAciklama.Text = "Yüzeyde boya sıçrantısı"
                                            f.btnKaydet.PerformClick()
                                            uyarilar = Mesajlar.ToArray
+                                           no = f.txtSikRefNo.Text
                                            klasor = f.doc.Klasor
+                                           ' A second complaint on the same line is a complaint of its own.
+                                           f.btnYeni.PerformClick()
+                                           KalemSec(f, "TST-SK-T1")
+                                           acik = f.txtAcikMiktar.Value.ToString("0")
+                                           f.txtSikMiktar.Value = 3
+                                           f.txtSikTip.Text = "Çizik"
+                                           f.btnKaydet.PerformClick()
+                                           ikinci = f.txtSikRefNo.Text
                                            f.Close()
                                        End Sub)
         l.btnYeni.PerformClick()
         Assert.Equal("Alış/Satış Kapama - Teslim Edilen Sipariş Kalem Listesi", secici)
-        Assert.Equal("SKY-TST-SK-T1 " & R("K") & " TST-SK-T1 TST-SK1 SK Birinci Ltd TST-SKV SK Vida ADET LOT-SK1 10 10 10 5 Şikayet Yönetimi (Satış)", doldurulan)
+        Assert.Equal(R("K") & " TST-SK-T1 TST-SK1 SK Birinci Ltd TST-SKV SK Vida ADET LOT-SK1 10 10 10 5 Şikayet Yönetimi (Satış)", doldurulan)
         Assert.Equal({"Şikayet kaydı oluşturuldu ..."}, uyarilar)
-        Const no = "SKY-TST-SK-T1"
+        Assert.Matches("^SKY-" & Islemler.CalismaTarihi.Year & "\d{5}$", no)
         Assert.Equal(R("K"), CInt(Alan("SIPSKSIPREFNO", no)))
         Assert.Equal(2, CInt(Alan("SIPSKGCFLAG", no)))
         Assert.Equal("TST-SK1|TST-SKV|LOT-SK1|Sıçrantı|Yeni", String.Join("|", {"SIPSKCARKOD", "SIPSKSTKKOD", "SIPSKPARTINO", "SIPSKTIP", "SIPSKDURUM"}.Select(Function(k) Alan(k, no).ToString)))
@@ -120,8 +129,13 @@ Public Class MusteriSikayetTests
         Assert.Equal(Islemler.KulKod, Alan("SIPSKEKLEYEN", no))
         Assert.Equal(Path.Combine(_dokuman, no), klasor)
         Assert.True(Directory.Exists(klasor))
+        ' 10 delivered, 2 complained of; the second complaint leaves the first as saved.
+        Assert.Equal("8", acik)
+        Assert.NotEqual(no, ikinci)
+        Assert.Equal("Sıçrantı|2|Çizik|3", String.Join("|", Alan("SIPSKTIP", no), CDec(Alan("SIPSKMIKTAR", no)).ToString("0"), Alan("SIPSKTIP", ikinci), CDec(Alan("SIPSKMIKTAR", ikinci)).ToString("0")))
+        Assert.Equal("TST-SK-T1", Alan("SIPSKSIPTAKIPNO", ikinci))
         ' The list reloads when the entry closes, the user code shown by name.
-        Assert.Equal({no}, Numaralar(l))
+        Assert.Equal({no, ikinci}, Numaralar(l).OrderBy(Function(n) n))
         Assert.Equal(Islemler.KulAdi, l.GridViewList.GetRowCellDisplayText(0, "SIPSKEKLEYEN"))
         Assert.Equal("Satış", l.GridViewList.GetRowCellValue(0, "SIPSKGCTIP"))
     End Sub
@@ -188,7 +202,7 @@ Public Class MusteriSikayetTests
         ' 10 delivered, 7 already complained of.
         Assert.Equal("3", acik)
         Assert.Equal({"Şikayet miktarı şikayete açık miktardan büyük olamaz. Açık miktar: 3,00"}, uyarilar)
-        Assert.Equal(0, CInt(Deger("SELECT COUNT(*) FROM RALROZO..SIPSIKAYET WHERE SIPSKEVRAKNO='SKY-TST-SK-T1'")))
+        Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..SIPSIKAYET WHERE SIPSKSIPTAKIPNO='TST-SK-T1'")))
     End Sub
 
     <Fact>

@@ -148,10 +148,11 @@ Public Class SiparisBelgeTests
                                                           recete.btnKaydet.PerformClick()
                                                       End Sub)
             frm.btnReceteOlustur.PerformClick()
-            ' The first line stands for the order's product (a stock card made under the order number); the others are its parts.
-            Assert.Equal({"1 TST-L11-S4", "1.2 TST-L11-K2"}, satirlar)
+            ' The first line stands for the order's product (a stock card made under the order number); every order line follows as its part.
+            Assert.Equal({"1 TST-L11-S4", "1.1 TST-L11-K1", "1.2 TST-L11-K2"}, satirlar)
             Assert.Equal("TST-L11-S4 - L11 Birinci Ltd", CStr(Deger("SELECT STKCINSI FROM RALROZO..STKKART WHERE STKKOD='TST-L11-S4'")))
             Assert.Equal("TST-L11-S4", CStr(Deger("SELECT URTRECMAMKOD FROM RALROZO..TURTRECKART WHERE URTRECKOD='TST-L11-S4' AND URTRECTIPI=2")))
+            Assert.Equal(10D, CDec(Deger("SELECT URTRECMIKTAR FROM RALROZO..TURTRECDETAY WHERE URTRECKOD='TST-L11-S4' AND URTRECSTKKOD='TST-L11-K1'")))
             Assert.Equal(5D, CDec(Deger("SELECT URTRECMIKTAR FROM RALROZO..TURTRECDETAY WHERE URTRECKOD='TST-L11-S4' AND URTRECSTKKOD='TST-L11-K2'")))
         End Using
     End Sub

@@ -94,6 +94,14 @@ Public Class SiparisKalemAraclariTests
         Assert.Equal("TST-L10-YOK", arama)
         Assert.Equal(0, satirSayisi)
         Assert.Equal("", Hucre(f, 0, "SIPHARSTKCINS"))
+        ' Several cards fit "TST-L10-*": the picker takes the "*" as any text, as the slip does, and lists them.
+        Dim kodlar As String() = Nothing
+        AcilincaYap(Of ObredexStokForms.FrmListStk)(Sub(p)
+                                                         kodlar = p.Liste.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("STKKOD").Value.ToString.Trim).ToArray
+                                                         TusBas(p, Keys.Escape)
+                                                     End Sub)
+        Yaz(f, 1, "SIPHARSTKKOD", "TST-L10-*")
+        Assert.Equal({"TST-L10-K", "TST-L10-P", "TST-L10-S", "TST-L10-V"}, kodlar)
     End Sub
 
     <Fact>

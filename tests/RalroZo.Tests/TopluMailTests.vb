@@ -114,8 +114,8 @@ Public Class TopluMailTests
             Dim pdf = PdfMetni(mail.Ekler("Teklif.pdf"))
             Assert.Contains("TST-L15-K1 | Conta | 20,00", pdf)
             Assert.Contains("TST-L15-K2 | Rondela | 50,00", pdf)
-            ' The message is kept beside the program as the next form's default.
-            Assert.Contains("{KOD4} [KOD3]", File.ReadAllText(sonMesaj))
+            ' The sent text is not kept for the next form: it would come back in the next order's mail.
+            Assert.False(File.Exists(sonMesaj))
         Finally
             gonderen.Interrupt()
             gonderen.Join(10000)
@@ -128,6 +128,11 @@ Public Class TopluMailTests
             Doldur(frm, "")
             frm.SimpleButton1.PerformClick()
             Assert.Contains("Lütfen Konu Giriniz ...", Mesajlar)
+            ' Ctrl+Delete empties the design, which this mail needs.
+            frm.txtKonu.Text = "TST-L15 Dizaynsız"
+            TusBas(frm.txtDizaynName, Keys.Control Or Keys.Delete)
+            frm.SimpleButton1.PerformClick()
+            Assert.Contains("Lütfen Dizayn Tipi Seçiniz ...", Mesajlar)
             Assert.Equal("", Mesaj(frm))
             Assert.Equal(0, Etkinlikler())
         End Using
@@ -143,8 +148,9 @@ Public Class TopluMailTests
                                       kutu.Controls("txtInput").Text = ad
                                       kutu.DialogResult = DialogResult.OK
                                   End Sub)
-                ' The lookup has chosen the only template; with it and its name cleared, "Yeni" asks a new name.
-                frm.txtDizaynName.EditValue = Nothing
+                ' The lookup has chosen the only template; with it emptied (Ctrl+Delete) and its name cleared, "Yeni" asks a new name.
+                TusBas(frm.txtDizaynName, Keys.Control Or Keys.Delete)
+                Assert.Null(frm.txtDizaynName.EditValue)
                 frm.txtMailSablonAdi.Text = ""
                 frm.btnMailSablonYeni.PerformClick()
                 Assert.Equal("", File.ReadAllText(dosya))
