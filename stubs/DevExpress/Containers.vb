@@ -423,6 +423,19 @@ Namespace DevExpress.XtraTab
         Public ReadOnly Property PageClient As New AppearanceObject
     End Class
 
+    Public Class TabPageChangedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property PrevPage As XtraTabPage
+        Public ReadOnly Property Page As XtraTabPage
+
+        Public Sub New(prevPage As XtraTabPage, page As XtraTabPage)
+            Me.PrevPage = prevPage
+            Me.Page = page
+        End Sub
+    End Class
+
+    Public Delegate Sub TabPageChangedEventHandler(sender As Object, e As TabPageChangedEventArgs)
+
     ''' <summary>A tab page; PageVisible False takes its header out of the tab control, True puts it back in its place.</summary>
     Public Class XtraTabPage
         Inherits TabPage
@@ -450,9 +463,10 @@ Namespace DevExpress.XtraTab
     ''' A TabControl of XtraTabPages; a page chosen before it is added is selected once it is, and
     ''' SelectedPageChanged is raised whenever another page becomes the selected one.
     ''' </summary>
-    Partial Public Class XtraTabControl
+    Public Class XtraTabControl
         Inherits TabControl
         Implements ISupportInitialize
+        Public Event SelectedPageChanged As TabPageChangedEventHandler
         Private _pending As XtraTabPage
         Private _shown As XtraTabPage
         Private ReadOnly _order As New List(Of XtraTabPage)
@@ -551,7 +565,7 @@ Namespace DevExpress.XtraTab
             If page Is _shown Then Return
             Dim prev = _shown
             _shown = page
-            If page IsNot Nothing Then RaiseSelectedPageChanged(prev, page)
+            If page IsNot Nothing Then RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, page))
         End Sub
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)

@@ -533,10 +533,7 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Protected Overrides Function FormatValue(value As Object) As String
-            If value Is Nothing OrElse IsDBNull(value) Then Return ""
-            If Properties.DisplayFormat.FormatString <> "" Then Return Properties.DisplayFormat.GetDisplayText(value)
-            If Properties.NumericFormat <> "" AndAlso DataRows.IsNumber(value) Then Return FormatInfo.FormatNumber(value, Properties.NumericFormat)
-            Return value.ToString()
+            Return If(value Is Nothing OrElse IsDBNull(value), "", Properties.GetDisplayText(value))
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)

@@ -956,7 +956,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             t.Invalidate()
         End Sub
 
-        Private Shared Function Alignment(h As HorzAlignment) As DataGridViewContentAlignment?
+        Protected Shared Function Alignment(h As HorzAlignment) As DataGridViewContentAlignment?
             Select Case h
                 Case HorzAlignment.Near : Return DataGridViewContentAlignment.MiddleLeft
                 Case HorzAlignment.Center : Return DataGridViewContentAlignment.MiddleCenter
@@ -1037,11 +1037,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 c.SetSortOrder(ColumnSortOrder.None)
             Next
             column.SortOrder = order
-        End Sub
-
-        ''' <summary>Sorts by a column (clicking its header does the same).</summary>
-        Public Sub SortBy(column As GridColumn)
-            HeaderClicked(column)
         End Sub
 
         Friend Sub BestFitColumn(column As GridColumn)
@@ -1164,7 +1159,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             FocusedColumn = column
             Dim editor = GridControl?.InplaceEditor(edit)
             editor?.LoadValue(GetRowCellValue(rowHandle, column))
-            edit.RaiseButtonClick(If(editor, CObj(edit)), New ButtonPressedEventArgs(edit.Buttons(buttonIndex)))
+            edit.PerformClick(buttonIndex, editor)
         End Sub
 
         Public Sub PressCellButton(rowHandle As Integer, fieldName As String, Optional buttonIndex As Integer = 0)
@@ -1902,8 +1897,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             t.AllowUserToResizeColumns = OptionsCustomization.AllowColumnResizing
             t.AllowUserToOrderColumns = False
             Appearance.HeaderPanel.ApplyTo(t.ColumnHeadersDefaultCellStyle)
-            Dim headerAlign = Appearance.HeaderPanel.TextOptions.HAlignment
-            If headerAlign <> HorzAlignment.Default Then t.ColumnHeadersDefaultCellStyle.Alignment = If(headerAlign = HorzAlignment.Center, DataGridViewContentAlignment.MiddleCenter, If(headerAlign = HorzAlignment.Far, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.MiddleLeft))
+            Dim headerAlign = Alignment(Appearance.HeaderPanel.TextOptions.HAlignment)
+            If headerAlign.HasValue Then t.ColumnHeadersDefaultCellStyle.Alignment = headerAlign.Value
             t.EnableHeadersVisualStyles = Appearance.HeaderPanel.IsEmpty
             If Not Appearance.FocusedRow.BackColor.IsEmpty Then t.DefaultCellStyle.SelectionBackColor = Appearance.FocusedRow.BackColor
             If Not Appearance.FocusedRow.ForeColor.IsEmpty Then t.DefaultCellStyle.SelectionForeColor = Appearance.FocusedRow.ForeColor

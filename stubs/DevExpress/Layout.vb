@@ -112,25 +112,13 @@ Namespace DevExpress.XtraLayout
                                                 End Sub
         End Sub
 
-        ''' <summary>The control items of the group and its subgroups, in order.</summary>
-        Friend Iterator Function AllItems() As IEnumerable(Of LayoutControlItem)
+        ''' <summary>The control items of the group and its subgroups, in order; hidden ones (and those of hidden groups) too when asked.</summary>
+        Friend Iterator Function AllItems(Optional hiddenToo As Boolean = False) As IEnumerable(Of LayoutControlItem)
             For Each item In Items
-                If Not item.Visible Then Continue For
+                If Not item.Visible AndAlso Not hiddenToo Then Continue For
                 If TypeOf item Is LayoutControlItem Then Yield DirectCast(item, LayoutControlItem)
                 If TypeOf item Is LayoutControlGroup Then
-                    For Each inner In DirectCast(item, LayoutControlGroup).AllItems()
-                        Yield inner
-                    Next
-                End If
-            Next
-        End Function
-
-        ''' <summary>Every control item, hidden ones too.</summary>
-        Friend Iterator Function EveryItem() As IEnumerable(Of LayoutControlItem)
-            For Each item In Items
-                If TypeOf item Is LayoutControlItem Then Yield DirectCast(item, LayoutControlItem)
-                If TypeOf item Is LayoutControlGroup Then
-                    For Each inner In DirectCast(item, LayoutControlGroup).EveryItem()
+                    For Each inner In DirectCast(item, LayoutControlGroup).AllItems(hiddenToo)
                         Yield inner
                     Next
                 End If
@@ -167,7 +155,7 @@ Namespace DevExpress.XtraLayout
 
         ''' <summary>The item that shows a control; Nothing when none.</summary>
         Public Function GetItemByControl(c As Control) As LayoutControlItem
-            Return _root?.EveryItem().FirstOrDefault(Function(i) i.Control Is c)
+            Return _root?.AllItems(True).FirstOrDefault(Function(i) i.Control Is c)
         End Function
 
         Private Function LabelOf(item As LayoutControlItem) As Label
@@ -187,7 +175,7 @@ Namespace DevExpress.XtraLayout
             SuspendLayout()
             Try
                 Dim shown = _root.AllItems().Where(Function(i) i.Control IsNot Nothing).ToList()
-                For Each item In _root.EveryItem().Where(Function(i) i.Control IsNot Nothing)
+                For Each item In _root.AllItems(True).Where(Function(i) i.Control IsNot Nothing)
                     If item.Control.Parent IsNot Me Then Controls.Add(item.Control)
                     item.Control.Visible = shown.Contains(item)
                     If _labels.ContainsKey(item) Then _labels(item).Visible = False

@@ -6,6 +6,7 @@
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Text.RegularExpressions
+Imports DevExpress.Data
 Imports DevExpress.Export
 Imports DevExpress.Utils
 
@@ -31,11 +32,7 @@ Namespace DevExpress.XtraReports.UI
 
         ''' <summary>The rows of the data source: a DataTable, DataView or the first table of a DataSet.</summary>
         Private Function Rows() As DataView
-            If TypeOf DataSource Is DataView Then Return DirectCast(DataSource, DataView)
-            If TypeOf DataSource Is DataTable Then Return DirectCast(DataSource, DataTable).DefaultView
-            Dim ds = TryCast(DataSource, DataSet)
-            If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then Return ds.Tables(0).DefaultView
-            Return New DataTable().DefaultView
+            Return If(TryCast(DataRows.List(DataSource), DataView), New DataTable().DefaultView)
         End Function
 
         ''' <summary>The columns shown: those the layout binds that the rows have, else all.</summary>

@@ -369,9 +369,7 @@ Namespace DevExpress.XtraEditors.Repository
 
         ''' <summary>A new editor that uses these settings, as a bar's edit item shows it.</summary>
         Public Overridable Function CreateEditor() As BaseEdit
-            Dim editor As New TextEdit
-            If TypeOf Me Is RepositoryItemTextEdit Then editor.AttachProperties(Me)
-            Return editor
+            Return New TextEdit
         End Function
 
         ''' <summary>An editor of the given kind that shares these settings.</summary>
@@ -613,10 +611,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Overrides Function GetDisplayText(editValue As Object) As String
             If DisplayFormat.FormatString = "" AndAlso NumericFormat = "" AndAlso DataRows.IsNumber(editValue) Then Return CDec(editValue).ToString("n" & Precision)
             Return MyBase.GetDisplayText(editValue)
-        End Function
-
-        Public Overrides Function CreateEditor() As BaseEdit
-            Return Attach(New SpinEdit)
         End Function
     End Class
 
