@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ObredexCommon
 Imports ObredexCommon.Obredex.Enums
 
@@ -76,7 +75,7 @@ Public Class FrmListSipCarTests
         Dim frm = PaneldenAc(Function(p) p.btnSipCarAlis,
                              Sub(f)
                                  f.GridViewTedSipList.FocusedRowHandle = CariKodlari(f).IndexOf("TST-SC2")
-                                 GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.GridControl1, {EventArgs.Empty})
+                                 CiftTikla(f.GridControl1)
                              End Sub, baslik, kodlar)
         Assert.Equal("Bekleyen Alış Siparişleri - Tedarikçi Listesi", baslik)
         Assert.Equal({"TST-SC2"}, kodlar)

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ObredexCommon
 Imports ObredexCommon.Obredex.Enums
 
@@ -59,13 +58,12 @@ Public Class MusteriSikayetTests
     End Sub
 
     ''' <summary>A saved complaint, as the entry writes it (SIPSKAKTIF takes its default).</summary>
-    Private Shared Function Sikayet(evrakNo As String, gc As Integer, carKod As String, unvan As String, durum As String) As Integer
+    Private Shared Sub Sikayet(evrakNo As String, gc As Integer, carKod As String, unvan As String, durum As String)
         Sql("INSERT INTO RALROZO..SIPSIKAYET (SIPSKEVRAKNO, SIPSKTAR, SIPSKDURUM, SIPSKONCELIK, SIPSKGCFLAG, SIPSKSIPREFNO, SIPSKSIPTAKIPNO, SIPSKCARKOD, SIPSKCARUNVAN, SIPSKSTKKOD, SIPSKSTKCINS, SIPSKSTKBRM," &
             " SIPSKSIPMIKTAR, SIPSKTESMIKTAR, SIPSKACIKMIKTAR, SIPSKMIKTAR, SIPSKTIP, SIPSKKAYKULKOD, SIPSKEKLEYEN)" &
             " VALUES (@P0, @P1, @P2, 'Normal', @P3, 0, '0', @P4, @P5, 'TST-SKV', 'SK Vida', 'ADET', 0, 0, 4, 4, 'Çizik', 'ADMIN', 'ADMIN')",
             evrakNo, Date.Today, durum, gc, carKod, unvan)
-        Return CInt(Deger("SELECT SIPSKREFNO FROM RALROZO..SIPSIKAYET WHERE SIPSKEVRAKNO=@P0", evrakNo))
-    End Function
+    End Sub
 
 
     Private Shared Function Numaralar(l As FrmMusteriSikayetList) As List(Of String)
@@ -157,7 +155,7 @@ Public Class MusteriSikayetTests
                                            f.btnKaydet.PerformClick()
                                            f.Close()
                                        End Sub)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l.GridControlList, {EventArgs.Empty})
+        CiftTikla(l.GridControlList)
         Assert.Equal(no & " TST-SK1 TST-SKV 4 Yeni Çizik Şikayet Yönetimi (Satış)", yuklenen)
         Assert.Equal({"foto.txt"}, dosyalar)
         Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..SIPSIKAYET WHERE SIPSKCARKOD='TST-SK1'")))

@@ -46,6 +46,12 @@ Public Module Oturum
         f.txtodemesekli.SelectedIndex = 1
     End Sub
 
+    ''' <summary>Saves an order slip (its "Kaydet") and gives the order's reference, 0 when not saved.</summary>
+    Public Function Kaydet(f As FrmSiparis) As Integer
+        f.btnKaydet.PerformClick()
+        Return If(f.txtsipfisrefno.Text = "", 0, CInt(f.txtsipfisrefno.Text))
+    End Function
+
     ''' <summary>What a user does in the export dialog to write the rows shown as CSV into dosya.</summary>
     Public Function CsvOlarak(dosya As String) As Action(Of ObredexForms.FrmExport)
         Return Sub(d)
@@ -76,6 +82,11 @@ Public Module Oturum
             Return komut.ExecuteScalar()
         End Using
     End Function
+
+    ''' <summary>Double-clicks a control, as the mouse does.</summary>
+    Public Sub CiftTikla(c As Control)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
 
     ''' <summary>Presses a key on a control, as the keyboard does.</summary>
     Public Sub TusBas(c As Control, tus As Keys)

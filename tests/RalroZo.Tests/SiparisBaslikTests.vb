@@ -61,11 +61,6 @@ Public Class SiparisBaslikTests
         v.SetRowCellValue(0, "SIPHARFIYAT", 12.5D)
     End Sub
 
-    Private Shared Function Kaydet(f As FrmSiparis) As Integer
-        f.btnKaydet.PerformClick()
-        Return If(f.txtsipfisrefno.Text = "", 0, CInt(f.txtsipfisrefno.Text))
-    End Function
-
     ''' <summary>The saved order opened again in a new slip, as the order list does.</summary>
     Private Shared Function SiparisiAc(refNo As Integer) As FrmSiparis
         Dim f = YeniSiparis()

@@ -47,11 +47,6 @@ Public Class SiparisGirisTests
         End If
     End Sub
 
-    Private Shared Function Kaydet(f As FrmSiparis) As Integer
-        f.btnKaydet.PerformClick()
-        Return If(f.txtsipfisrefno.Text = "", 0, CInt(f.txtsipfisrefno.Text))
-    End Function
-
     Private Shared Function Kodlar(f As FrmSiparis) As String()
         Dim v = f.FrmSipFisGridView1
         Return Enumerable.Range(0, v.DataRowCount).Select(Function(i) v.GetRowCellValue(i, "SIPHARSTKKOD").ToString).Where(Function(k) k <> "").ToArray

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports DevExpress.XtraGrid.Views.Grid
 Imports ObredexCommon
 Imports ObredexCommon.Obredex.Enums
@@ -92,10 +91,6 @@ Public Class SiparisKalemListTests
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         End While
-    End Sub
-
-    Private Shared Sub CiftTikla(c As Control)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     <Fact>

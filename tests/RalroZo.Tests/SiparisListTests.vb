@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ObredexCommon
 Imports ObredexCommon.Obredex.Editors
 Imports ObredexCommon.Obredex.Enums
@@ -147,7 +146,7 @@ Public Class SiparisListTests
     Public Sub CiftTiklamaSiparisiFisteAcar()
         Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisKapamaListe)
         l.FrmSipListGridView1.FocusedRowHandle = Satir(l, "K2")
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l.GridControl1, {EventArgs.Empty})
+        CiftTikla(l.GridControl1)
         Dim fis = Application.OpenForms.OfType(Of FrmSiparis).Single
         Assert.Equal(CStr(R("K2")), fis.txtsipfisrefno.Text)
         Assert.Equal("TST-L12-C2", fis.txtcarkod.Text)
@@ -156,10 +155,7 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub F7SecicisiOdaktakiSiparisiFiseVerir()
-        Using panel = Ac(New frmPanel)
-            panel.btnSatisSiparisi.PerformClick()
-        End Using
-        Dim fis = Application.OpenForms.OfType(Of FrmSiparis).Single
+        Dim fis = PaneldenAc(Of FrmSiparis)(Function(p) p.btnSatisSiparisi)
         Dim secici As FrmSiparisList = Nothing
         AcilincaYap(Of FrmSiparisList)(Sub(l)
                                            secici = l

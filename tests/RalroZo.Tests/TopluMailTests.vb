@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -54,12 +53,7 @@ Public Class TopluMailTests
     Private Shared Sub Doldur(frm As FrmTopluMail, konu As String)
         frm.GridView1.ClearSelection()
         frm.GridView1.SelectRow(0)
-        Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString),
-              komut As New SqlCommand("SELECT DESID FROM RALROZO..OBREDEX_DESIGN WHERE DESMODUL=@M AND DESNAME='Sipariş Formu'", baglanti)
-            komut.Parameters.AddWithValue("@M", CInt(Obredex.Enums.Design.Moduller.SiparisMail))
-            baglanti.Open()
-            frm.txtDizaynName.EditValue = CInt(komut.ExecuteScalar())
-        End Using
+        frm.txtDizaynName.EditValue = CInt(Deger("SELECT DESID FROM RALROZO..OBREDEX_DESIGN WHERE DESMODUL=@P0 AND DESNAME='Sipariş Formu'", CInt(Obredex.Enums.Design.Moduller.SiparisMail)))
         frm.txtKonu.Text = konu
         frm.txtMesaj.HtmlText = "<p>Sayın KOD2, KOD1 numaralı siparişinizin formu ektedir. {KOD4} [KOD3]</p>"
     End Sub
@@ -69,14 +63,8 @@ Public Class TopluMailTests
     End Function
 
     Private Shared Function Etkinlikler() As Integer
-        Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString),
-              komut As New SqlCommand("SELECT COUNT(*) FROM RALROZO..TEKAKT T INNER JOIN RALROZO..TEKAKTILG I ON I.TEKAKTILGREFNO=T.TEKAKTREFNO AND I.TEKAKTILGSIRANO=T.TEKAKTSIRANO" &
-                                      " AND I.TEKAKTILGMODUL=T.TEKAKTMODUL WHERE T.TEKAKTREFNO=@R AND T.TEKAKTMODUL=@M", baglanti)
-            komut.Parameters.AddWithValue("@R", _refNo)
-            komut.Parameters.AddWithValue("@M", CInt(Obredex.Enums.Moduller.Siparisler))
-            baglanti.Open()
-            Return CInt(komut.ExecuteScalar())
-        End Using
+        Return CInt(Deger("SELECT COUNT(*) FROM RALROZO..TEKAKT T INNER JOIN RALROZO..TEKAKTILG I ON I.TEKAKTILGREFNO=T.TEKAKTREFNO AND I.TEKAKTILGSIRANO=T.TEKAKTSIRANO" &
+                          " AND I.TEKAKTILGMODUL=T.TEKAKTMODUL WHERE T.TEKAKTREFNO=@P0 AND T.TEKAKTMODUL=@P1", _refNo, CInt(Obredex.Enums.Moduller.Siparisler)))
     End Function
 
     <Fact>
