@@ -20,13 +20,10 @@ Public Class FrmCariKart
     Private Shared ReadOnly Basliklar As New Dictionary(Of PotType, String) From {
         {PotType.Verici, "Verici"}, {PotType.Alici, "Alıcı"}, {PotType.Ted, "Tedarikçi"}, {PotType.Tal, "Talep Eden"}}
 
-    Public ReadOnly Property Tip As PotType
-
     Public Sub New(modul As Integer, tip As PotType)
         MyBase.New(If(modul = Obredex.Enums.Moduller.Cari, "Cari Kart", "Potansiyel Cari Kart") & " - " & Basliklar(tip),
                    Islemler.SirketName & If(modul = Obredex.Enums.Moduller.Cari, "..CARKART", "..SATKART"), Onek(modul) & "KOD", Alanlar(Onek(modul)),
                    {{Onek(modul) & "CALFLAG", 1}})
-        Me.Tip = tip
     End Sub
 
     Private Shared Function Onek(modul As Integer) As String

@@ -25,6 +25,19 @@ Public Class EvrakTanim
         Me.Modul = modul
     End Sub
 
+    ''' <summary>Shows a document form's list with only the captioned columns, under their captions, amounts as N2 at the right.</summary>
+    Friend Shared Sub Kolonlar(liste As DataGridView, basliklar As Dictionary(Of String, String))
+        For Each k As DataGridViewColumn In liste.Columns
+            Dim baslik As String = Nothing
+            k.Visible = basliklar.TryGetValue(k.DataPropertyName, baslik)
+            If k.Visible Then k.HeaderText = baslik
+            If k.ValueType Is GetType(Decimal) Then
+                k.DefaultCellStyle.Format = "N2"
+                k.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            End If
+        Next
+    End Sub
+
     Public ReadOnly Property FisTablo As String
         Get
             Return Onek & "FIS"
@@ -121,8 +134,6 @@ Public Class FrmEvrakOlustur
     Public ReadOnly btnOnayla As New Button With {.AutoSize = True}
     Public ReadOnly btnVazgec As New Button With {.Text = "Vazgeç", .AutoSize = True, .DialogResult = DialogResult.Cancel}
     Private ReadOnly lblToplam As New Label With {.AutoSize = True, .Padding = New Padding(12, 8, 0, 0)}
-    ''' <summary>The references of the documents made by the last confirm.</summary>
-    Public ReadOnly Property Olusanlar As New List(Of Integer)
     ''' <summary>The document numbers of the documents made by the last confirm.</summary>
     Public ReadOnly Property OlusanEvrakNolar As New List(Of String)
     Protected ReadOnly Msg As Messages
@@ -173,13 +184,6 @@ Public Class FrmEvrakOlustur
         Return New Label With {.Text = metin, .AutoSize = True, .Padding = New Padding(6, 6, 0, 0)}
     End Function
 
-    ''' <summary>The open lines of the orders, with SEC (taken) and MIKTAR (quantity to write).</summary>
-    Public ReadOnly Property Satirlar As DataTable
-        Get
-            Return _satirlar
-        End Get
-    End Property
-
     ''' <summary>Reads the open lines of the firm orders handed in.</summary>
     Public Sub Getir()
         Dim dt As New DataTable
@@ -222,15 +226,9 @@ Public Class FrmEvrakOlustur
             {"SIPFISCARUNVAN", "Cari Ünvanı"}, {"SIPHARSTKKOD", "Kod"}, {"SIPHARSTKCINS", "Cinsi"}, {"SIPHARSTKBRM", "Birim"},
             {"SIPHARDEPOKOD", "Depo"}, {"SIPHARMIKTAR", "Sipariş Miktarı"}, {"SIPHARTESMIKTAR", "Teslim Edilen"},
             {"ACIKMIKTAR", "Açık Miktar"}, {"MIKTAR", Tanim.Ad & " Miktarı"}, {"SIPHARFIYAT", "Fiyat"}, {"SIPHARDOVKOD", "Döviz"}}
+        EvrakTanim.Kolonlar(Liste, basliklar)
         For Each k As DataGridViewColumn In Liste.Columns
-            Dim baslik As String = Nothing
-            k.Visible = basliklar.TryGetValue(k.DataPropertyName, baslik)
-            If k.Visible Then k.HeaderText = baslik
             k.ReadOnly = Tam OrElse Not (k.DataPropertyName = "SEC" OrElse k.DataPropertyName = "MIKTAR")
-            If k.ValueType Is GetType(Decimal) Then
-                k.DefaultCellStyle.Format = "N2"
-                k.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            End If
         Next
     End Sub
 
@@ -288,7 +286,6 @@ Public Class FrmEvrakOlustur
     ''' the connection handed in; False (with a message) when there is nothing valid to write.
     ''' </summary>
     Public Function Kaydet() As Boolean
-        Olusanlar.Clear()
         OlusanEvrakNolar.Clear()
         Dim secilen = Secilenler()
         If secilen.Count = 0 Then
@@ -318,13 +315,12 @@ Public Class FrmEvrakOlustur
                         If CInt(Veri.Deger(kmt, "SELECT COUNT(*) FROM " & Tablo(Tanim.FisTablo) & " WHERE " & Kolon("FISEVRAKNO") & "=@NO", "@NO", no)) > 0 Then
                             Throw New InvalidOperationException("Bu evrak numarası kullanılmış: " & no)
                         End If
-                        Olusanlar.Add(EvrakYaz(kmt, grup.ToList, no, tarih))
+                        EvrakYaz(kmt, grup.ToList, no, tarih)
                         OlusanEvrakNolar.Add(no)
                     Next
                     tr.Commit()
                 Catch
                     tr.Rollback()
-                    Olusanlar.Clear()
                     OlusanEvrakNolar.Clear()
                     Throw
                 End Try
@@ -343,8 +339,8 @@ Public Class FrmEvrakOlustur
         Return Tanim.Onek & ad
     End Function
 
-    ''' <summary>Writes one document from lines of one customer and direction; returns its reference.</summary>
-    Private Function EvrakYaz(kmt As SqlCommand, satirlar As List(Of DataRow), evrakNo As String, tarih As Date) As Integer
+    ''' <summary>Writes one document from lines of one customer and direction.</summary>
+    Private Sub EvrakYaz(kmt As SqlCommand, satirlar As List(Of DataRow), evrakNo As String, tarih As Date)
         Dim ilk = satirlar(0)
         Dim gcFlag = CInt(Veri.Sayi(ilk("SIPFISGCFLAG")))
         Dim refNo = CInt(Veri.Sayi(Veri.Deger(kmt, "SELECT ISNULL(MAX(" & Kolon("FISREFNO") & "),0)+1 FROM " & Tablo(Tanim.FisTablo) & " WITH(UPDLOCK)"))) 
@@ -398,8 +394,7 @@ Public Class FrmEvrakOlustur
                           " AND H.SIPHARSTKKOD<>'' AND H.SIPHARMIKTAR>0 AND H.SIPHARTESFLAG=0) THEN 0 ELSE 1 END WHERE SIPFISREFNO=@SIPREF",
                           "@REFNO", refNo, "@TARIH", tarih, "@SIPREF", sipRef)
         Next
-        Return refNo
-    End Function
+    End Sub
 End Class
 
 ''' <summary>Shows a document made from orders: its header and its lines.</summary>
@@ -410,7 +405,6 @@ Public Class FrmEvrakGoster
         .RowHeadersVisible = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells}
     Private ReadOnly Ust As New TableLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True, .ColumnCount = 4, .Padding = New Padding(6)}
     Protected ReadOnly Msg As Messages
-    Private _baslik As DataRow
     Private _satirlar As New DataTable
 
     Public Sub New(tanim As EvrakTanim)
@@ -431,23 +425,8 @@ Public Class FrmEvrakGoster
             {h & "SIRANO", "Sıra"}, {h & "STKKOD", "Kod"}, {h & "STKCINS", "Cinsi"}, {h & "STKBRM", "Birim"}, {h & "DEPOKOD", "Depo"},
             {h & "MIKTAR", "Miktar"}, {h & "FIYAT", "Fiyat"}, {h & "TUTAR", "Tutar"}, {h & "KDVYUZ", "KDV %"}, {h & "KDVTUTAR", "KDV Tutarı"},
             {h & "DOVKOD", "Döviz"}, {"SIPARISNO", "Sipariş No"}, {h & "TAKIPNO", "Takip No"}}
-        For Each k As DataGridViewColumn In Liste.Columns
-            Dim b As String = Nothing
-            k.Visible = basliklar.TryGetValue(k.DataPropertyName, b)
-            If k.Visible Then k.HeaderText = b
-            If k.ValueType Is GetType(Decimal) Then
-                k.DefaultCellStyle.Format = "N2"
-                k.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            End If
-        Next
+        EvrakTanim.Kolonlar(Liste, basliklar)
     End Sub
-
-    ''' <summary>The document's header row (FIS), Nothing before Getir or when not found.</summary>
-    Public ReadOnly Property Baslik As DataRow
-        Get
-            Return _baslik
-        End Get
-    End Property
 
     ''' <summary>The document's lines (HAR), in line order.</summary>
     Public ReadOnly Property Satirlar As DataTable
@@ -469,21 +448,21 @@ Public Class FrmEvrakGoster
                                  "FTNO=F." & f & "TIPI),'') AS FISTIPACIKLAMA FROM " & Veri.Db(Tanim.FisTablo) & " F WITH(NOLOCK) WHERE F." & f & "REFNO=@REFNO", "@REFNO", refNo)
             _satirlar = Veri.Tablo("SELECT H.*, ISNULL((SELECT TOP 1 S.SIPFISEVRAKNO1 FROM " & Veri.Db("SIPFIS") & " S WHERE S.SIPFISREFNO=H." & h & "SIPREFNO),'') AS SIPARISNO FROM " &
                                    Veri.Db(Tanim.HarTablo) & " H WITH(NOLOCK) WHERE H." & h & "REFNO=@REFNO ORDER BY H." & h & "SIRANO", "@REFNO", refNo)
-            _baslik = If(fis.Rows.Count > 0, fis.Rows(0), Nothing)
+            Dim baslik = If(fis.Rows.Count > 0, fis.Rows(0), Nothing)
             Ust.Controls.Clear()
-            If _baslik Is Nothing Then
+            If baslik Is Nothing Then
                 Text = Tanim.Ad & " (" & refNo & ")"
                 Liste.DataSource = Nothing
                 Msg.Mesaj(refNo & " Numaralı " & Tanim.Ad & " Bulunamadı ...", True)
                 Return
             End If
-            Text = Tanim.Ad & " (" & Veri.Metin(_baslik(f & "EVRAKNO")) & ")"
-            Dim tarih = Veri.Tarih(_baslik(f & "TAR"))
-            For Each alan In {({"Evrak No", Veri.Metin(_baslik(f & "EVRAKNO"))}), ({"Tarih", If(tarih.HasValue, tarih.Value.ToString("dd.MM.yyyy"), "")}),
-                              ({"Fiş Tipi", Veri.Metin(_baslik("FISTIPACIKLAMA"))}), ({"Yön", If(CInt(Veri.Sayi(_baslik(f & "GCFLAG"))) = 1, "Alış", "Satış")}),
-                              ({"Cari Kodu", Veri.Metin(_baslik(f & "CARKOD"))}), ({"Cari Ünvanı", Veri.Metin(_baslik(f & "CARUNVAN"))}),
-                              ({"Açıklama", Veri.Metin(_baslik(f & "ACIKLAMA"))}), ({"Ara Toplam", Veri.Sayi(_baslik(f & "ARATOPLAM")).ToString("N2")}),
-                              ({"KDV", Veri.Sayi(_baslik(f & "KDVTUTARI")).ToString("N2")}), ({"Genel Toplam", Veri.Sayi(_baslik(f & "GENTOPLAM")).ToString("N2")})}
+            Text = Tanim.Ad & " (" & Veri.Metin(baslik(f & "EVRAKNO")) & ")"
+            Dim tarih = Veri.Tarih(baslik(f & "TAR"))
+            For Each alan In {({"Evrak No", Veri.Metin(baslik(f & "EVRAKNO"))}), ({"Tarih", If(tarih.HasValue, tarih.Value.ToString("dd.MM.yyyy"), "")}),
+                              ({"Fiş Tipi", Veri.Metin(baslik("FISTIPACIKLAMA"))}), ({"Yön", If(CInt(Veri.Sayi(baslik(f & "GCFLAG"))) = 1, "Alış", "Satış")}),
+                              ({"Cari Kodu", Veri.Metin(baslik(f & "CARKOD"))}), ({"Cari Ünvanı", Veri.Metin(baslik(f & "CARUNVAN"))}),
+                              ({"Açıklama", Veri.Metin(baslik(f & "ACIKLAMA"))}), ({"Ara Toplam", Veri.Sayi(baslik(f & "ARATOPLAM")).ToString("N2")}),
+                              ({"KDV", Veri.Sayi(baslik(f & "KDVTUTARI")).ToString("N2")}), ({"Genel Toplam", Veri.Sayi(baslik(f & "GENTOPLAM")).ToString("N2")})}
                 Ust.Controls.Add(New Label With {.Text = alan(0), .AutoSize = True, .Font = New Font(Font, FontStyle.Bold)})
                 Ust.Controls.Add(New Label With {.Text = alan(1), .AutoSize = True, .Name = "lbl" & alan(0).Replace(" ", "")})
             Next

@@ -26,13 +26,6 @@ Public Class userDetayTan
         Alan.Controls.Add(lblBos)
     End Sub
 
-    ''' <summary>The item numbers of the fields shown, in order.</summary>
-    Public ReadOnly Property Alanlar As List(Of Integer)
-        Get
-            Return _editorler.Keys.ToList
-        End Get
-    End Property
-
     ''' <summary>
     ''' Shows the fields defined for the module with the record's saved values; a reference of -1 (a
     ''' new record) shows them empty.
@@ -75,20 +68,11 @@ Public Class userDetayTan
 
     ''' <summary>
     ''' Writes the values shown as the record's values on the caller's command (its connection and
-    ''' transaction; a new connection when Nothing). islem 1 replaces the saved values with the
-    ''' filled fields, 2 deletes the record's values.
+    ''' transaction). islem 1 replaces the saved values with the filled fields, 2 deletes the
+    ''' record's values.
     ''' </summary>
     Public Sub Kaydet(refNo As Integer, modul As Moduller, kod As String, islem As Integer, com As SqlCommand)
-        If com Is Nothing Then
-            Using bag = Veri.YeniBaglanti()
-                bag.Open()
-                Yaz(New SqlCommand With {.Connection = bag}, refNo, modul, kod, islem)
-            End Using
-        Else
-            Using kmt As New SqlCommand With {.Connection = com.Connection, .Transaction = com.Transaction}
-                Yaz(kmt, refNo, modul, kod, islem)
-            End Using
-        End If
+        Yaz(com, refNo, modul, kod, islem)
     End Sub
 
     Private Sub Yaz(kmt As SqlCommand, refNo As Integer, modul As Moduller, kod As String, islem As Integer)

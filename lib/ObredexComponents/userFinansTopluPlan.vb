@@ -87,7 +87,7 @@ Public Class userFinansTopluPlan
                                       "@ISLEM", Veri.Metin(GridViewFinansOdemePlan.GetRowCellValue(i, "FINPLNISLEM")),
                                       "@KATEGORI", Veri.Metin(GridViewFinansOdemePlan.GetRowCellValue(i, "FINPLNKATEGORI")),
                                       "@DOVIZ", Veri.Metin(GridViewFinansOdemePlan.GetRowCellValue(i, "FINPLNDDOVIZKODU")),
-                                      "@VADE", If(vade.HasValue, vade.Value, New Date(1900, 1, 1)), "@TUTAR", tutar,
+                                      "@VADE", If(vade.HasValue, vade.Value, Obredex.Data.Eta.Tarih.Bos), "@TUTAR", tutar,
                                       "@ACIKLAMA", Veri.Metin(GridViewFinansOdemePlan.GetRowCellValue(i, "FINPLNACIKLAMA")), "@KULKOD", Islemler.KulKod)
                     Next
                     tr.Commit()

@@ -9,7 +9,6 @@ Public Class userStokBakiye
         .AllowUserToDeleteRows = False, .RowHeadersVisible = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
         .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, .BackgroundColor = SystemColors.Window}
     Private ReadOnly Msg As New Messages(Islemler.ApplicationName)
-    Private _stkKod As String = ""
     Private _tablo As DataTable = BosTablo()
 
     Public Sub New()
@@ -17,13 +16,6 @@ Public Class userStokBakiye
         AddHandler Liste.DataBindingComplete, Sub() Basliklar()
         Liste.DataSource = _tablo
     End Sub
-
-    ''' <summary>The product shown; empty when none.</summary>
-    Public ReadOnly Property StkKod As String
-        Get
-            Return _stkKod
-        End Get
-    End Property
 
     ''' <summary>The rows shown: one per warehouse and the total row (DEPKOD "TOPLAM").</summary>
     Public ReadOnly Property Tablo As DataTable
@@ -35,9 +27,9 @@ Public Class userStokBakiye
     ''' <summary>Shows the balance of the product per warehouse; an empty code clears the list.</summary>
     Public Sub Getir(stkKod As String)
         Try
-            _stkKod = If(stkKod, "").Trim
+            Dim kod = If(stkKod, "").Trim
             Dim dt = BosTablo()
-            If _stkKod <> "" Then
+            If kod <> "" Then
                 Dim okunan = Veri.Tablo(
                     "SELECT H.DEPKOD, ISNULL((SELECT TOP 1 DEPADI FROM " & Veri.Db("DEPO") & " D WHERE D.DEPKOD=H.DEPKOD),'') AS DEPADI," &
                     " SUM(H.GIRIS) AS GIRIS, SUM(H.CIKIS) AS CIKIS, SUM(H.ALINAN) AS ALINAN, SUM(H.VERILEN) AS VERILEN FROM (" &
@@ -51,7 +43,7 @@ Public Class userStokBakiye
                     " CASE WHEN SIPHARGCFLAG=1 THEN SIPHARMIKTAR-SIPHARTESMIKTAR ELSE 0 END AS VERILEN" &
                     " FROM " & Veri.Db("SIPHAR") & " WITH(NOLOCK) INNER JOIN " & Veri.Db("SIPFIS") & " WITH(NOLOCK) ON SIPFISREFNO=SIPHARREFNO" &
                     " WHERE SIPHARSTKKOD=@STKKOD AND SIPHARKODTIP=1 AND SIPHARAKFLAG=1 AND SIPHARTESFLAG=0 AND SIPFISKESINFLAG=1" &
-                    ") H GROUP BY H.DEPKOD ORDER BY H.DEPKOD", "@STKKOD", _stkKod)
+                    ") H GROUP BY H.DEPKOD ORDER BY H.DEPKOD", "@STKKOD", kod)
                 For Each r As DataRow In okunan.Rows
                     Satir(dt, Veri.Metin(r("DEPKOD")), Veri.Metin(r("DEPADI")), Veri.Sayi(r("GIRIS")), Veri.Sayi(r("CIKIS")), Veri.Sayi(r("ALINAN")), Veri.Sayi(r("VERILEN")))
                 Next

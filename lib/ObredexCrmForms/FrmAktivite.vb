@@ -145,7 +145,7 @@ Public Class FrmAktivite
                                       " VALUES (@REFNO, @MODUL, @SIRA, @KOD, @TARIH, @DURUM, @NEDEN, @NOT, @NOT, @TAMAM, @HATIRLAT, @HATTAR, @HATNOT, @KULKOD, GETDATE(), @KULKOD, GETDATE())",
                                       "@REFNO", _refNo, "@MODUL", CInt(_modul), "@SIRA", sira, "@KOD", _kod, "@TARIH", dtTarih.Value, "@DURUM", cmbDurum.Text.Trim,
                                       "@NEDEN", txtNeden.Text.Trim, "@NOT", txtNot.Text.Trim, "@TAMAM", chkTamam.Checked, "@HATIRLAT", chkHatirlat.Checked,
-                                      "@HATTAR", If(chkHatirlat.Checked, dtHatirlat.Value, New Date(1900, 1, 1)), "@HATNOT", If(chkHatirlat.Checked, txtHatNot.Text.Trim, ""),
+                                      "@HATTAR", If(chkHatirlat.Checked, dtHatirlat.Value, Obredex.Data.Eta.Tarih.Bos), "@HATNOT", If(chkHatirlat.Checked, txtHatNot.Text.Trim, ""),
                                       "@KULKOD", Islemler.KulKod)
                         If txtIlgili.Text.Trim <> "" Then
                             Veri.Calistir(kmt, "INSERT INTO " & Veri.Db("TEKAKTILG") & " (TEKAKTILGSATKOD, TEKAKTILGREFNO, TEKAKTILGKOD, TEKAKTILGSIRANO, TEKAKTILGTAMAM, TEKAKTILGMODUL)" &

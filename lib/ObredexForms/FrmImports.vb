@@ -17,8 +17,6 @@ Public Class FrmImports
     Private ReadOnly _view As GridView
     Private _veri As DataTable
 
-    ''' <summary>The module the lines belong to.</summary>
-    Public ReadOnly Property Modul As Integer
     ''' <summary>The number of lines written by the last Aktar.</summary>
     Public ReadOnly Property AktarilanSayisi As Integer
 
@@ -32,7 +30,6 @@ Public Class FrmImports
 
     Public Sub New(view As GridView, modul As Integer)
         _view = view
-        _Modul = modul
         Text = "Dışarıdan Al"
         Size = New Size(820, 480)
         StartPosition = FormStartPosition.CenterParent

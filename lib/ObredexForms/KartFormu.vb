@@ -141,7 +141,7 @@ Public Class KartFormu
         If TypeOf ed Is CheckBox Then Return System.Convert.ChangeType(If(DirectCast(ed, CheckBox).Checked, 1, 0), If(tip Is GetType(Boolean), GetType(Boolean), tip))
         If TypeOf ed Is DateTimePicker Then
             Dim dp = DirectCast(ed, DateTimePicker)
-            Return If(dp.Checked, dp.Value.Date, New Date(1900, 1, 1))
+            Return If(dp.Checked, dp.Value.Date, Obredex.Data.Eta.Tarih.Bos)
         End If
         If Sayisal(_sema.Columns(kolon)) Then
             Dim metin = ed.Text.Trim
@@ -160,13 +160,6 @@ Public Class KartFormu
     Public ReadOnly Property Kod As String
         Get
             Return If(_editorler.ContainsKey(_anahtar), _editorler(_anahtar).Text.Trim, "")
-        End Get
-    End Property
-
-    ''' <summary>True while the shown card is not saved yet.</summary>
-    Public ReadOnly Property YeniKayit As Boolean
-        Get
-            Return _yeni
         End Get
     End Property
 

@@ -28,7 +28,7 @@ Public Class FrmDepoTalep
     Public ReadOnly btnKapat As New Button With {.Text = "Kapat", .Width = 90}
 
     ''' <summary>The reference of the request saved last; 0 before a save.</summary>
-    Public ReadOnly Property RefNo As Integer
+    Private _RefNo As Integer
 
     Public Sub New()
         Text = "Depo Talebi"

@@ -21,7 +21,7 @@ Public Class FrmRecete
     Public ReadOnly btnKapat As New Button With {.Text = "Kapat", .AutoSize = True, .DialogResult = DialogResult.Cancel}
     Private ReadOnly Msg As Messages
     Private ReadOnly _satirlar As DataTable
-    Private Shared ReadOnly DetayAlanlari As PropertyInfo() = GetType(TURTRECDETAY).GetProperties.Where(Function(p) p.CanWrite).ToArray
+    Private Shared ReadOnly DetayAlanlari As PropertyInfo() = GetType(TURTRECDETAY).GetProperties.Where(Function(p) p.CanWrite AndAlso Not p.PropertyType.IsGenericType).ToArray
     Private Shared ReadOnly Basliklar As New Dictionary(Of String, String) From {
         {"URTRECPARENT", "Yer"}, {"URTRECSATIRTIP", "Satır Tipi"}, {"URTRECSTKKOD", "Stok Kodu"}, {"URTRECSTKCINS", "Cinsi"}, {"URTRECSTKBRM", "Birim"},
         {"URTRECMIKTAR", "Miktar"}, {"URTRECKALITE", "Kalite"}, {"URTRECACIKLAMA", "Açıklama"}, {"URTRECISTASYON", "İstasyon"}, {"URTRECOPR", "Operasyon"},
@@ -55,13 +55,12 @@ Public Class FrmRecete
         chkKullanimda.Checked = Me.Recete.URTRECCALFLAG
         _satirlar = New DataTable("TURTRECDETAY")
         For Each p In DetayAlanlari
-            If p.PropertyType.IsGenericType Then Continue For
             _satirlar.Columns.Add(p.Name, p.PropertyType)
         Next
         For Each d In If(Me.Recete.TURTRECDETAY, New List(Of TURTRECDETAY))
             Dim r = _satirlar.NewRow
-            For Each k As DataColumn In _satirlar.Columns
-                r(k) = If(GetType(TURTRECDETAY).GetProperty(k.ColumnName).GetValue(d), DBNull.Value)
+            For Each p In DetayAlanlari
+                r(p.Name) = If(p.GetValue(d), DBNull.Value)
             Next
             _satirlar.Rows.Add(r)
         Next
@@ -111,9 +110,7 @@ Public Class FrmRecete
         For Each r As DataRow In _satirlar.Rows
             If r.RowState = DataRowState.Deleted Then Continue For
             Dim d As New TURTRECDETAY
-            For Each k As DataColumn In _satirlar.Columns
-                If Not IsDBNull(r(k)) Then GetType(TURTRECDETAY).GetProperty(k.ColumnName).SetValue(d, r(k))
-            Next
+            Obredex.Data.DataFill.Nesne(d, r)
             d.URTRECKOD = Recete.URTRECKOD
             detaylar.Add(d)
         Next
@@ -152,11 +149,10 @@ Public Class FrmRecete
                                       " VALUES (@KOD, @MAMKOD, @MAMCINS, @TIPI, @ACIKLAMA, @ACIKLAMA2, @CALFLAG)",
                                       "@KOD", Recete.URTRECKOD, "@MAMKOD", Recete.URTRECMAMKOD, "@MAMCINS", Recete.URTRECMAMCINS, "@TIPI", Recete.URTRECTIPI,
                                       "@ACIKLAMA", Recete.URTRECACIKLAMA, "@ACIKLAMA2", Recete.URTRECACIKLAMA2, "@CALFLAG", Recete.URTRECCALFLAG)
-                        Dim alanlar = DetayAlanlari.Where(Function(p) Not p.PropertyType.IsGenericType).ToList
-                        Dim sql = "INSERT INTO " & Veri.Db("TURTRECDETAY") & " (" & String.Join(", ", alanlar.Select(Function(p) p.Name)) & ") VALUES (" &
-                                  String.Join(", ", alanlar.Select(Function(p) "@" & p.Name)) & ")"
+                        Dim sql = "INSERT INTO " & Veri.Db("TURTRECDETAY") & " (" & String.Join(", ", DetayAlanlari.Select(Function(p) p.Name)) & ") VALUES (" &
+                                  String.Join(", ", DetayAlanlari.Select(Function(p) "@" & p.Name)) & ")"
                         For Each d In Recete.TURTRECDETAY
-                            Veri.Calistir(kmt, sql, alanlar.SelectMany(Function(p) {CObj("@" & p.Name), If(p.GetValue(d), CObj(""))}).ToArray)
+                            Veri.Calistir(kmt, sql, DetayAlanlari.SelectMany(Function(p) {CObj("@" & p.Name), If(p.GetValue(d), CObj(""))}).ToArray)
                         Next
                         tr.Commit()
                     Catch
