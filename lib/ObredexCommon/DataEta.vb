@@ -55,6 +55,20 @@ Namespace Obredex.Data.Eta
             End Using
         End Function
 
+        ''' <summary>The rows of a query on a new connection of the program's database, outside any pending transaction.</summary>
+        Public Shared Function Tablo(sql As String, ParamArray degerler() As Object) As DataTable
+            Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString)
+                Return Tablo(New SqlCommand With {.Connection = baglanti}, sql, degerler)
+            End Using
+        End Function
+
+        ''' <summary>The first value of a query on a new connection of the program's database; Nothing for no row or NULL.</summary>
+        Public Shared Function Deger(sql As String, ParamArray degerler() As Object) As Object
+            Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString)
+                Return Deger(New SqlCommand With {.Connection = baglanti}, sql, degerler)
+            End Using
+        End Function
+
         Friend Shared Function Sayi(deger As Object) As Decimal
             If deger Is Nothing OrElse IsDBNull(deger) OrElse deger.ToString.Trim = "" Then Return 0D
             Return System.Convert.ToDecimal(deger)
@@ -287,20 +301,20 @@ Namespace Obredex.Data.Eta
             Next
             ' What each document kind delivered, per order line: by (order, tracking no) and by (order, line no).
             Dim belgeler As New Dictionary(Of String, Tuple(Of Decimal, Date))(StringComparer.OrdinalIgnoreCase)
+            Dim anahtar = Function(refNo As Object, takipNo As String, sira As Object) refNo.ToString & If(takipNo <> "", "|T|" & takipNo, "|S|" & sira.ToString)
             For Each onek In {"IRS", "FAT"}
                 Dim h = onek & "HAR", f = onek & "FIS"
                 For Each satir As DataRow In VeriErisim.Tablo(_komut, "SELECT H." & h & "SIPREFNO R, H." & h & "SIPSIRANO S, H." & h & "TAKIPNO T, SUM(H." & h & "TESMIKTAR) Q, MAX(F." & f & "TAR) SONTAR " &
                                                               "FROM " & VeriErisim.Sirket(h) & " H JOIN " & VeriErisim.Sirket(f) & " F ON F." & f & "REFNO=H." & h & "REFNO " &
                                                               "WHERE H." & h & "SIPREFNO IN (SELECT SIPHARREFNO FROM " & har & " WHERE" & musteri & ") " &
                                                               "GROUP BY H." & h & "SIPREFNO, H." & h & "SIPSIRANO, H." & h & "TAKIPNO", "@CARKOD", carKod, "@GCFLAG", gcFlag).Rows
-                    Dim takipNo = satir("T").ToString.Trim
-                    Dim anahtar = satir("R").ToString & If(takipNo <> "", "|T|" & takipNo, "|S|" & satir("S").ToString)
+                    Dim belge = anahtar(satir("R"), satir("T").ToString.Trim, satir("S"))
                     Dim onceki As Tuple(Of Decimal, Date) = Nothing
                     Dim miktar = VeriErisim.Sayi(satir("Q")), tarih = CDate(satir("SONTAR"))
-                    If belgeler.TryGetValue(anahtar, onceki) Then
-                        belgeler(anahtar) = Tuple.Create(onceki.Item1 + miktar, If(onceki.Item2 > tarih, onceki.Item2, tarih))
+                    If belgeler.TryGetValue(belge, onceki) Then
+                        belgeler(belge) = Tuple.Create(onceki.Item1 + miktar, If(onceki.Item2 > tarih, onceki.Item2, tarih))
                     Else
-                        belgeler(anahtar) = Tuple.Create(miktar, tarih)
+                        belgeler(belge) = Tuple.Create(miktar, tarih)
                     End If
                 Next
             Next
@@ -314,7 +328,7 @@ Namespace Obredex.Data.Eta
                 Dim kapama As DataRow = Nothing
                 If CInt(VeriErisim.Sayi(satir("SIPHARAKFLAG"))) = 1 AndAlso takipNo <> "" Then kapamalar.TryGetValue(takipNo, kapama)
                 Dim belge As Tuple(Of Decimal, Date) = Nothing
-                belgeler.TryGetValue(satir("SIPHARREFNO").ToString & If(takipNo <> "", "|T|" & takipNo, "|S|" & satir("SIPHARSIRANO").ToString), belge)
+                belgeler.TryGetValue(anahtar(satir("SIPHARREFNO"), takipNo, satir("SIPHARSIRANO")), belge)
                 Dim miktar1 = VeriErisim.Sayi(satir("SIPHARMIKTAR"))
                 Dim belgeMiktar = If(belge Is Nothing, 0D, belge.Item1)
                 Dim sonTar = Tarih.Bos

@@ -110,11 +110,6 @@ Public Module Islemler
             Return If(_degerler.TryGetValue(ad, d), d, varsayilan)
         End Function
 
-        ''' <summary>Reads the values again at the next use (after the parameters were changed).</summary>
-        Public Shared Sub Yenile()
-            _degerler = Nothing
-        End Sub
-
         Public Shared ReadOnly Property Miktar As Integer
             Get
                 Return Deger(NameOf(Miktar), 2)

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace Obredex.Forms
     ''' <summary>
     ''' The pickers' one base: lists a table with a search box; Enter or a double-click hands the
@@ -62,15 +60,9 @@ Namespace Obredex.Forms
             Dim ara = txtAra.Text.Trim
             If ara <> "" Then sql &= " AND (" & String.Join(" OR ", _araKolonlari.Select(Function(k) k & " LIKE @ARA")) & ")"
             sql &= " ORDER BY " & _siralama
-            Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString), adp As New SqlDataAdapter(sql, baglanti)
-                If ara <> "" Then adp.SelectCommand.Parameters.AddWithValue("@ARA", "%" & ara.Replace("*", "%") & "%")
-                For Each p In _parametreler
-                    adp.SelectCommand.Parameters.AddWithValue(p.Key, p.Value)
-                Next
-                Dim dt As New DataTable
-                adp.Fill(dt)
-                Liste.DataSource = dt
-            End Using
+            Dim prm = _parametreler.SelectMany(Function(p) {CObj(p.Key), p.Value}).ToList
+            If ara <> "" Then prm.InsertRange(0, {"@ARA", "%" & ara.Replace("*", "%") & "%"})
+            Liste.DataSource = Data.Eta.VeriErisim.Tablo(sql, prm.ToArray)
         End Sub
 
         ''' <summary>Hands the selected rows back in Result and closes with OK.</summary>

@@ -109,16 +109,10 @@ Namespace Obredex.Data.Eta.Manage
 
         ''' <summary>
         ''' The tracking-number counter of an order direction: SABITLER subject 8 (purchase, "A…") or
-        ''' 9 (sales, "S…"), for Genel.GetEtaEvrakNo. The counter row is made when missing.
+        ''' 9 (sales, "S…"), for Genel.GetEtaEvrakNo, whose VeriErisim.Sayac makes the counter row when missing.
         ''' </summary>
         Public Function Takip(komut As SqlCommand, yon As Integer) As EvrakSayaci
-            Dim sayac As New EvrakSayaci With {.Konu = If(yon = Gcflag.GIDEN, 8, 9), .Onek = If(yon = Gcflag.GIDEN, "A", "S")}
-            Dim tablo = VeriErisim.Sirket("SABITLER")
-            If CInt(VeriErisim.Sayi(VeriErisim.Deger(komut, "SELECT COUNT(*) FROM " & tablo & " WHERE SABITMODUL=@MODUL AND SABITKONU=@KONU",
-                                                     "@MODUL", CInt(Moduller.Tum_Siparisler), "@KONU", sayac.Konu))) = 0 Then
-                VeriErisim.Calistir(komut, "INSERT INTO " & tablo & " (SABITMODUL,SABITKONU,SABITINT) VALUES (@MODUL,@KONU,0)", "@MODUL", CInt(Moduller.Tum_Siparisler), "@KONU", sayac.Konu)
-            End If
-            Return sayac
+            Return New EvrakSayaci With {.Konu = If(yon = Gcflag.GIDEN, 8, 9), .Onek = If(yon = Gcflag.GIDEN, "A", "S")}
         End Function
 
         ''' <summary>
@@ -142,9 +136,10 @@ Namespace Obredex.Data.Eta.Manage
                 If fis.SIPFISREFNO <= 0 Then fis.SIPFISREFNO = Genel.GetEtaRefNo(Moduller.Tum_Siparisler, _komut, Islemler.SirketName)
                 Dim refNo = fis.SIPFISREFNO
                 If If(fis.SIPFISEVRAKNO1, "").Trim = "" Then fis.SIPFISEVRAKNO1 = New Genel(_komut).GetEtaEvrakNo(Moduller.Tum_Siparisler, EvrakNoSayaci(fis.SIPFISGCFLAG))
-                Dim kayitli = CInt(VeriErisim.Sayi(VeriErisim.Deger(_komut, "SELECT COUNT(*) FROM " & VeriErisim.Sirket("SIPFIS") & " WHERE SIPFISREFNO=@REFNO", "@REFNO", refNo))) > 0
+                Dim kayit = VeriErisim.Tablo(_komut, "SELECT SIPFISIRSFLAG, SIPFISFATFLAG FROM " & VeriErisim.Sirket("SIPFIS") & " WHERE SIPFISREFNO=@REFNO", "@REFNO", refNo).Rows
+                Dim kayitli = kayit.Count > 0
                 If kayitli Then
-                    Dim durum = VeriErisim.Tablo(_komut, "SELECT SIPFISIRSFLAG, SIPFISFATFLAG FROM " & VeriErisim.Sirket("SIPFIS") & " WHERE SIPFISREFNO=@REFNO", "@REFNO", refNo).Rows(0)
+                    Dim durum = kayit(0)
                     If VeriErisim.Sayi(durum("SIPFISIRSFLAG")) = 1 Then Throw New InvalidOperationException("İrsaliyeleşmiş Sipariş Fişi Yeniden Kayıt Edilemez ...")
                     If VeriErisim.Sayi(durum("SIPFISFATFLAG")) = 1 Then Throw New InvalidOperationException("Faturalaşmış Sipariş Fişi Yeniden Kayıt Edilemez ...")
                     ModelYazici.Guncelle(_komut, "SIPFIS", fis, FisKolonlari, "SIPFISREFNO")
@@ -165,10 +160,11 @@ Namespace Obredex.Data.Eta.Manage
                     SatirlariYaz(fis, satirlar)
                     OzellikleriYaz(refNo, If(fis.SIPHAROZELLIK, New List(Of TSTKHAROZELLIK)))
                 Else
-                    Dim kolonlar = HarFisKolonlari.Select(Function(k) k & "=@" & k.Replace("SIPHAR", "SIPFIS").Replace("SIPFISEVRAKNO", "SIPFISEVRAKNO1"))
-                    Dim degerler = ModelYazici.Degerler(fis, HarFisKolonlari.Select(Function(k) k.Replace("SIPHAR", "SIPFIS").Replace("SIPFISEVRAKNO", "SIPFISEVRAKNO1")))
+                    Dim ornek As New SIPHAR
+                    BasligiKopyala(fis, ornek)
+                    Dim degerler = ModelYazici.Degerler(ornek, HarFisKolonlari)
                     degerler.AddRange({"@REFNO", refNo})
-                    VeriErisim.Calistir(_komut, "UPDATE " & VeriErisim.Sirket("SIPHAR") & " SET " & String.Join(",", kolonlar) & " WHERE SIPHARREFNO=@REFNO", degerler.ToArray)
+                    VeriErisim.Calistir(_komut, "UPDATE " & VeriErisim.Sirket("SIPHAR") & " SET " & String.Join(",", HarFisKolonlari.Select(Function(k) k & "=@" & k)) & " WHERE SIPHARREFNO=@REFNO", degerler.ToArray)
                 End If
 
                 KayitBilgisi(refNo, kayitli)
@@ -223,6 +219,18 @@ Namespace Obredex.Data.Eta.Manage
             Next
         End Sub
 
+        ''' <summary>The header fields every line carries (HarFisKolonlari), from the order header.</summary>
+        Private Shared Sub BasligiKopyala(fis As SIPFIS, har As SIPHAR)
+            har.SIPHARTAR = fis.SIPFISTAR
+            har.SIPHARTIPI = fis.SIPFISTIPI
+            har.SIPHARGCFLAG = fis.SIPFISGCFLAG
+            har.SIPHARAKFLAG = fis.SIPFISAKFLAG
+            har.SIPHARKAYONC = fis.SIPFISKAYONC
+            har.SIPHARKAYNAK = fis.SIPFISKAYNAK
+            har.SIPHARCARKOD = fis.SIPFISCARKOD
+            har.SIPHAREVRAKNO = fis.SIPFISEVRAKNO1
+        End Sub
+
         ''' <summary>
         ''' Writes the order's lines again: each line takes the header's ref no and header fields, starts
         ''' with nothing delivered (Mizan.Siparis sets the balance), and its brand, packaging and sample
@@ -238,14 +246,7 @@ Namespace Obredex.Data.Eta.Manage
                 har.SIPHARREFNO = refNo
                 If har.SIPHARSIRANO <= 0 OrElse siralar.Contains(har.SIPHARSIRANO) Then har.SIPHARSIRANO = If(siralar.Count = 0, 1, siralar.Max + 1)
                 siralar.Add(har.SIPHARSIRANO)
-                har.SIPHARTAR = fis.SIPFISTAR
-                har.SIPHARTIPI = fis.SIPFISTIPI
-                har.SIPHARGCFLAG = fis.SIPFISGCFLAG
-                har.SIPHARAKFLAG = fis.SIPFISAKFLAG
-                har.SIPHARKAYONC = fis.SIPFISKAYONC
-                har.SIPHARKAYNAK = fis.SIPFISKAYNAK
-                har.SIPHARCARKOD = fis.SIPFISCARKOD
-                har.SIPHAREVRAKNO = fis.SIPFISEVRAKNO1
+                BasligiKopyala(fis, har)
                 ModelYazici.Ekle(_komut, "SIPHAR", har, HarKolonlari,
                                  "SIPHARKALMIKTAR", har.SIPHARMIKTAR, "SIPHARKALMIKTAR2", har.SIPHARMIKTAR2, "SIPHARKALMIKTAR3", har.SIPHARMIKTAR3,
                                  "SIPHARTESMIKTAR", 0D, "SIPHARTESFLAG", 0)

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports ObredexCommon.Obredex.Enums
 
 Namespace Obredex.Params
@@ -11,20 +10,10 @@ Namespace Obredex.Params
         Private Sub New()
         End Sub
 
-        Private Shared Function Baglanti() As SqlConnection
-            Dim b As New SqlConnection(Islemler.Command.Connection.ConnectionString)
-            b.Open()
-            Return b
-        End Function
-
         ''' <summary>The parameter's value, trimmed; empty where it has no row.</summary>
         Public Shared Function Metin(modul As String, ad As String) As String
-            Using b = Baglanti(), komut As New SqlCommand("SELECT PARDEGER FROM " & Islemler.SirketName & "..PARAMETRE WITH(NOLOCK) WHERE PARMODUL=@MODUL AND PARADI=@AD", b)
-                komut.Parameters.AddWithValue("@MODUL", modul)
-                komut.Parameters.AddWithValue("@AD", ad)
-                Dim deger = komut.ExecuteScalar
-                Return If(deger Is Nothing OrElse IsDBNull(deger), "", deger.ToString.Trim)
-            End Using
+            Dim deger = Data.Eta.VeriErisim.Deger("SELECT PARDEGER FROM " & Islemler.SirketName & "..PARAMETRE WITH(NOLOCK) WHERE PARMODUL=@MODUL AND PARADI=@AD", "@MODUL", modul, "@AD", ad)
+            Return If(deger Is Nothing, "", deger.ToString.Trim)
         End Function
 
         ''' <summary>The parameter's whole-number value (a switch is 1 where on); 0 where it has no row or no number.</summary>
@@ -36,14 +25,9 @@ Namespace Obredex.Params
         ''' <summary>All the parameters of a module, by name.</summary>
         Public Shared Function Modul(modulAdi As String) As Dictionary(Of String, String)
             Dim sonuc As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-            Using b = Baglanti(), komut As New SqlCommand("SELECT PARADI, PARDEGER FROM " & Islemler.SirketName & "..PARAMETRE WITH(NOLOCK) WHERE PARMODUL=@MODUL", b)
-                komut.Parameters.AddWithValue("@MODUL", modulAdi)
-                Using dr = komut.ExecuteReader
-                    While dr.Read
-                        sonuc(dr.GetString(0).Trim) = If(dr.IsDBNull(1), "", dr.GetValue(1).ToString.Trim)
-                    End While
-                End Using
-            End Using
+            For Each r As DataRow In Data.Eta.VeriErisim.Tablo("SELECT PARADI, PARDEGER FROM " & Islemler.SirketName & "..PARAMETRE WITH(NOLOCK) WHERE PARMODUL=@MODUL", "@MODUL", modulAdi).Rows
+                sonuc(r(0).ToString.Trim) = If(IsDBNull(r(1)), "", r(1).ToString.Trim)
+            Next
             Return sonuc
         End Function
     End Class
@@ -65,18 +49,12 @@ Namespace Obredex.Params
                 Return False
             End If
             Dim gun = CDate(tarih).Date
-            Using b As New SqlConnection(Islemler.Command.Connection.ConnectionString),
-                  komut As New SqlCommand("SELECT TOP 1 DKBASTAR, DKBITTAR FROM " & Islemler.SirketName & "..DONEMKILIT WITH(NOLOCK) WHERE DKMODUL IN (0, @MODUL) AND DKBASTAR<=@TARIH AND DKBITTAR>=@TARIH ORDER BY DKBASTAR", b)
-                komut.Parameters.AddWithValue("@MODUL", CInt(modul))
-                komut.Parameters.AddWithValue("@TARIH", gun)
-                b.Open()
-                Using dr = komut.ExecuteReader
-                    If dr.Read Then
-                        msg.Mesaj(gun.ToString("dd.MM.yyyy") & " tarihi kapalı bir döneme (" & CDate(dr(0)).ToString("dd.MM.yyyy") & " - " & CDate(dr(1)).ToString("dd.MM.yyyy") & ") düşüyor." & vbCrLf & "Bu tarihle kayıt yapılamaz ...", True)
-                        Return False
-                    End If
-                End Using
-            End Using
+            Dim kapali = Data.Eta.VeriErisim.Tablo("SELECT TOP 1 DKBASTAR, DKBITTAR FROM " & Islemler.SirketName & "..DONEMKILIT WITH(NOLOCK) WHERE DKMODUL IN (0, @MODUL) AND DKBASTAR<=@TARIH AND DKBITTAR>=@TARIH ORDER BY DKBASTAR",
+                                                   "@MODUL", CInt(modul), "@TARIH", gun).Rows
+            If kapali.Count > 0 Then
+                msg.Mesaj(gun.ToString("dd.MM.yyyy") & " tarihi kapalı bir döneme (" & CDate(kapali(0)(0)).ToString("dd.MM.yyyy") & " - " & CDate(kapali(0)(1)).ToString("dd.MM.yyyy") & ") düşüyor." & vbCrLf & "Bu tarihle kayıt yapılamaz ...", True)
+                Return False
+            End If
             Return True
         End Function
     End Class

@@ -33,15 +33,13 @@ Namespace Obredex.Data.Eta.Repository
     Public Class KodTipGrid
         Inherits RepositoryItemLookUpEdit
 
-        ''' <summary>The names the order lists give the code types.</summary>
+        ''' <summary>The names the order lists give the code types (every value of Enums.Eta.KodTipi).</summary>
         Private Shared ReadOnly Adlar As New Dictionary(Of Integer, String) From {{1, "Stok Kartı"}, {2, "Hizmet Kartı"}, {3, "Açıklama"}}
 
         Public Sub New()
             Dim dt = Liste.Yeni(Of Integer)()
-            For Each deger In [Enum].GetValues(GetType(Enums.Eta.KodTipi)).Cast(Of Object).Select(Function(d) CInt(d)).Distinct.OrderBy(Function(d) d)
-                Dim ad As String = Nothing
-                If Not Adlar.TryGetValue(deger, ad) Then ad = [Enum].GetName(GetType(Enums.Eta.KodTipi), deger).Replace("_Kod", "").Replace("_", " ")
-                dt.Rows.Add(deger, ad)
+            For Each a In Adlar
+                dt.Rows.Add(a.Key, a.Value)
             Next
             Liste.Bagla(Me, dt, "Kod Tipi")
         End Sub

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraGrid.Views.Grid
 
@@ -85,19 +84,14 @@ Namespace Obredex.Views
         End Sub
 
         Private Shared Function Kur(ParamArray kodlar As String()) As Decimal
-            Using baglanti As New SqlConnection(Islemler.Command.Connection.ConnectionString),
-                  komut As New SqlCommand("SELECT TOP 1 DOVHARTUT FROM " & Islemler.MasterName & "..DOVHAR WITH(NOLOCK) WHERE DOVHARTUR=@TUR AND DOVHARTAR<=@TARIH AND DOVHARKOD IN (" &
-                                          String.Join(",", kodlar.Select(Function(k, i) "@KOD" & i)) & ") ORDER BY DOVHARTAR DESC", baglanti)
-                komut.Parameters.AddWithValue("@TUR", SatisTuru)
-                komut.Parameters.AddWithValue("@TARIH", Date.Today)
-                For i = 0 To kodlar.Length - 1
-                    komut.Parameters.AddWithValue("@KOD" & i, kodlar(i))
-                Next
-                baglanti.Open()
-                Dim sonuc = komut.ExecuteScalar
-                ' Divided by one to drop the column's trailing zeros (29.500000000 shows as 29.5).
-                Return If(sonuc Is Nothing OrElse IsDBNull(sonuc), 0D, CDec(sonuc) / 1.0000000000000000000000000000D)
-            End Using
+            Dim prm As New List(Of Object) From {"@TUR", SatisTuru, "@TARIH", Date.Today}
+            For i = 0 To kodlar.Length - 1
+                prm.AddRange({"@KOD" & i, kodlar(i)})
+            Next
+            Dim sonuc = Data.Eta.VeriErisim.Deger("SELECT TOP 1 DOVHARTUT FROM " & Islemler.MasterName & "..DOVHAR WITH(NOLOCK) WHERE DOVHARTUR=@TUR AND DOVHARTAR<=@TARIH AND DOVHARKOD IN (" &
+                                                  String.Join(",", kodlar.Select(Function(k, i) "@KOD" & i)) & ") ORDER BY DOVHARTAR DESC", prm.ToArray)
+            ' Divided by one to drop the column's trailing zeros (29.500000000 shows as 29.5).
+            Return If(sonuc Is Nothing, 0D, CDec(sonuc) / 1.0000000000000000000000000000D)
         End Function
     End Class
 
@@ -148,13 +142,6 @@ Namespace Obredex.Views
                                             _zamanlayici.Dispose()
                                         End Sub
         End Sub
-
-        ''' <summary>Whether the automatic refresh is on.</summary>
-        Public ReadOnly Property Otomatik As Boolean
-            Get
-                Return _otomatik.Checked
-            End Get
-        End Property
 
         Private Shared Function SureMetni(saniye As Integer) As String
             Return If(saniye Mod 60 = 0, saniye \ 60 & " dk", saniye & " sn")

@@ -19,9 +19,7 @@ Namespace Ortak
 
         ''' <summary>Runs a query on a new connection and returns its rows.</summary>
         Public Shared Function Tablo(sql As String, ParamArray prm As Object()) As DataTable
-            Using bag = YeniBaglanti()
-                Return Tablo(New SqlCommand With {.Connection = bag}, sql, prm)
-            End Using
+            Return Obredex.Data.Eta.VeriErisim.Tablo(sql, prm)
         End Function
 
         ''' <summary>Runs a query on the command's connection and transaction and returns its rows.</summary>

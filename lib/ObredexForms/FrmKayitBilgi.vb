@@ -68,26 +68,21 @@ Public Class FrmKayitBilgi
     Public Sub Getir()
         Try
             Dim sql = "SELECT TOP 1 SIRLOGILKKULKOD, SIRLOGILKTAR, SIRLOGSONKULKOD, SIRLOGSONTAR FROM " & Islemler.SirketName & "..SIRKETLOG WITH(NOLOCK) WHERE SIRLOGMODUL=@MODUL AND SIRLOGKYTREFNO=@REFNO"
-            If LogAnahtar.ContainsKey(_modul) Then sql &= " AND SIRLOGKONU=@KONU AND SIRLOGKYTTIPI=@TIP"
-            Using bg As New SqlConnection(Islemler.Command.Connection.ConnectionString), kmt As New SqlCommand(sql, bg)
-                kmt.Parameters.AddWithValue("@MODUL", _modul)
-                kmt.Parameters.AddWithValue("@REFNO", _refNo)
-                If LogAnahtar.ContainsKey(_modul) Then
-                    kmt.Parameters.AddWithValue("@KONU", LogAnahtar(_modul)(0))
-                    kmt.Parameters.AddWithValue("@TIP", LogAnahtar(_modul)(1))
-                End If
-                bg.Open()
-                Using dr = kmt.ExecuteReader
-                    If dr.Read Then
-                        lblEkleyen.Text = Kullanici(dr("SIRLOGILKKULKOD").ToString.Trim)
-                        lblEklemeTar.Text = Tarih(dr("SIRLOGILKTAR"))
-                        lblGuncelleyen.Text = Kullanici(dr("SIRLOGSONKULKOD").ToString.Trim)
-                        lblGuncellemeTar.Text = Tarih(dr("SIRLOGSONTAR"))
-                    Else
-                        Msg.Mesaj("Kayıt Bilgisi Bulunamadı ...", True)
-                    End If
-                End Using
-            End Using
+            Dim prm As New List(Of Object) From {"@MODUL", _modul, "@REFNO", _refNo}
+            If LogAnahtar.ContainsKey(_modul) Then
+                sql &= " AND SIRLOGKONU=@KONU AND SIRLOGKYTTIPI=@TIP"
+                prm.AddRange({"@KONU", LogAnahtar(_modul)(0), "@TIP", LogAnahtar(_modul)(1)})
+            End If
+            Dim kayit = Obredex.Data.Eta.VeriErisim.Tablo(sql, prm.ToArray).Rows
+            If kayit.Count > 0 Then
+                Dim dr = kayit(0)
+                lblEkleyen.Text = Kullanici(dr("SIRLOGILKKULKOD").ToString.Trim)
+                lblEklemeTar.Text = Tarih(dr("SIRLOGILKTAR"))
+                lblGuncelleyen.Text = Kullanici(dr("SIRLOGSONKULKOD").ToString.Trim)
+                lblGuncellemeTar.Text = Tarih(dr("SIRLOGSONTAR"))
+            Else
+                Msg.Mesaj("Kayıt Bilgisi Bulunamadı ...", True)
+            End If
         Catch ex As Exception
             Msg.Hata(ex)
         End Try

@@ -92,28 +92,18 @@ Public Class FrmListDizaynTip
 
     ''' <summary>The design's rows: its query run with the reference; the amount in words in each row (YAZIYLA).</summary>
     Public Function Veri(desId As Integer, ByRef desName As String) As DataTable
-        Dim dt As New DataTable
-        Using bg As New SqlConnection(Islemler.Command.Connection.ConnectionString)
-            bg.Open()
-            Dim sorgu As String
-            Using kmt As New SqlCommand("SELECT DESNAME, DESQUERY FROM " & Islemler.SirketName & "..OBREDEX_DESIGN WITH(NOLOCK) WHERE DESID=@DESID", bg)
-                kmt.Parameters.AddWithValue("@DESID", desId)
-                Using dr = kmt.ExecuteReader
-                    If Not dr.Read Then Throw New InvalidOperationException("Dizayn bulunamadı.")
-                    desName = dr("DESNAME").ToString.Trim
-                    sorgu = dr("DESQUERY").ToString
-                End Using
-            End Using
-            If sorgu.Trim = "" Then Throw New InvalidOperationException("Dizaynın sorgusu boş: " & desName)
-            Using adp As New SqlDataAdapter(sorgu, bg)
-                ' a numeric reference goes as a number, as the reference columns are
-                Dim refSayi As Integer
-                For Each p In {Tuple.Create("@PARAM1", If(Integer.TryParse(_refNo, refSayi), CObj(refSayi), CObj(_refNo))), Tuple.Create("@PARAM2", CObj(_param2)), Tuple.Create("@YAZIYLA", CObj(_yaziyla))}
-                    If sorgu.IndexOf(p.Item1, StringComparison.OrdinalIgnoreCase) >= 0 Then adp.SelectCommand.Parameters.AddWithValue(p.Item1, p.Item2)
-                Next
-                adp.Fill(dt)
-            End Using
-        End Using
+        Dim dizayn = Obredex.Data.Eta.VeriErisim.Tablo("SELECT DESNAME, DESQUERY FROM " & Islemler.SirketName & "..OBREDEX_DESIGN WITH(NOLOCK) WHERE DESID=@DESID", "@DESID", desId).Rows
+        If dizayn.Count = 0 Then Throw New InvalidOperationException("Dizayn bulunamadı.")
+        desName = dizayn(0)("DESNAME").ToString.Trim
+        Dim sorgu = dizayn(0)("DESQUERY").ToString
+        If sorgu.Trim = "" Then Throw New InvalidOperationException("Dizaynın sorgusu boş: " & desName)
+        ' a numeric reference goes as a number, as the reference columns are
+        Dim refSayi As Integer
+        Dim prm As New List(Of Object)
+        For Each p In {Tuple.Create("@PARAM1", If(Integer.TryParse(_refNo, refSayi), CObj(refSayi), CObj(_refNo))), Tuple.Create("@PARAM2", CObj(_param2)), Tuple.Create("@YAZIYLA", CObj(_yaziyla))}
+            If sorgu.IndexOf(p.Item1, StringComparison.OrdinalIgnoreCase) >= 0 Then prm.AddRange({p.Item1, p.Item2})
+        Next
+        Dim dt = Obredex.Data.Eta.VeriErisim.Tablo(sorgu, prm.ToArray)
         If Not dt.Columns.Contains("YAZIYLA") Then
             dt.Columns.Add("YAZIYLA", GetType(String))
             For Each r As DataRow In dt.Rows

@@ -75,11 +75,7 @@ Public Class KartFormu
 
     ''' <summary>Reads the card's row (none for a code not saved) and, the first time, builds the editors from the columns' types.</summary>
     Private Function Oku(kod As String) As DataTable
-        Dim dt As New DataTable
-        Using bg = Baglanti(), adp As New SqlDataAdapter("SELECT " & Kolonlar() & " FROM " & _tablo & " WITH(NOLOCK) WHERE " & _anahtar & "=@KOD", bg)
-            adp.SelectCommand.Parameters.AddWithValue("@KOD", kod)
-            adp.Fill(dt)
-        End Using
+        Dim dt = Obredex.Data.Eta.VeriErisim.Tablo("SELECT " & Kolonlar() & " FROM " & _tablo & " WITH(NOLOCK) WHERE " & _anahtar & "=@KOD", "@KOD", kod)
         If _sema Is Nothing Then
             _sema = dt.Clone
             Editorler()

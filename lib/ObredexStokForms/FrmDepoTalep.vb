@@ -1,6 +1,7 @@
 Imports System.Data.SqlClient
 Imports ObredexCommon
 Imports ObredexCommon.Obredex.Editors
+Imports ObredexCommon.Obredex.Data.Eta
 Imports ObredexCommon.Obredex.Data.Eta.Models
 
 ''' <summary>
@@ -83,10 +84,7 @@ Public Class FrmDepoTalep
 
     ''' <summary>The quantity already requested for a tracking number.</summary>
     Private Shared Function TalepEdilen(kmt As SqlCommand, takipNo As String) As Decimal
-        kmt.Parameters.Clear()
-        kmt.CommandText = "SELECT ISNULL(SUM(TALHARSTKMIKTAR),0) FROM " & Islemler.SirketName & "..TDEPTALHAR WHERE TALHARTAKIPNO=@TAKIPNO"
-        kmt.Parameters.AddWithValue("@TAKIPNO", takipNo)
-        Return CDec(kmt.ExecuteScalar)
+        Return CDec(VeriErisim.Deger(kmt, "SELECT ISNULL(SUM(TALHARSTKMIKTAR),0) FROM " & VeriErisim.Sirket("TDEPTALHAR") & " WHERE TALHARTAKIPNO=@TAKIPNO", "@TAKIPNO", takipNo))
     End Function
 
     ''' <summary>
@@ -109,7 +107,6 @@ Public Class FrmDepoTalep
             _dt.Rows.Clear()
             lblBaslik.Text = "Evrak No: " & _evrakNo & "    Cari: " & _cariKod
             Using bg = Baglanti(), kmt As New SqlCommand With {.Connection = bg}
-                bg.Open()
                 For i = 0 To _satirlar.Count - 1
                     Dim s = _satirlar(i)
                     Dim edilen = If(s.SIPHARTAKIPNO <> "", TalepEdilen(kmt, s.SIPHARTAKIPNO), 0D)
@@ -148,33 +145,18 @@ Public Class FrmDepoTalep
                                 Return False
                             End If
                         Next
-                        kmt.Parameters.Clear()
-                        kmt.CommandText = "SELECT ISNULL(MAX(TALHARREFNO),0)+1 FROM " & Islemler.SirketName & "..TDEPTALHAR"
-                        Dim refNo = CInt(kmt.ExecuteScalar)
+                        Dim refNo = CInt(VeriErisim.Deger(kmt, "SELECT ISNULL(MAX(TALHARREFNO),0)+1 FROM " & VeriErisim.Sirket("TDEPTALHAR")))
                         Dim sira = 0
                         For Each r In satirlar
                             Dim s = _satirlar(CInt(r("SIRA")))
                             sira += 1
-                            kmt.Parameters.Clear()
-                            kmt.CommandText = "INSERT INTO " & Islemler.SirketName & "..TDEPTALHAR (TALHARREFNO, TALHARSIRANO, TALHARTAR, TALHARMODUL, TALHAREVRAKNO, TALHARCARKOD," &
-                                              " TALHARSIPREFNO, TALHARTAKIPNO, TALHARSTKKOD, TALHARSTKCINS, TALHARSTKBRM, TALHARDEPOKOD, TALHARSTKMIKTAR, TALHARACIKLAMA, TALHARKULKOD)" &
-                                              " VALUES (@REFNO, @SIRANO, @TAR, @MODUL, @EVRAKNO, @CARKOD, @SIPREFNO, @TAKIPNO, @STKKOD, @STKCINS, @STKBRM, @DEPOKOD, @MIKTAR, @ACIKLAMA, @KULKOD)"
-                            kmt.Parameters.AddWithValue("@REFNO", refNo)
-                            kmt.Parameters.AddWithValue("@SIRANO", sira)
-                            kmt.Parameters.AddWithValue("@TAR", Now)
-                            kmt.Parameters.AddWithValue("@MODUL", _modul)
-                            kmt.Parameters.AddWithValue("@EVRAKNO", _evrakNo)
-                            kmt.Parameters.AddWithValue("@CARKOD", _cariKod)
-                            kmt.Parameters.AddWithValue("@SIPREFNO", s.SIPHARREFNO)
-                            kmt.Parameters.AddWithValue("@TAKIPNO", If(s.SIPHARTAKIPNO, ""))
-                            kmt.Parameters.AddWithValue("@STKKOD", If(s.SIPHARSTKKOD, ""))
-                            kmt.Parameters.AddWithValue("@STKCINS", If(s.SIPHARSTKCINS, ""))
-                            kmt.Parameters.AddWithValue("@STKBRM", If(s.SIPHARSTKBRM, "").ToString)
-                            kmt.Parameters.AddWithValue("@DEPOKOD", If(s.SIPHARDEPOKOD, ""))
-                            kmt.Parameters.AddWithValue("@MIKTAR", CDec(r("MIKTAR")))
-                            kmt.Parameters.AddWithValue("@ACIKLAMA", r("ACIKLAMA").ToString.Trim)
-                            kmt.Parameters.AddWithValue("@KULKOD", Islemler.KulKod)
-                            kmt.ExecuteNonQuery()
+                            VeriErisim.Calistir(kmt, "INSERT INTO " & VeriErisim.Sirket("TDEPTALHAR") & " (TALHARREFNO, TALHARSIRANO, TALHARTAR, TALHARMODUL, TALHAREVRAKNO, TALHARCARKOD," &
+                                                " TALHARSIPREFNO, TALHARTAKIPNO, TALHARSTKKOD, TALHARSTKCINS, TALHARSTKBRM, TALHARDEPOKOD, TALHARSTKMIKTAR, TALHARACIKLAMA, TALHARKULKOD)" &
+                                                " VALUES (@REFNO, @SIRANO, @TAR, @MODUL, @EVRAKNO, @CARKOD, @SIPREFNO, @TAKIPNO, @STKKOD, @STKCINS, @STKBRM, @DEPOKOD, @MIKTAR, @ACIKLAMA, @KULKOD)",
+                                                "@REFNO", refNo, "@SIRANO", sira, "@TAR", Now, "@MODUL", _modul, "@EVRAKNO", _evrakNo, "@CARKOD", _cariKod,
+                                                "@SIPREFNO", s.SIPHARREFNO, "@TAKIPNO", If(s.SIPHARTAKIPNO, ""), "@STKKOD", If(s.SIPHARSTKKOD, ""),
+                                                "@STKCINS", If(s.SIPHARSTKCINS, ""), "@STKBRM", If(s.SIPHARSTKBRM, ""), "@DEPOKOD", If(s.SIPHARDEPOKOD, ""),
+                                                "@MIKTAR", CDec(r("MIKTAR")), "@ACIKLAMA", r("ACIKLAMA").ToString.Trim, "@KULKOD", Islemler.KulKod)
                         Next
                         tr.Commit()
                         _RefNo = refNo

@@ -40,21 +40,11 @@ Public Class FrmDetayStk
     ''' <summary>Reads the card's name and its movements.</summary>
     Public Sub Getir()
         Try
-            Dim dt As New DataTable
-            Using bg As New SqlConnection(Islemler.Command.Connection.ConnectionString)
-                bg.Open()
-                Using kmt As New SqlCommand("SELECT TOP 1 STKCINSI FROM " & Islemler.SirketName & "..STKKART WITH(NOLOCK) WHERE STKKOD=@STKKOD", bg)
-                    kmt.Parameters.AddWithValue("@STKKOD", _stkKod)
-                    lblBaslik.Text = _stkKod & "  " & If(kmt.ExecuteScalar, "").ToString.Trim
-                End Using
-                Using adp As New SqlDataAdapter("SELECT STKHARTAR AS TARIH, STKHAREVRAKNO AS EVRAKNO, STKHARREFNO AS REFNO, STKHARMODUL AS MODUL, STKHARCARKOD AS CARKOD, STKHARDEPOKOD AS DEPO," &
-                                                " CASE WHEN STKHARGCFLAG=1 THEN STKHARMIKTAR ELSE 0 END AS GIRIS, CASE WHEN STKHARGCFLAG=2 THEN STKHARMIKTAR ELSE 0 END AS CIKIS," &
-                                                " STKHARFIYAT AS FIYAT, STKHARDOVKOD AS DOVKOD, STKHARDOVFIYAT AS DOVFIYAT FROM " & Islemler.SirketName & "..STKHAR WITH(NOLOCK)" &
-                                                " WHERE STKHARSTKKOD=@STKKOD ORDER BY STKHARTAR, STKHARREFNO, STKHARSIRANO", bg)
-                    adp.SelectCommand.Parameters.AddWithValue("@STKKOD", _stkKod)
-                    adp.Fill(dt)
-                End Using
-            End Using
+            lblBaslik.Text = _stkKod & "  " & If(Obredex.Data.Eta.VeriErisim.Deger("SELECT TOP 1 STKCINSI FROM " & Islemler.SirketName & "..STKKART WITH(NOLOCK) WHERE STKKOD=@STKKOD", "@STKKOD", _stkKod), "").ToString.Trim
+            Dim dt = Obredex.Data.Eta.VeriErisim.Tablo("SELECT STKHARTAR AS TARIH, STKHAREVRAKNO AS EVRAKNO, STKHARREFNO AS REFNO, STKHARMODUL AS MODUL, STKHARCARKOD AS CARKOD, STKHARDEPOKOD AS DEPO," &
+                                                       " CASE WHEN STKHARGCFLAG=1 THEN STKHARMIKTAR ELSE 0 END AS GIRIS, CASE WHEN STKHARGCFLAG=2 THEN STKHARMIKTAR ELSE 0 END AS CIKIS," &
+                                                       " STKHARFIYAT AS FIYAT, STKHARDOVKOD AS DOVKOD, STKHARDOVFIYAT AS DOVFIYAT FROM " & Islemler.SirketName & "..STKHAR WITH(NOLOCK)" &
+                                                       " WHERE STKHARSTKKOD=@STKKOD ORDER BY STKHARTAR, STKHARREFNO, STKHARSIRANO", "@STKKOD", _stkKod)
             ' The balance after each movement, counted from the oldest; then newest first.
             dt.Columns.Add("BAKIYE", GetType(Decimal))
             Dim bakiye, giris, cikis As Decimal
