@@ -139,10 +139,13 @@ Public Class AnketBulutHelper
     End Function
 
     Public Shared Function SurveyUrl(guid As Guid, Optional ByVal culture As String = "tr") As String
-        ' This reads the config from the empty path only, not through the path search used for the
-        ' connection.
-        Dim ticariConfig As TicariConfig = ObredexLisans.Araclar.Islemler.GetObredexTicariConfig("")
-        Return ticariConfig.BulutUrl.TrimEnd("/"c) & "/anket/" & guid.ToString() & "?culture=" & culture
+        ' This reads the config through the same path search used for the connection.
+        Dim ticariConfig As TicariConfig = GetTicariConfig()
+        Dim bulutUrl As String = If(ticariConfig IsNot Nothing, If(ticariConfig.BulutUrl, ""), "")
+        If String.IsNullOrWhiteSpace(bulutUrl) Then
+            Throw New InvalidOperationException("BulutUrl bos. Anket adresi olusturulamadi.")
+        End If
+        Return bulutUrl.TrimEnd("/"c) & "/anket/" & guid.ToString() & "?culture=" & culture
     End Function
 
     Public Shared Function EnsureSurveyForCustomer(cariKod As String, Optional ByVal culture As String = "tr", Optional ByVal category As String = "satis") As String
