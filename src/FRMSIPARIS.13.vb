@@ -323,6 +323,8 @@ Partial Public Class FrmSiparis
                 AmbalajKod = rs("STKKOD").ToString.Trim
                 FrmSipFisGridView1.SetFocusedRowCellValue("SIPHARAMBALAJ", AmbalajKod)
                 YanBekle = False
+                rs.Close()
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Else
                 rs.Close()
                 If Baglan.State = ConnectionState.Open Then Baglan.Close()
@@ -332,6 +334,9 @@ Partial Public Class FrmSiparis
                 End If
             End If
         Catch ex As Exception
+            YanBekle = False
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
+            Msg.Hata(ex)
         End Try
     End Sub
 
