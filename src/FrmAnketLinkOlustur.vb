@@ -54,9 +54,7 @@ Public Class FrmAnketLinkOlustur
             End If
 
             ' A failed lookup throws here, so no link is created for an unknown code.
-            If Me.txtCariUnvan.Text.Trim = "" Then
-                Me.CariBilgisiYukle()
-            End If
+            Me.CariBilgisiYukle()
 
             ' Items are matched by position, not text: index 1 is the second designer item
             ' ("İngilizce", "Servis"), and any other index falls back to "tr" or "satis".
@@ -95,8 +93,7 @@ Public Class FrmAnketLinkOlustur
         Dim oTable As DataTable = AnketBulutHelper.GetCustomerInfo(Me.txtCariKod.Text.Trim)
         If oTable.Rows.Count = 0 Then
             Me.txtCariUnvan.Text = ""
-            ' The title is cleared before throwing, so the empty-title check before creating
-            ' forces another lookup next time.
+            ' The title is cleared before throwing, so no previous customer's title stays shown.
             Throw New Exception("Cari bulunamadı.")
         End If
 
@@ -107,16 +104,18 @@ Public Class FrmAnketLinkOlustur
 
     Private Function CariSec() As String
         If Islemler.Uygulama = Enums.Uygulama.VELRODEX Then
-            Dim FoList As New ObredexCariForms.FrmListNCarKart(True)
-            If FoList.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Only the first selected row is used.
-                Return FoList.Result.Item(0).CARI_KOD.ToString.Trim
-            End If
+            Using FoList As New ObredexCariForms.FrmListNCarKart(True)
+                If FoList.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ' Only the first selected row is used.
+                    Return FoList.Result.Item(0).CARI_KOD.ToString.Trim
+                End If
+            End Using
         Else
-            Dim FoList As New ObredexCariForms.FrmListCarKart(True)
-            If FoList.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Return FoList.Result.Item(0).CarKod.ToString.Trim
-            End If
+            Using FoList As New ObredexCariForms.FrmListCarKart(True)
+                If FoList.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Return FoList.Result.Item(0).CarKod.ToString.Trim
+                End If
+            End Using
         End If
 
         ' Returned when the list is cancelled; the caller treats an empty result as no selection.
