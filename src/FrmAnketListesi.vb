@@ -70,8 +70,9 @@ Public Class FrmAnketListesi
 
     Private Sub btnDisaVer_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnDisaVer.ItemClick
         Try
-            Dim fr As New ObredexForms.FrmExport(GridViewList, "Müşteri Memnuniyet Anketleri")
-            fr.ShowDialog()
+            Using fr As New ObredexForms.FrmExport(GridViewList, "Müşteri Memnuniyet Anketleri")
+                fr.ShowDialog()
+            End Using
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
