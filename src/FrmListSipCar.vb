@@ -47,14 +47,13 @@ Public Class FrmListSipCar
             Dim DTSource = New DataTable
             DataSource.Fill(DTSource)
             GridControl1.DataSource = DTSource
-
-            ' This close runs only on success; after an error the connection stays open until the
-            ' next call.
+        Catch ex As Exception
+            Msg.Hata((ex))
+        Finally
+            ' This close runs on success and after an error alike.
             If Baglan.State = ConnectionState.Open Then
                 Baglan.Close()
             End If
-        Catch ex As Exception
-            Msg.Hata((ex))
         End Try
     End Sub
 
@@ -102,8 +101,9 @@ Public Class FrmListSipCar
 
     Private Sub GroupControl1_CustomButtonClick(sender As Object, e As DevExpress.XtraBars.Docking2010.BaseButtonEventArgs) Handles GroupControl1.CustomButtonClick
         Try
-            Dim Frm As ObredexForms.FrmExport = New ObredexForms.FrmExport(GridViewTedSipList, Me.Text)
-            Frm.ShowDialog()
+            Using Frm As ObredexForms.FrmExport = New ObredexForms.FrmExport(GridViewTedSipList, Me.Text)
+                Frm.ShowDialog()
+            End Using
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
