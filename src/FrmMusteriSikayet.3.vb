@@ -90,12 +90,13 @@ Partial Public Class FrmMusteriSikayet
     Private Sub btnSiparisKalemiSec_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnSiparisKalemiSec.ItemClick
         Try
             ' Only delivered order lines of the current sales or purchase type are offered.
-            Dim FrmSipList As New FrmSiparisKalemList(GcFlag, FrmSiparisKalemList.TeslimTipi.TeslimEdildi, True)
-            ' A dialog can return OK with nothing selected; the Count check stops IResult(0) from
-            ' failing. Only the first selected line is used.
-            If FrmSipList.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso FrmSipList.IResult.Count > 0 Then
-                KalemdenDoldur(FrmSipList.IResult(0))
-            End If
+            Using FrmSipList As New FrmSiparisKalemList(GcFlag, FrmSiparisKalemList.TeslimTipi.TeslimEdildi, True)
+                ' A dialog can return OK with nothing selected; the Count check stops IResult(0) from
+                ' failing. Only the first selected line is used.
+                If FrmSipList.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso FrmSipList.IResult.Count > 0 Then
+                    KalemdenDoldur(FrmSipList.IResult(0))
+                End If
+            End Using
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown, so the form stays open.
             Msg.Hata(ex)
@@ -109,11 +110,12 @@ Partial Public Class FrmMusteriSikayet
 
     Private Sub btnListe_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnListe.ItemClick
         Try
-            Dim FrmSikList As New FrmMusteriSikayetList(GcFlag, True)
-            ' A cancelled list leaves the current complaint untouched.
-            If FrmSikList.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                KaydiYukle(FrmSikList.SecilenRefNo)
-            End If
+            Using FrmSikList As New FrmMusteriSikayetList(GcFlag, True)
+                ' A cancelled list leaves the current complaint untouched.
+                If FrmSikList.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    KaydiYukle(FrmSikList.SecilenRefNo)
+                End If
+            End Using
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
