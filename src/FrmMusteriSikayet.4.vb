@@ -143,10 +143,6 @@ Partial Public Class FrmMusteriSikayet
          komut.Parameters.AddWithValue("@PREFIX", "SKY-" & yil & "%")
          Dim sonEvrakNo As Integer = CInt(komut.ExecuteScalar()) + 1
          Return "SKY-" & yil & sonEvrakNo.ToString("00000")
-      Catch
-         ' Any failure while reading the sequence falls back to the first number of the year
-         ' instead of raising.
-         Return "SKY-" & yil & "00001"
       Finally
          If Baglan.State = ConnectionState.Open Then Baglan.Close()
       End Try
