@@ -70,11 +70,11 @@ Partial Public Class FrmMusteriSikayet
       txtReworkAdet.Value = Me.GetDecimal(row, "SIPSKYENIDENISLEM")
       txtSortingFiyat.Value = Me.GetDecimal(row, "SIPSKAYIKLAMAMALIYETI")
       txtRetouchingFiyat.Value = Me.GetDecimal(row, "SIPSKDUZELTMEMALIYETI")
-      txtSikayetMaliyeti.Value = Me.GetDecimal(row, "SIPSKTOPLAMMALIYET")
       txtUrunFiyati.Value = Me.GetDecimal(row, "SIPSKURUNFIYAT")
       txtIadeMaliyeti.Value = Me.GetDecimal(row, "SIPSKIADEMALIYETI")
+      txtSikayetMaliyeti.Value = Me.GetDecimal(row, "SIPSKTOPLAMMALIYET")
       Call Me.DovizBilgisiniGoster(Me.GetString(row, "SIPSKDOVKOD"), Me.GetDecimal(row, "SIPSKDOVKUR"))
-      SetDateEditValue(txtKapanmaTarihi, Me.GetDate(row, "SIPSKKAPATMATAR"))
+      SetDateEditValue(txtKapanmaTarihi, If(row.Table.Columns.Contains("SIPSKKAPATMATAR") AndAlso row("SIPSKKAPATMATAR") IsNot DBNull.Value, Me.GetDate(row, "SIPSKKAPATMATAR"), Date.MinValue))
       ' This is loaded after the status, because the status change handler resets the closing date
       ' and resolution time.
       txtCozumSuresi.Value = Me.GetDecimal(row, "SIPSKCOZUMSURESI")
