@@ -37,6 +37,7 @@ Partial Public Class FrmSiparis
     End Function
 
     Private Function NumuneOnayMailCariMi(Optional ByVal komut As SqlCommand = Nothing) As Boolean
+        Dim BaglanAcildi As Boolean = False
         Try
             ' The feature is off unless this parameter is exactly 1.
             If Obredex.Params.ParamList.Siparis.GNumuneOnayZorunlu <> 1 Then
@@ -53,6 +54,7 @@ Partial Public Class FrmSiparis
                     Baglan.Close()
                 End If
                 Baglan.Open()
+                BaglanAcildi = True
                 komut = New SqlCommand
                 komut.Connection = Baglan
             End If
@@ -75,6 +77,9 @@ Partial Public Class FrmSiparis
             Try
                 If komut IsNot Nothing Then
                     komut.Parameters.Clear()
+                End If
+                If BaglanAcildi AndAlso Baglan.State = ConnectionState.Open Then
+                    Baglan.Close()
                 End If
             Catch ex2 As Exception
             End Try
