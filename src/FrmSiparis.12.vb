@@ -181,11 +181,11 @@ Partial Public Class FrmSiparis
     Public Sub NumuneOnayKolonGoster()
         Try
             ' The sample-approval column is shown only when the parameter is exactly 1. It is
-            ' placed directly after the packaging-quantity column.
+            ' placed directly after the packaging-quantity column when that column is visible.
             If prm.Siparis.GNumuneOnayZorunlu = 1 Then
                 colSIPHARNUMUNEONAY.Visible = True
                 colSIPHARNUMUNEONAY.OptionsColumn.ShowInCustomizationForm = True
-                colSIPHARNUMUNEONAY.VisibleIndex = colSIPHARAMBALAJMIK.VisibleIndex + 1
+                If colSIPHARAMBALAJMIK.VisibleIndex >= 0 Then colSIPHARNUMUNEONAY.VisibleIndex = colSIPHARAMBALAJMIK.VisibleIndex + 1
             Else
                 colSIPHARNUMUNEONAY.Visible = False
                 colSIPHARNUMUNEONAY.OptionsColumn.ShowInCustomizationForm = False
