@@ -151,11 +151,13 @@ Partial Public Class FrmSiparis
             Next
 
             ' The document number and totals are set only after all lines are in. Any
-            ' exception ends the method with no message and keeps the rows already written.
+            ' exception ends the method with a message and keeps the rows already written.
             txtEvrakNo2.Text = EvrNo
             AltToplam()
 
         Catch ex As Exception
+            YanBekle = False
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -427,6 +429,7 @@ Partial Public Class FrmSiparis
                 End If
             Next
         Catch ex As Exception
+            Msg.Hata(ex)
         End Try
     End Sub
 
