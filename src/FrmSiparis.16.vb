@@ -317,6 +317,7 @@ Partial Public Class FrmSiparis
                 Dim TsTip As New TeslimatTip(Islemler.Command, txtteslimatsekli)
             End If
         Catch ex As Exception
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -329,6 +330,7 @@ Partial Public Class FrmSiparis
                 FrmSipFisGridView1.SetFocusedRowCellValue("SIPHARDEPOKOD", "")
             End If
         Catch ex As Exception
+            Msg.Hata(ex)
         End Try
     End Sub
 
