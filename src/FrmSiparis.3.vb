@@ -24,7 +24,7 @@ Partial Public Class FrmSiparis
 
     Public Sub Yeni(ByVal FisTipNo As Integer, ByVal _Talep As Boolean, _SatTeklifId As Integer)
         Try
-            Talep = True
+            Talep = _Talep
             SatTekId = _SatTeklifId
             Yeni(FisTipNo)
 
@@ -38,7 +38,8 @@ Partial Public Class FrmSiparis
             ' The value 2 marks a sales order, as in the title built below. Sales need the
             ' order-add right and purchases the purchasing-add right. Without the right, the
             ' method stops before anything is reset.
-            If txtgcflag.Text.Trim = 2 Then
+            Dim tf As New Obredex.Data.Eta.Manage.ManageFisTip(Islemler.Command, FisTipNo, Obredex.Enums.Moduller.Siparis, Islemler.MasterName)
+            If tf.ParamFisTip.SiparisGenel.SIPGENFTTIP = 2 Then
                 If Yetki.Siparis(Obredex.Yetki.Siparis.Ekle, True) Then
                 Else
                     Bekle = False
@@ -71,7 +72,6 @@ Partial Public Class FrmSiparis
             adp.Fill(dt)
             GridControl1.DataSource = dt
 
-            Dim tf As New Obredex.Data.Eta.Manage.ManageFisTip(Islemler.Command, FisTipNo, Obredex.Enums.Moduller.Siparis, Islemler.MasterName)
             TipFis = tf.ParamFisTip.Siparis
             TipGenel = tf.ParamFisTip.SiparisGenel
             Dim AR As SqlDataReader
