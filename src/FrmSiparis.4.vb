@@ -43,7 +43,7 @@ Partial Public Class FrmSiparis
                         ' LISTE_FIATI feeds both price-list fields.
                         cm.CommandText = "select top 1 DBO.TRK(CARI_KOD) AS  CARKOD," & vbCrLf & "DBO.TRK(CARI_ISIM) AS CARUNVAN, " & vbCrLf & "" & vbCrLf & "DBO.TRK(VERGI_DAIRESI) AS CARVERDAIRE, " & vbCrLf & "DBO.TRK(VERGI_NUMARASI) AS CARVERHESNO, " & vbCrLf & "DBO.TRK(LISTE_FIATI) AS CARSTKSATISFIYNO, " & vbCrLf & "DBO.TRK(LISTE_FIATI) AS CARLISFIYNO," & vbCrLf & "DBO.TRK(VADE_GUNU) AS CARMUAFGUN," & vbCrLf & "/*BOŞ İFADELER*/" & vbCrLf & "''  AS CARYETKILI, /*NETSISDE YETKILI YOK  */" & vbCrLf & "'1' AS CARCALFLAG," & vbCrLf & "'' AS CARUYARI," & vbCrLf & "'0' AS CARKARALISTEFLAG" & vbCrLf & "" & vbCrLf & "from TBLCASABIT WITH(NOLOCK) WHERE DBO.TRK(CARI_KOD)=@CariKod"
                     Else ''STOK VE FIN CARI NETSİS KAYITLI KARTLAR
-                        cm.CommandText = "select top 1 SATUYARI AS CARUYARI,SATKARALISTEFLAG AS CARKARALISTEFLAG,SATKOD AS CARKOD,SATUNVAN AS CARUNVAN," & vbCrLf & "SATYETKILI AS CARYETKILI,SATCALFLAG CARCALFLAG,SATSTKSATISFIYNO CARSTKSATISFIYNO,SATMUAFGUN CARMUAFGUN,SATLISFIYNO AS CARLISFIYNO from  " & Islemler.SirketName & "..SATKART WITH(NOLOCK) WHERE SATKOD=@CariKod"
+                        cm.CommandText = "select top 1 SATUYARI AS CARUYARI,SATKARALISTEFLAG AS CARKARALISTEFLAG,SATKOD AS CARKOD,SATUNVAN AS CARUNVAN,SATVERDAIRE AS CARVERDAIRE,SATVERHESNO AS CARVERHESNO," & vbCrLf & "SATYETKILI AS CARYETKILI,SATCALFLAG CARCALFLAG,SATSTKSATISFIYNO CARSTKSATISFIYNO,SATMUAFGUN CARMUAFGUN,SATLISFIYNO AS CARLISFIYNO from  " & Islemler.SirketName & "..SATKART WITH(NOLOCK) WHERE SATKOD=@CariKod"
                     End If
                     cm.Parameters.AddWithValue("@CariKod", carkod)
                     Dim dr As SqlClient.SqlDataReader = cm.ExecuteReader
@@ -372,6 +372,8 @@ Partial Public Class FrmSiparis
             End If
         Catch ex As Exception
             Msg.Hata(ex)
+        Finally
+            If Baglan.State = 1 Then Baglan.Close()
         End Try
     End Sub
 
