@@ -523,7 +523,7 @@ Partial Class FrmSiparis
         txtIskontoYuzde.Properties.MaskSettings.Set("MaskManagerType", GetType(DevExpress.Data.Mask.NumericMaskManager))
         txtIskontoYuzde.Properties.MaskSettings.Set("MaskManagerSignature", "allowNull=False")
         txtIskontoYuzde.Properties.MaskSettings.Set("mask", "P")
-        txtIskontoYuzde.Properties.NullText = "%20"
+        txtIskontoYuzde.Properties.NullText = ""
         txtIskontoYuzde.Properties.UseMaskAsDisplayFormat = True
         txtIskontoYuzde.Size = New System.Drawing.Size(167, 20)
         txtIskontoYuzde.TabIndex = 0
