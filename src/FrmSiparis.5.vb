@@ -107,6 +107,7 @@ Partial Public Class FrmSiparis
                             If FRM.ShowDialog = DialogResult.OK Then
                                 FrmSipFisGridView1.SetRowCellValue(e.RowHandle, e.Column, FRM.Result(0).BarkodKod)
                             End If
+                            FRM.Dispose()
                         End If
                     Case "SIPHAROZDESKOD"
                         If Baglan.State = ConnectionState.Open Then Baglan.Close()
@@ -620,6 +621,7 @@ Partial Public Class FrmSiparis
                             FrmSipFisGridView1.SetRowCellValue(e.RowHandle, "SIPHARMIKTAR3", dr.Item("SIPHARKALMIKTAR3").ToString())
                             FrmSipFisGridView1.SetRowCellValue(e.RowHandle, "SIPHARMIKTAR4", dr.Item("SIPHARKALMIKTAR4").ToString())
                             FrmSipFisGridView1.SetRowCellValue(e.RowHandle, "SIPHARMIKTAR5", dr.Item("SIPHARKALMIKTAR5").ToString())
+                            KdvYuz = If(dr.Item("SIPHARKDVYUZ").ToString().Trim() = "", 0, dr.Item("SIPHARKDVYUZ").ToString().Trim())
                             YanBekle = False
 
                             ' These discount writes happen after YanBekle is lowered.
@@ -677,6 +679,7 @@ Partial Public Class FrmSiparis
                             Case Else
                                 FrmSipFisGridView1.SetRowCellValue(e.RowHandle, "SIPHARDOVKUR", 0D)
                         End Select
+                        DovKur = CDec(FrmSipFisGridView1.GetRowCellValue(e.RowHandle, "SIPHARDOVKUR"))
                     End If
 
                 End If
