@@ -84,7 +84,8 @@ Partial Public Class FrmSiparis
                 ' and keeps it in the row. If txtDovKur is also empty, the rate stays 0 and the
                 ' line is not converted.
                 If w_DovKur = 0 Then
-                    If IsNothing(txtDovKur.EditValue) Then
+                    If IsNothing(txtDovKur.EditValue) OrElse
+                    txtDovKur.EditValue.ToString.Trim = "" Then
 
                     Else
                         ' YanBekle is True only around the cell writes made here, and is set back
@@ -277,6 +278,11 @@ Partial Public Class FrmSiparis
                 ' When the line has no foreign price, the foreign amount is written as 0.
                 w_DovTutar = w_Miktar * w_DovFiyat
                 YanBekle = True
+                FrmSipFisGridView1.SetRowCellValue(selectedHandles, "SIPHARISKYTUT1", w_Iskonto1Tutar)
+                FrmSipFisGridView1.SetRowCellValue(selectedHandles, "SIPHARISKYTUT2", w_Iskonto2Tutar)
+                FrmSipFisGridView1.SetRowCellValue(selectedHandles, "SIPHARISKYTUT3", w_Iskonto3Tutar)
+                FrmSipFisGridView1.SetRowCellValue(selectedHandles, "SIPHARISKYTUT4", w_Iskonto4Tutar)
+                FrmSipFisGridView1.SetRowCellValue(selectedHandles, "SIPHARISKYTUT5", w_Iskonto5Tutar)
                 FrmSipFisGridView1.
             SetRowCellValue(selectedHandles, "SIPHARTOPLAMIND",
                          w_ToplamInd)
@@ -432,6 +438,10 @@ Partial Public Class FrmSiparis
             SetRowCellValue(j, "SIPHARDIGERIND",
                             w_IskontoTutar1)
 
+                    YanBekle = False
+                Else
+                    YanBekle = True
+                    FrmSipFisGridView1.SetRowCellValue(j, "SIPHARDIGERIND", 0D)
                     YanBekle = False
                 End If
 
