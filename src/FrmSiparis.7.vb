@@ -261,10 +261,10 @@ Partial Public Class FrmSiparis
                         Dim xFrm As New ObredexStokForms.FrmListStk(True)
                         If xFrm.ShowDialog = DialogResult.OK Then
                             StokGetir(xFrm.Result(0).StkKod)
+                            Exit Sub
                         End If
                     End If
-                    ' This is reopened because a miss, or the recursive call, may have closed the
-                    ' connection.
+                    ' This is reopened because a miss may have closed the connection.
                     If Baglan.State = ConnectionState.Open Then Baglan.Close()
 
                     Baglan.Open()
@@ -355,6 +355,7 @@ Partial Public Class FrmSiparis
                         Dim xFrm As New ObredexForms.FrmListHizmet(True)
                         If xFrm.ShowDialog = DialogResult.OK Then
                             StokGetir(xFrm.Result(0).HizKod)
+                            Exit Sub
                         End If
                     End If
 
