@@ -29,7 +29,12 @@ Partial Public Class FrmSiparis
                     End If
                 End If
             Else
-                If KodTipi = Obredex.Enums.Eta.KodTipi.Hizmet Then
+                If KodTipi = Obredex.Enums.Eta.KodTipi.Stok Then
+                    Dim FrmGetir As New ObredexStokForms.FrmListStk(True)
+                    If FrmGetir.ShowDialog = DialogResult.OK Then
+                        StokGetir(FrmGetir.Result(0).StkKod)
+                    End If
+                ElseIf KodTipi = Obredex.Enums.Eta.KodTipi.Hizmet Then
                     Dim FrmGetir As New ObredexForms.FrmListHizmet(True)
                     If FrmGetir.ShowDialog = DialogResult.OK Then
                         StokGetir(FrmGetir.Result(0).HizKod)
@@ -49,9 +54,12 @@ Partial Public Class FrmSiparis
                 Dim Tablo As New DataTable
                 Tablo = CType(GridControl1.DataSource, DataTable)
                 Dim Satir As DataRow = Tablo.NewRow()
-                ' The new row goes at the focused row's index, pushing the focused row down. The
+                ' The new row goes at the focused row's data source index, pushing the focused row down,
+                ' or at the end when no data row is focused. The
                 ' grid's DataSource must be a DataTable, or CType throws.
-                Tablo.Rows.InsertAt(Satir, FrmSipFisGridView1.FocusedRowHandle)
+                Dim Indeks As Integer = FrmSipFisGridView1.GetDataSourceRowIndex(FrmSipFisGridView1.FocusedRowHandle)
+                If Indeks < 0 Then Indeks = Tablo.Rows.Count
+                Tablo.Rows.InsertAt(Satir, Indeks)
                 GridControl1.DataSource = Tablo
             End If
         Catch ex As Exception

@@ -1212,6 +1212,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(index < 0, InvalidRowHandle, index)
         End Function
 
+        ''' <summary>The row's index in its data source, whatever the sort and filter; -1 for no data row.</summary>
+        Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
+            Dim key = RowKey(GetRow(rowHandle))
+            Return If(key Is Nothing, -1, DataRows.Rows(GridControl?.DataSource).FindIndex(Function(r) Object.Equals(RowKey(r), key)))
+        End Function
+
         Private Function Value(row As Object, field As String) As Object
             Dim cells As Dictionary(Of String, Object) = Nothing
             If row IsNot Nothing AndAlso _unbound.TryGetValue(RowKey(row), cells) AndAlso cells.ContainsKey(field) Then Return cells(field)
