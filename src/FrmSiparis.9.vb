@@ -516,9 +516,10 @@ Partial Public Class FrmSiparis
                             com.Parameters.Clear()
                             If dr.Read Then
                                 If dr("STKFIYKONTSATFLAG").ToString.Trim = "1" Then
-                                    Dim dblBirimSat As Decimal = SIPHARFIYAT - (SIPHARTOPLAMIND / SIPHARMIKTAR)
+                                    Dim dblBirimSat As Decimal = If(SIPHARMIKTAR = 0, SIPHARFIYAT, SIPHARFIYAT - (SIPHARTOPLAMIND / SIPHARMIKTAR))
                                     If CDec(dr("STKFIYKONTSATMIN").ToString) <> 0 Then
                                         If CDec(dr("STKFIYKONTSATMIN").ToString) > dblBirimSat Then
+                                            dr.Close()
                                             Msg.Mesaj("Ürün Minumum Satış Fiyatının Altında ...", True)
                                             FrmSipFisGridView1.FocusedRowHandle = i
                                             Exit Sub
@@ -527,6 +528,7 @@ Partial Public Class FrmSiparis
 
                                     If CDec(dr("STKFIYKONTSATMAX").ToString) <> 0 Then
                                         If CDec(dr("STKFIYKONTSATMAX").ToString) < dblBirimSat Then
+                                            dr.Close()
                                             Msg.Mesaj("Ürün Maksimum Satış Fiyatının Üstünde ...", True)
                                             FrmSipFisGridView1.FocusedRowHandle = i
                                             Exit Sub
@@ -618,7 +620,11 @@ Partial Public Class FrmSiparis
                     If FrmSipFisGridView1.GetRowCellValue(i, "SIPHARDEPOKOD").ToString <> "" Then
                         com.Parameters.Clear()
                         com.Parameters.AddWithValue("@DEPKOD", FrmSipFisGridView1.GetRowCellValue(i, "SIPHARDEPOKOD").ToString)
-                        com.CommandText = "SELECT TOP 1 * FROM " & SirketName & "..DEPO WITH(NOLOCK) WHERE DEPKOD=@DEPKOD"
+                        If Islemler.Uygulama = Enums.Uygulama.TFONONLINE Then
+                            com.CommandText = "SELECT TOP 1 * FROM TBLSTOKDP WHERE DEPO_KODU=@DEPKOD"
+                        Else
+                            com.CommandText = "SELECT TOP 1 * FROM " & SirketName & "..DEPO WITH(NOLOCK) WHERE DEPKOD=@DEPKOD"
+                        End If
                         dr = com.ExecuteReader
                         com.Parameters.Clear()
                         If dr.Read Then
@@ -983,10 +989,8 @@ Partial Public Class FrmSiparis
                         End If
 
                         YanBekle = False
-                        ' Resetting GridDegisim inside the loop does not stop it, because the If
-                        ' above and the For bounds are evaluated only once. Every row is still
-                        ' visited.
-                        GridDegisim = False
+                        ' GridDegisim is reset only after the commit, so a rolled-back save
+                        ' builds every row again on the next save.
                     Next
                 End If
 
@@ -1029,8 +1033,8 @@ Partial Public Class FrmSiparis
                                 .SIPFISSEVNO = CInt(txtSeviyeNo.EditValue),
                                 .SIPFISISYKOD = ISYER,
                                 .SIPFISTOPOTUT = CDec(txtAraToplam.EditValue),
-                                .SIPFISADRESNO = If(txtSevkAdresNo.EditValue.ToString.Trim = "" Or txtSevkAdresNo.EditValue Is Nothing, 0, CInt(txtSevkAdresNo.EditValue)),
-                                .SIPFISFATADRNO = If(txtFatAdresNo.EditValue.ToString.Trim = "" Or txtFatAdresNo.EditValue Is Nothing, 0, CInt(txtFatAdresNo.EditValue)),
+                                .SIPFISADRESNO = If(txtSevkAdresNo.EditValue Is Nothing OrElse txtSevkAdresNo.EditValue.ToString.Trim = "", 0, CInt(txtSevkAdresNo.EditValue)),
+                                .SIPFISFATADRNO = If(txtFatAdresNo.EditValue Is Nothing OrElse txtFatAdresNo.EditValue.ToString.Trim = "", 0, CInt(txtFatAdresNo.EditValue)),
                                 .SIPFISADRES1 = txtSevkAdres.Text.Trim,
                                 .SIPFISADRES2 = txtSevkAdres2.Text.Trim,
                                 .SIPFISADRES3 = txtSevkAdres3.Text.Trim,
@@ -1042,7 +1046,7 @@ Partial Public Class FrmSiparis
                                 .SIPFISVERDAIRE = txtVerdaire.Text.Trim,
                                 .SIPFISVERHESNO = txtVerHesNo.Text.Trim,
                                 .SIPFISACIKLAMA1 = txtodemesekli.Text.ToString,
-                                .SIPFISACIKLAMA2 = If(txtteslimatsekli.EditValue.ToString.Trim = "" Or txtteslimatsekli.EditValue Is Nothing, 0, CInt(txtteslimatsekli.EditValue)),
+                                .SIPFISACIKLAMA2 = If(txtteslimatsekli.EditValue Is Nothing OrElse txtteslimatsekli.EditValue.ToString.Trim = "", 0, CInt(txtteslimatsekli.EditValue)),
                                 .SIPFISACIKLAMA3 = txtNot.Text.Trim,
                                 .SIPFISSATKOD = txtSaticiKodu.Text.Trim,
                                 .SIPFISKESINFLAG = If(chkKesinSiparis.Checked, 1, 0),
@@ -1067,8 +1071,8 @@ Partial Public Class FrmSiparis
                                 .SIPFISFATADRULKE = txtFatAdrUlke.Text.Trim,
                                 .SIPFISFATADRYETKILI = txtFatAdrYetkili.Text.Trim,
                                 .SIPFISIHRAC = rbgIhracKayitli.SelectedIndex,
-                                .SIPFISGENINDTOP = If(txtIskontoTutar.EditValue.ToString.Trim = "" Or txtIskontoTutar.EditValue Is Nothing, 0, CDec(txtIskontoTutar.EditValue)),
-                                .SIPFISKALINDYTOP = If(txtKalamIndirimiDahilToplam.EditValue.ToString.Trim = "" Or txtKalamIndirimiDahilToplam.EditValue Is Nothing, 0, CDec(txtKalamIndirimiDahilToplam.EditValue)),
+                                .SIPFISGENINDTOP = If(txtIskontoTutar.EditValue Is Nothing OrElse txtIskontoTutar.EditValue.ToString.Trim = "", 0, CDec(txtIskontoTutar.EditValue)),
+                                .SIPFISKALINDYTOP = If(txtKalamIndirimiDahilToplam.EditValue Is Nothing OrElse txtKalamIndirimiDahilToplam.EditValue.ToString.Trim = "", 0, CDec(txtKalamIndirimiDahilToplam.EditValue)),
                                 .SIPFISTASKOD = txtTasiyiciKod.Text.Trim,
                                 .SIPFISTASUNVAN = txtTasiyiciUnvan.Text.Trim,
                                 .SIPFISVERKIMTIP = txtVergiKimlikTipi.SelectedIndex,
@@ -1118,6 +1122,7 @@ Partial Public Class FrmSiparis
                     If GSatisSiparisFinansYayinIzinVer = 1 Then UserFinansTopluPlan1.Kaydet(sefRefNo, Enums.Moduller.Tum_Siparisler, txtcarkod.Text.Trim, txtcarunvan.Text.Trim)
                 End If
                 tras.Commit()
+                GridDegisim = False
                 If Baglan.State = ConnectionState.Open Then
                     Baglan.Close()
                 End If
@@ -1178,6 +1183,8 @@ Partial Public Class FrmSiparis
             ' Failures before the transaction, including conversion errors from grid or editor
             ' values, only show their message. Nothing has been written yet.
             Msg.Mesaj(ex.Message.ToString.Trim, True)
+        Finally
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         End Try
     End Sub
 
