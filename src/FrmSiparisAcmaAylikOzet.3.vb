@@ -6,9 +6,11 @@ Imports ObredexCommon
 Partial Public Class FrmSiparisAcmaAylikOzet
     Inherits DevExpress.XtraEditors.XtraForm
 
+    Private ReadOnly Msg As New Obredex.Editors.Messages(Islemler.ApplicationName, Me)
+
     ''' <summary>
     ''' Fills all three currency views from one shared command. A single Try covers all of them, so
-    ''' an exception in one query stops the later ones without any message, and grids not yet
+    ''' an exception in one query stops the later ones and shows its message, and grids not yet
     ''' reached keep their previous data.
     ''' </summary>
     Public Sub Listele()
@@ -84,6 +86,7 @@ Partial Public Class FrmSiparisAcmaAylikOzet
             & "ORDER BY SIPHARREFNO,SIPHARSIRANO"
             Obredex.Data.DataFill.View(Islemler.Command, PivotGridControl3)
         Catch ex As Exception
+            Msg.Hata(ex)
 
         End Try
     End Sub
@@ -223,7 +226,7 @@ Partial Public Class FrmSiparisAcmaAylikOzet
 
                     End If
                     ' Opens the file with its associated program. If no branch wrote the file,
-                    ' this throws and the outer Catch ends the handler silently.
+                    ' this throws and the outer Catch shows the error message.
                     Process.Start(fileName)
 
                 End If
@@ -231,6 +234,7 @@ Partial Public Class FrmSiparisAcmaAylikOzet
             End Using
 
         Catch ex As Exception
+            Msg.Hata(ex)
 
         End Try
     End Sub
