@@ -2038,7 +2038,7 @@ Partial Class FrmSiparisAcmaAylikOzet
         Me.PivotGridField90.Caption = "Termin Gün"
         Me.PivotGridField90.CellFormat.FormatString = "dd.mm.yyyy"
         Me.PivotGridField90.CellFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.PivotGridField90.FieldName = "SIPHARTERMINTAR2"
+        Me.PivotGridField90.FieldName = "SIPHARTERMINTAR"
         Me.PivotGridField90.GroupInterval = DevExpress.XtraPivotGrid.PivotGroupInterval.DateDay
         Me.PivotGridField90.Name = "PivotGridField90"
         Me.PivotGridField90.Options.AllowRunTimeSummaryChange = True
