@@ -208,6 +208,8 @@ Public Class FrmSiparisKalemDurum
                 Msg.Hata(ex)
             End Try
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -242,8 +244,10 @@ Public Class FrmSiparisKalemDurum
                 Dim adp As New SqlDataAdapter(cmd)
                 adp.Fill(dt)
                 GridControl2.DataSource = dt
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
             End If
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
