@@ -256,7 +256,8 @@ Partial Public Class FrmSiparisKalemList
     End Sub
 
     ''' <summary>
-    ''' Totals cover only the selected rows, or every row when none is selected. Null, DBNull and
+    ''' Totals cover only the selected rows, or every row when none is selected or multi-select is
+    ''' off. Null, DBNull and
     ''' blank cells are skipped, so an empty quantity adds nothing instead of failing the
     ''' conversion.
     ''' </summary>
@@ -270,7 +271,7 @@ Partial Public Class FrmSiparisKalemList
                     ' from zero rather than adding to the last result.
                     SeciliSummaryToplamlari(gridSummaryItem.FieldName) = 0D
                 Case CustomSummaryProcess.Calculate
-                    If GridViewSipKalList.SelectedRowsCount = 0 OrElse GridViewSipKalList.IsRowSelected(e.RowHandle) Then
+                    If Not GridViewSipKalList.OptionsSelection.MultiSelect OrElse GridViewSipKalList.SelectedRowsCount = 0 OrElse GridViewSipKalList.IsRowSelected(e.RowHandle) Then
                         Dim value = GridViewSipKalList.GetRowCellValue(e.RowHandle, gridSummaryItem.FieldName)
                         If value IsNot Nothing AndAlso value IsNot DBNull.Value AndAlso value.ToString().Trim() <> "" Then
                             SeciliSummaryToplamlari(gridSummaryItem.FieldName) += Convert.ToDecimal(value)
