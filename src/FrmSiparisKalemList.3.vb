@@ -262,18 +262,22 @@ ORDER BY SIPHARTAR DESC,SIPHARREFNO,SIPHARSIRANO"
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
 
-            Dim Cmb As New SqlCommand With {.Connection = Baglan}
-            Cmb.CommandText = "SELECT SIPFTNO,SIPFTACIKLAMA FROM " & Islemler.SirketName & "..SIPFISTIP WITH(NOLOCK)"
-            Dim DtFisTip As New DataTable
-            Dim DaFisTip As New SqlDataAdapter(Cmb)
-            DaFisTip.Fill(DtFisTip)
-            secFisTip.DataSource = DtFisTip
-            secFisTip.ValueMember = "SIPFTNO"
-            secFisTip.DisplayMember = "SIPFTACIKLAMA"
+            Using Cmb As New SqlCommand With {.Connection = Baglan}
+                Cmb.CommandText = "SELECT SIPFTNO,SIPFTACIKLAMA FROM " & Islemler.SirketName & "..SIPFISTIP WITH(NOLOCK)"
+                Dim DtFisTip As New DataTable
+                Using DaFisTip As New SqlDataAdapter(Cmb)
+                    DaFisTip.Fill(DtFisTip)
+                End Using
+                secFisTip.DataSource = DtFisTip
+                secFisTip.ValueMember = "SIPFTNO"
+                secFisTip.DisplayMember = "SIPFTACIKLAMA"
+            End Using
 
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
             Msg.Hata(ex)
+        Finally
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         End Try
     End Sub
 #End Region
