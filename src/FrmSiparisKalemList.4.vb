@@ -92,13 +92,13 @@ Partial Public Class FrmSiparisKalemList
                             FisDovKod = GridViewSipKalList.GetRowCellValue(i, "SIPFISDOVKOD").ToString.Trim
                             FisDovtur = GridViewSipKalList.GetRowCellValue(i, "SIPFISDOVTUR").ToString.Trim
 
-                            IResult.Add(New Result With {.RefNo = RefNo, .GcFlag = HarGcFlag, .KalMiktar = KalMiktar, .Miktar = Miktar, .StkCinsi = StkCinsi, .StkKod = StkKod, .Birim = Birim, .PartiNo = PartiNo, .SeriNo1 = SeriNo1, .TakipNo = TakipNo, .TesMiktar = TesMiktar, .FisDovkod = FisDovKod, .FisDovkur = FisDovKur, .FisDovtar = FisDovtar, .FisDovtur = FisDovtur, .CarKod = CarKod, .CarUnvan = CarUnvan, .Miktar2 = Miktar2, .Miktar3 = Miktar3, .Miktar4 = Miktar4, .Miktar5 = Miktar5, .Fiyat = Fiyat, .DovizFiyati = DovizFiyati, .DovizKodu = DovizKodu, .DovizKuru = DovizKuru, .Tutar = Tutar, .DovizTutari = DovizTutari, .KDV = KDV, .FisOzkod1 = FisOzkod1, .FisOzkod2 = FisOzkod2, .FisOzkod3 = FisOzkod3})
+                            IResult.Add(New Result With {.RefNo = RefNo, .GcFlag = HarGcFlag, .KalMiktar = KalMiktar, .Miktar = Miktar, .StkCinsi = StkCinsi, .StkKod = StkKod, .Birim = GridViewSipKalList.GetRowCellValue(i, "SIPHARSTKBRM").ToString.Trim, .PartiNo = GridViewSipKalList.GetRowCellValue(i, "SIPHARPARTINO").ToString.Trim, .SeriNo1 = GridViewSipKalList.GetRowCellValue(i, "SIPHARSERINO1").ToString.Trim, .TakipNo = TakipNo, .TesMiktar = TesMiktar, .FisDovkod = FisDovKod, .FisDovkur = FisDovKur, .FisDovtar = FisDovtar, .FisDovtur = FisDovtur, .CarKod = CarKod, .CarUnvan = CarUnvan, .Miktar2 = Miktar2, .Miktar3 = Miktar3, .Miktar4 = Miktar4, .Miktar5 = Miktar5, .Fiyat = Fiyat, .DovizFiyati = DovizFiyati, .DovizKodu = DovizKodu, .DovizKuru = DovizKuru, .Tutar = Tutar, .DovizTutari = DovizTutari, .KDV = KDV, .FisOzkod1 = FisOzkod1, .FisOzkod2 = FisOzkod2, .FisOzkod3 = FisOzkod3, .Depo = Depo, .HarDepo = HarDepo})
 
                         End If
                     Next
                 Else
                     GridViewSipKalList.IsRowSelected(GridViewSipKalList.FocusedRowHandle)
-                    For i = 0 To GridViewSipKalList.SelectedRowsCount - 1
+                    For i = GridViewSipKalList.FocusedRowHandle To GridViewSipKalList.FocusedRowHandle
                         RefNo = GridViewSipKalList.GetRowCellValue(i, "SIPFISREFNO").ToString.Trim
                         HarGcFlag = ToResultGcFlag(GridViewSipKalList.GetRowCellValue(i, "SIPHARGCFLAG"))
                         TakipNo = GridViewSipKalList.GetRowCellValue(i, "SIPHARTAKIPNO").ToString.Trim
@@ -302,6 +302,7 @@ Partial Public Class FrmSiparisKalemList
             frm.ShowDialog()
 
         Catch ex As Exception
+            Msg.Hata(ex)
 
         End Try
     End Sub
