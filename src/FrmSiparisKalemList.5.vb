@@ -209,14 +209,13 @@ Partial Public Class FrmSiparisKalemList
             komut.Parameters.AddWithValue("@GENCARKOD", CariKod)
             komut.Parameters.AddWithValue("@GENMODUL", 2)
             komut.Parameters.AddWithValue("@GENKONU", 1)
-            ' Any failure returns False. The caller reads that as no sample requirement for this
-            ' customer, so the order is not checked.
+            ' Any failure is passed on to the caller, which then refuses the close.
             Dim sonuc As Integer = komut.ExecuteScalar()
             komut.Parameters.Clear()
             Return sonuc > 0
         Catch ex As Exception
             komut.Parameters.Clear()
-            Return False
+            Throw
         End Try
     End Function
 
@@ -365,6 +364,7 @@ WHERE SIPFISREFNO=@ACMAREFNO AND SIPFISAKFLAG=1 AND SIPFISTESLIMFLAG=0 AND SIPFI
             da.Fill(f.DtOzellik)
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
@@ -475,6 +475,11 @@ WHERE SH.SIPHARTAKIPNO = @TAKIPNO
 
         Catch ex As Exception
             Msg.Hata(ex)
+        Finally
+            Try
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
+            Catch
+            End Try
         End Try
     End Sub
 #End Region
