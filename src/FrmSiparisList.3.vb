@@ -101,13 +101,13 @@ Partial Public Class FrmSiparisList
                 ' No cell is coloured while the items grid has no focused data row.
                 If FrmSipKalListGridView2.FocusedRowHandle < 0 Then Exit Sub
                 If e.CellValue IsNot Nothing Then
-                    ' Both sides are rounded to whole numbers for the equality test, so 2.6
-                    ' shipped against 3 ordered shows green.
-                    Dim deger1 As Decimal = CInt(e.CellValue)
+                    ' Both sides are compared at full precision for the equality test, so 2.6
+                    ' shipped against 3 ordered shows orange.
+                    Dim deger1 As Decimal = CDec(e.CellValue)
                     Dim deger2 As Decimal = CDec(FrmSipKalListGridView2.GetRowCellValue(e.RowHandle, "SIPHARKALMIKTAR"))
                     ' A zero order quantity leaves the cell in its default colours.
                     If deger2 = 0 Then Exit Sub
-                    If deger1 = CInt(deger2) Then
+                    If deger1 = deger2 Then
                         e.Appearance.BackColor = Color.Green
                         e.Appearance.ForeColor = Color.White
                     End If
@@ -131,12 +131,12 @@ Partial Public Class FrmSiparisList
         Try
             Try
                 If e.Column.FieldName = "TOPSEVKMIKTAR" Then
-                    If FrmSipKalListGridView2.FocusedRowHandle < 0 Then Exit Sub
+                    If FrmSipListGridView1.FocusedRowHandle < 0 Then Exit Sub
                     If e.CellValue IsNot Nothing Then
-                        Dim deger1 As Decimal = CInt(e.CellValue)
+                        Dim deger1 As Decimal = CDec(e.CellValue)
                         Dim deger2 As Decimal = CDec(FrmSipListGridView1.GetRowCellValue(e.RowHandle, "TOPKALMIKTAR"))
                         If deger2 = 0 Then Exit Sub
-                        If deger1 = CInt(deger2) Then
+                        If deger1 = deger2 Then
                             e.Appearance.BackColor = Color.Green
                             e.Appearance.ForeColor = Color.White
                         End If
@@ -178,7 +178,7 @@ Partial Public Class FrmSiparisList
                 Getir()
             End If
         Catch ex As Exception
-            Throw ex
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -272,6 +272,8 @@ Partial Public Class FrmSiparisList
             End If
 
         Catch ex As Exception
+            ' Closing the connection also closes a reader left open by an error.
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
