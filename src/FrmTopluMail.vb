@@ -72,7 +72,7 @@ Partial Public Class FrmTopluMail
     End Sub
     Sub New(liste As List(Of TopluMailModel), _DizaynModul As ObredexCommon.Obredex.Enums.Design.Moduller, _AktiviteModul As ObredexCommon.Obredex.Enums.Moduller, Optional _DizaynZorunlu As Boolean = True, Optional _PdfEkle As Boolean = True, Optional _Konu As String = "", Optional _Mesaj As String = "", Optional _PreviewAktif As Boolean = True, Optional _KullaniciAliciListesi As Boolean = False, Optional _Kod1 As String = "", Optional _Kod2 As String = "", Optional _Kod3 As String = "", Optional _Kod4 As String = "")
         InitializeComponent()
-        ' Any error below is swallowed, and setup stops at the failing step without a message.
+        ' Any error below stops setup at the failing step and is shown as a message.
         Try
 
             DizaynModul = _DizaynModul
@@ -155,7 +155,7 @@ Partial Public Class FrmTopluMail
                 txtDizaynName.EditValue = CInt(dt3.Rows(0)("DESID").ToString)
             End If
         Catch ex As Exception
-
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -222,12 +222,13 @@ Partial Public Class FrmTopluMail
                 ' after a file is added.
                 Dim id As Integer = -1
                 For Each dosya In IO.Directory.GetFiles(MailSablonPath, "*.snx")
-                    Dt3.Rows.Add(
-                        id,
-                        IO.Path.GetFileNameWithoutExtension(dosya),
-                        "",
-                        dosya,
-                        "MAIL")
+                    Dim yeniRow = Dt3.NewRow()
+                    yeniRow("DESID") = id
+                    yeniRow("DESNAME") = IO.Path.GetFileNameWithoutExtension(dosya)
+                    If Dt3.Columns.Contains("DESQUERY") Then yeniRow("DESQUERY") = ""
+                    yeniRow("DESPATH") = dosya
+                    yeniRow("DESTIP") = "MAIL"
+                    Dt3.Rows.Add(yeniRow)
                     id -= 1
                 Next
             End If
