@@ -199,7 +199,7 @@ Partial Public Class FrmSiparisList
                 Getir()
             End If
         Catch ex As Exception
-            Throw ex
+            Msg.Hata(ex)
         End Try
 
     End Sub
