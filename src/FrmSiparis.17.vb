@@ -128,8 +128,7 @@ Partial Public Class FrmSiparis
 
             End If
         Catch ex As Exception
-            ' Unlike the delivery-note handler, errors here are passed on to the caller.
-            Throw ex
+            Msg.Hata(ex)
         End Try
     End Sub
 #End Region
