@@ -93,6 +93,11 @@ Public Module Oturum
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(tus)})
     End Sub
 
+    ''' <summary>Leaves a control, as moving the focus on does.</summary>
+    Public Sub Ayril(c As Control)
+        GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Once a form of type T is shown (a dialog the code opens), does what a user would there.</summary>
     Public Sub AcilincaYap(Of T As Form)(islem As Action(Of T))
         Dim bekle As EventHandler = Nothing

@@ -14,6 +14,7 @@ Public Class SiparisGirisTests
         Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-SG%'")
         Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-SG%'")
         Sql("DELETE FROM RALROZO..STKKART WHERE STKKOD LIKE 'TST-SG%'")
+        Sql("DELETE FROM OBREDEXMASTER..KULYETKI WHERE YETKIKOD='TST-SG'")
         Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN) VALUES ('TST-SG1', 'SG Birinci Ltd'), ('TST-SG2', 'SG İkinci AŞ')")
         Sql("INSERT INTO RALROZO..STKKART (STKKOD, STKCINSI, STKBIRIM, STKGENKDVNO) VALUES ('TST-SGV', 'SG Vida', 'ADET', 4), ('TST-SGS', 'SG Somun', 'KG', 4)")
         Sql("DELETE FROM OBREDEXMASTER..DOVHAR WHERE DOVHARTAR=@P0 AND DOVHARKOD='USD'", Date.Today)
@@ -65,6 +66,11 @@ Public Class SiparisGirisTests
         Satir(f, 0, "TST-SGV", 10, 12.5D)
         Satir(f, 1, "TST-SGS", 4, 3)
         Satir(f, 2, "TST-SGV", 2, 10, "USD")
+        ' An order-wide discount given and taken back leaves the lines without it.
+        f.txtIskontoYuzde.EditValue = 10D
+        Ayril(f.txtIskontoYuzde)
+        f.txtIskontoYuzde.EditValue = 0D
+        Ayril(f.txtIskontoYuzde)
         Assert.Equal({"SG Vida", "KG"}, {f.FrmSipFisGridView1.GetRowCellValue(0, "SIPHARSTKCINS").ToString, f.FrmSipFisGridView1.GetRowCellValue(1, "SIPHARSTKBRM").ToString})
         ' 10 x 12,50 + 4 x 3 + 2 x (10 USD x 30) = 125 + 12 + 600 = 737 TL, VAT 20 % = 147,40.
         Assert.Equal(30D, CDec(f.FrmSipFisGridView1.GetRowCellValue(2, "SIPHARDOVKUR")))
@@ -77,18 +83,35 @@ Public Class SiparisGirisTests
         Assert.StartsWith("SS", f.txtevrakno.Text)
         Assert.Equal(3, CInt(Deger("SELECT COUNT(*) FROM RALROZO..SIPHAR WHERE SIPHARREFNO=@P0", refNo)))
         Assert.Equal(600D, CDec(Deger("SELECT SIPHARTUTAR FROM RALROZO..SIPHAR WHERE SIPHARREFNO=@P0 AND SIPHARDOVKOD='USD'", refNo)))
+        Assert.Equal({0D, 737D}, {CDec(Deger("SELECT SUM(SIPHARDIGERIND) FROM RALROZO..SIPHAR WHERE SIPHARREFNO=@P0", refNo)), CDec(Deger("SELECT SUM(SIPHARNETTUTAR) FROM RALROZO..SIPHAR WHERE SIPHARREFNO=@P0", refNo))})
     End Sub
 
     <Fact>
     Public Sub AlisSiparisiKaydedilir()
+        ' A user with the purchasing rights only opens the purchase slip.
+        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-SG', 'Satinalma', '*')")
+        Dim eskiYetki = Islemler.KulInfo.KULYETKIKOD
+        Islemler.KulInfo.KULYETKIKOD = "TST-SG"
+        Try
+            Using alisci = PaneldenYeni(False)
+                Assert.Empty(Mesajlar)
+                Assert.Equal("Sipariş (Alış Açma )", alisci.Text)
+            End Using
+        Finally
+            Islemler.KulInfo.KULYETKIKOD = eskiYetki
+        End Try
         Dim f = PaneldenYeni(False)
         Assert.Equal("Sipariş (Alış Açma )", f.Text)
         Cari(f, "TST-SG2")
         Satir(f, 0, "TST-SGS", 3, 7)
+        ' The delivery address emptied (Ctrl+Delete) is saved as none.
+        TusBas(f.txtSevkAdresNo, Keys.Control Or Keys.Delete)
+        Assert.Null(f.txtSevkAdresNo.EditValue)
         Dim refNo = Kaydet(f)
         Assert.StartsWith("AS", f.txtevrakno.Text)
         Assert.Equal(1, CInt(Deger("SELECT SIPFISGCFLAG FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0", refNo)))
         Assert.Equal(21D, CDec(Deger("SELECT SIPHARTUTAR FROM RALROZO..SIPHAR WHERE SIPHARREFNO=@P0", refNo)))
+        Assert.Equal(0, CInt(Deger("SELECT SIPFISADRESNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0", refNo)))
     End Sub
 
     <Fact>

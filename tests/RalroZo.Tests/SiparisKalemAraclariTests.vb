@@ -176,6 +176,14 @@ Public Class SiparisKalemAraclariTests
         ' A tracking number typed in the cell does the same.
         Yaz(k, 1, "SIPHARTAKIPNO", "TST-L10-T2")
         Assert.Equal({"TST-L10-S", "5"}, {Hucre(k, 1, "SIPHARSTKKOD"), Sayi(k, 1, "SIPHARMIKTAR").ToString("0.##")})
+        ' Enter on a line that is focused but not ticked takes that line.
+        AcilincaYap(Of FrmSiparisKalemList)(Sub(l)
+                                                 Dim g = l.GridViewSipKalList
+                                                 g.FocusedRowHandle = Enumerable.Range(0, g.RowCount).First(Function(r) g.GetRowCellValue(r, "SIPHARTAKIPNO").ToString = "TST-L10-T2")
+                                                 TusBas(l.GridControl2, Keys.Enter)
+                                             End Sub)
+        k.FrmSipFisGridView1.PressCellButton(0, "SIPHARTAKIPNO", 0)
+        Assert.Equal({"TST-L10-T2", "TST-L10-S"}, {Hucre(k, 0, "SIPHARTAKIPNO"), Hucre(k, 0, "SIPHARSTKKOD")})
     End Sub
 
     <Fact>
