@@ -5,10 +5,10 @@ Imports ObredexCommon.Obredex.Enums
 
 ''' <summary>
 ''' The order lists (FrmSiparisList) as frmPanel and the order slip's F7 open them. The user is
-''' restricted to the customers of group TSTL12, so that only this class's orders are listed: a sales
-''' opening order S1 of TST-L12-C1 (two lines, the first shipped 4 + 2 and branded), a purchase
-''' opening order A1 of TST-L12-C2, sales closing orders K1 (C1) and K2 (C2), and a sales opening
-''' order X1 of TST-L12-X, outside the restriction.
+''' restricted to the customers of group TSTSL, so that only this class's orders are listed: a sales
+''' opening order S1 of TST-SL-C1 (two lines, the first shipped 4 + 2 and branded), a purchase
+''' opening order A1 of TST-SL-C2, sales closing orders K1 (C1) and K2 (C2), and a sales opening
+''' order X1 of TST-SL-X, outside the restriction.
 ''' </summary>
 Public Class SiparisListTests
     Implements IDisposable
@@ -23,22 +23,22 @@ Public Class SiparisListTests
         _eskiYetki = Islemler.KulInfo.KULYETKIKOD
         _eskiGoster = Messages.Goster
         Temizle()
-        Sql("INSERT INTO OBREDEXMASTER..KULKISIT (KISITKOD, KISITMODUL, KISITTIP, KISITSIRA, KISITSART) VALUES ('TSTL12', @P0, 1, 1, 'CARGRUPKOD=''TSTL12''')", CInt(Moduller.SIPARIS))
-        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CARGRUPKOD) VALUES ('TST-L12-C1', 'L12 Birinci', 'TSTL12'), ('TST-L12-C2', 'L12 İkinci', 'TSTL12'), ('TST-L12-X', 'L12 Dışarıda', 'TSTL12X')")
-        Fis("S1", "TST-L12-C1", "L12 Birinci", 2, 1)
-        Fis("A1", "TST-L12-C2", "L12 İkinci", 1, 1)
-        Fis("K1", "TST-L12-C1", "L12 Birinci", 2, 2)
-        Fis("K2", "TST-L12-C2", "L12 İkinci", 2, 2)
-        Fis("X1", "TST-L12-X", "L12 Dışarıda", 2, 1)
-        Har("S1", 1, "TL12-S1-1", 10, 5)
-        Har("S1", 2, "TL12-S1-2", 3, 7)
-        Har("A1", 1, "TL12-A1-1", 4, 2)
-        Har("K1", 1, "TL12-K1-1", 10, 5)
-        Har("K2", 1, "TL12-K2-1", 6, 5)
-        Har("X1", 1, "TL12-X1-1", 1, 1)
-        Sql("INSERT INTO RALROZO..TSEVKEMRHAR (SEVKEMRTAKIPNO, SEVKHARMIKTAR) VALUES ('TL12-S1-1', 4), ('TL12-S1-1', 2)")
-        Sql("INSERT INTO RALROZO..TSIPHARTOPLAM (SHTREFNO, SHTEVRAKNO2, SHTKONU, SHTACIKLAMA1) VALUES (@P0, 'TL12-S1-1', 5, 'L12 Marka')", R("S1"))
-        Islemler.KulInfo.KULKISITKOD = "TSTL12"
+        Sql("INSERT INTO OBREDEXMASTER..KULKISIT (KISITKOD, KISITMODUL, KISITTIP, KISITSIRA, KISITSART) VALUES ('TSTSL', @P0, 1, 1, 'CARGRUPKOD=''TSTSL''')", CInt(Moduller.SIPARIS))
+        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CARGRUPKOD) VALUES ('TST-SL-C1', 'SL Birinci', 'TSTSL'), ('TST-SL-C2', 'SL İkinci', 'TSTSL'), ('TST-SL-X', 'SL Dışarıda', 'TSTSLX')")
+        Fis("S1", "TST-SL-C1", "SL Birinci", 2, 1)
+        Fis("A1", "TST-SL-C2", "SL İkinci", 1, 1)
+        Fis("K1", "TST-SL-C1", "SL Birinci", 2, 2)
+        Fis("K2", "TST-SL-C2", "SL İkinci", 2, 2)
+        Fis("X1", "TST-SL-X", "SL Dışarıda", 2, 1)
+        Har("S1", 1, "TSL-S1-1", 10, 5)
+        Har("S1", 2, "TSL-S1-2", 3, 7)
+        Har("A1", 1, "TSL-A1-1", 4, 2)
+        Har("K1", 1, "TSL-K1-1", 10, 5)
+        Har("K2", 1, "TSL-K2-1", 6, 5)
+        Har("X1", 1, "TSL-X1-1", 1, 1)
+        Sql("INSERT INTO RALROZO..TSEVKEMRHAR (SEVKEMRTAKIPNO, SEVKHARMIKTAR) VALUES ('TSL-S1-1', 4), ('TSL-S1-1', 2)")
+        Sql("INSERT INTO RALROZO..TSIPHARTOPLAM (SHTREFNO, SHTEVRAKNO2, SHTKONU, SHTACIKLAMA1) VALUES (@P0, 'TSL-S1-1', 5, 'SL Marka')", R("S1"))
+        Islemler.KulInfo.KULKISITKOD = "TSTSL"
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -51,27 +51,27 @@ Public Class SiparisListTests
     End Sub
 
     Private Shared Sub Temizle()
-        Dim fisler = "SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L12-%'"
+        Dim fisler = "SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-SL-%'"
         Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARREFNO IN (" & fisler & ")")
         Sql("DELETE FROM RALROZO..TSIPHARTOPLAM WHERE SHTREFNO IN (" & fisler & ")")
-        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L12-%'")
-        Sql("DELETE FROM RALROZO..TSEVKEMRHAR WHERE SEVKEMRTAKIPNO LIKE 'TL12-%'")
+        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-SL-%'")
+        Sql("DELETE FROM RALROZO..TSEVKEMRHAR WHERE SEVKEMRTAKIPNO LIKE 'TSL-%'")
         For Each onek In {"FAT", "IRS"}
-            Sql("DELETE FROM RALROZO.." & onek & "HAR WHERE " & onek & "HARREFNO IN (SELECT " & onek & "FISREFNO FROM RALROZO.." & onek & "FIS WHERE " & onek & "FISCARKOD LIKE 'TST-L12-%')")
-            Sql("DELETE FROM RALROZO.." & onek & "FIS WHERE " & onek & "FISCARKOD LIKE 'TST-L12-%'")
+            Sql("DELETE FROM RALROZO.." & onek & "HAR WHERE " & onek & "HARREFNO IN (SELECT " & onek & "FISREFNO FROM RALROZO.." & onek & "FIS WHERE " & onek & "FISCARKOD LIKE 'TST-SL-%')")
+            Sql("DELETE FROM RALROZO.." & onek & "FIS WHERE " & onek & "FISCARKOD LIKE 'TST-SL-%'")
         Next
-        Sql("DELETE FROM RALROZO..STKHAR WHERE STKHARCARKOD LIKE 'TST-L12-%'")
-        Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-L12-%'")
-        Sql("DELETE FROM OBREDEXMASTER..KULKISIT WHERE KISITKOD='TSTL12'")
-        Sql("DELETE FROM OBREDEXMASTER..KULYETKI WHERE YETKIKOD='TST-L12'")
+        Sql("DELETE FROM RALROZO..STKHAR WHERE STKHARCARKOD LIKE 'TST-SL-%'")
+        Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-SL-%'")
+        Sql("DELETE FROM OBREDEXMASTER..KULKISIT WHERE KISITKOD='TSTSL'")
+        Sql("DELETE FROM OBREDEXMASTER..KULYETKI WHERE YETKIKOD='TST-SL'")
     End Sub
 
     ''' <summary>An order header under the next free reference (the program numbers after the highest one), named ad.</summary>
     Private Sub Fis(ad As String, carKod As String, unvan As String, gc As Integer, ak As Integer)
         Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISTIPI, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISEVRAKNO1, SIPFISGENTOPLAM)" &
             " SELECT ISNULL(MAX(SIPFISREFNO),0)+1, @P0, @P1, @P2, @P3, @P4, @P5, @P6, 123.45 FROM RALROZO..SIPFIS",
-            Date.Today, If(ak = 1, gc, gc + 2), carKod, unvan, gc, ak, "TL12" & ad)
-        R(ad) = CInt(Deger("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@P0 AND SIPFISCARKOD=@P1", "TL12" & ad, carKod))
+            Date.Today, If(ak = 1, gc, gc + 2), carKod, unvan, gc, ak, "TSL" & ad)
+        R(ad) = CInt(Deger("SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISEVRAKNO1=@P0 AND SIPFISCARKOD=@P1", "TSL" & ad, carKod))
     End Sub
 
     Private Sub Har(ad As String, sira As Integer, takipNo As String, miktar As Decimal, fiyat As Decimal)
@@ -112,10 +112,10 @@ Public Class SiparisListTests
         Assert.Equal({R("S1")}, RefNolar(satisAcma))
         Assert.Equal(6D, CDec(satisAcma.FrmSipListGridView1.GetRowCellValue(0, "TOPSEVKMIKTAR")))
         Dim kalem = satisAcma.FrmSipKalListGridView2
-        Assert.Equal({"STK-TL12-S1-1", "STK-TL12-S1-2"}, Kalemler(satisAcma))
+        Assert.Equal({"STK-TSL-S1-1", "STK-TSL-S1-2"}, Kalemler(satisAcma))
         Assert.Equal(6D, CDec(kalem.GetRowCellValue(0, "TOPLAMSEVK")))
         Assert.Equal(0D, CDec(kalem.GetRowCellValue(1, "TOPLAMSEVK")))
-        Assert.Equal("L12 Marka", kalem.GetRowCellValue(0, "SIPHARMARKA"))
+        Assert.Equal("SL Marka", kalem.GetRowCellValue(0, "SIPHARMARKA"))
         Assert.Equal("Stok Kartı", kalem.GetRowCellDisplayText(0, satisAcma.colSIPHARKODTIPI))
         satisAcma.Close()
 
@@ -124,15 +124,15 @@ Public Class SiparisListTests
         Assert.Equal({R("K1"), R("K2")}.OrderBy(Function(x) x), RefNolar(satisKapama).OrderBy(Function(x) x))
         ' Moving to the other order brings its lines.
         satisKapama.FrmSipListGridView1.FocusedRowHandle = Satir(satisKapama, "K1")
-        Assert.Equal({"STK-TL12-K1-1"}, Kalemler(satisKapama))
+        Assert.Equal({"STK-TSL-K1-1"}, Kalemler(satisKapama))
         satisKapama.FrmSipListGridView1.FocusedRowHandle = Satir(satisKapama, "K2")
-        Assert.Equal({"STK-TL12-K2-1"}, Kalemler(satisKapama))
+        Assert.Equal({"STK-TSL-K2-1"}, Kalemler(satisKapama))
         satisKapama.Close()
 
         Dim alisAcma = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnAlisAcmaListe)
         Assert.Equal("Alış Açma Sipariş Listesi", alisAcma.Text)
         Assert.Equal({R("A1")}, RefNolar(alisAcma))
-        Assert.Equal({"STK-TL12-A1-1"}, Kalemler(alisAcma))
+        Assert.Equal({"STK-TSL-A1-1"}, Kalemler(alisAcma))
         alisAcma.Close()
 
         Dim alisKapama = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnAlisKapamaListe)
@@ -149,7 +149,7 @@ Public Class SiparisListTests
         CiftTikla(l.GridControl1)
         Dim fis = Application.OpenForms.OfType(Of FrmSiparis).Single
         Assert.Equal(CStr(R("K2")), fis.txtsipfisrefno.Text)
-        Assert.Equal("TST-L12-C2", fis.txtcarkod.Text)
+        Assert.Equal("TST-SL-C2", fis.txtcarkod.Text)
         Assert.False(l.IsDisposed)
     End Sub
 
@@ -166,7 +166,7 @@ Public Class SiparisListTests
         Assert.Equal("Satış Açma Sipariş Listesi", secici.Text)
         Assert.Equal(R("S1"), secici.Result.Single.RefNo)
         Assert.Equal(CStr(R("S1")), fis.txtsipfisrefno.Text)
-        Assert.Equal("TST-L12-C1", fis.txtcarkod.Text)
+        Assert.Equal("TST-SL-C1", fis.txtcarkod.Text)
         ' Picked, not opened: no second slip.
         Assert.Single(Application.OpenForms.OfType(Of FrmSiparis))
     End Sub
@@ -193,13 +193,13 @@ Public Class SiparisListTests
         Dim v = l.FrmSipListGridView1
         v.FocusedRowHandle = Satir(l, "K1")
         ' A newer order comes first after the refresh, so the focused order moves to another row.
-        Fis("K3", "TST-L12-C2", "L12 İkinci", 2, 2)
-        Sql("UPDATE RALROZO..SIPFIS SET SIPFISCARUNVAN='L12 Yenilendi' WHERE SIPFISREFNO=@P0", R("K1"))
+        Fis("K3", "TST-SL-C2", "SL İkinci", 2, 2)
+        Sql("UPDATE RALROZO..SIPFIS SET SIPFISCARUNVAN='SL Yenilendi' WHERE SIPFISREFNO=@P0", R("K1"))
         Sql("UPDATE RALROZO..SIPHAR SET SIPHARMIKTAR=12 WHERE SIPHARREFNO=@P0", R("K1"))
         TusBas(l, Keys.F5)
         Assert.True(Bekle(Function() RefNolar(l).Contains(R("K3")), 5))
         Assert.Equal(R("K1"), CInt(v.GetFocusedRowCellValue("SIPFISREFNO")))
-        Assert.Equal("L12 Yenilendi", v.GetFocusedRowCellValue("SIPFISCARUNVAN"))
+        Assert.Equal("SL Yenilendi", v.GetFocusedRowCellValue("SIPFISCARUNVAN"))
         Assert.Equal(12D, CDec(l.FrmSipKalListGridView2.GetRowCellValue(0, "SIPHARMIKTAR")))
     End Sub
 
@@ -214,7 +214,7 @@ Public Class SiparisListTests
             Dim v = l.FrmSipListGridView1
             v.FocusedRowHandle = Satir(l, "K2")
             Dim otomatik = l.BarManager1.Items.OfType(Of DevExpress.XtraBars.BarCheckItem).Single
-            Sql("INSERT INTO RALROZO..TSEVKEMRHAR (SEVKEMRTAKIPNO, SEVKHARMIKTAR) VALUES ('TL12-K2-1', 5)")
+            Sql("INSERT INTO RALROZO..TSEVKEMRHAR (SEVKEMRTAKIPNO, SEVKHARMIKTAR) VALUES ('TSL-K2-1', 5)")
             ' Off: the list stays as it was.
             Assert.False(Bekle(Function() CDec(v.GetFocusedRowCellValue("TOPSEVKMIKTAR")) = 5D, 1.5))
             otomatik.PerformClick()
@@ -231,7 +231,7 @@ Public Class SiparisListTests
 
     <Fact>
     Public Sub YazdirPdfYazarVeYazdirildiIsaretler()
-        Dim yazici = Path.Combine(Path.GetTempPath(), "TST-L12-yazici")
+        Dim yazici = Path.Combine(Path.GetTempPath(), "TST-SL-yazici")
         If Directory.Exists(yazici) Then Directory.Delete(yazici, True)
         Dim eski = Environment.GetEnvironmentVariable("RALROZO_PRINTER")
         Environment.SetEnvironmentVariable("RALROZO_PRINTER", yazici)
@@ -296,7 +296,7 @@ Public Class SiparisListTests
     Public Sub SeciliIkiKapamaSiparisiFaturalanirListeFaturalasmisGosterir()
         Dim l = KapamaSiparisleriniIsle(Of ObredexFaturaForms.FrmFaturalastirma)(Function(f) f.btnFaturalastir, "K1", "K2")
         ' One invoice for each order (their customers differ), each with its order's line.
-        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATFIS WHERE FATFISCARKOD LIKE 'TST-L12-%'")))
+        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATFIS WHERE FATFISCARKOD LIKE 'TST-SL-%'")))
         For Each ad In {"K1", "K2"}
             Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..FATHAR WHERE FATHARSIPREFNO=@P0 AND FATHARREFNO=(SELECT SIPFISFATREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad))))
             Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, ad), "SIPFISFATFLAG2")))
@@ -306,7 +306,7 @@ Public Class SiparisListTests
     <Fact>
     Public Sub SeciliIkiKapamaSiparisiIrsaliyelesirListeIrsaliyelesmisGosterir()
         Dim l = KapamaSiparisleriniIsle(Of ObredexIrsaliyeForms.FrmIrsaliyestir)(Function(f) f.btnIrsaliyelestir, "K1", "K2")
-        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD LIKE 'TST-L12-%'")))
+        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSFIS WHERE IRSFISCARKOD LIKE 'TST-SL-%'")))
         For Each ad In {"K1", "K2"}
             Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM RALROZO..IRSHAR WHERE IRSHARSIPREFNO=@P0 AND IRSHARREFNO=(SELECT SIPFISIRSREFNO FROM RALROZO..SIPFIS WHERE SIPFISREFNO=@P0)", R(ad))))
             Assert.True(CBool(l.FrmSipListGridView1.GetRowCellValue(Satir(l, ad), "SIPFISIRSFLAG2")))
@@ -318,18 +318,18 @@ Public Class SiparisListTests
         Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Dim metinler As New List(Of String)
         For Each buton In {l.btnFisListDisaVer, l.BarButtonItem3}
-            Dim dosya = Path.Combine(Path.GetTempPath(), "TST-L12-" & buton.Name & ".csv")
+            Dim dosya = Path.Combine(Path.GetTempPath(), "TST-SL-" & buton.Name & ".csv")
             File.Delete(dosya)
             AcilincaYap(CsvOlarak(dosya))
             buton.PerformClick()
             metinler.Add(File.ReadAllText(dosya))
         Next
-        Assert.Contains("TL12S1", metinler(0))
-        Assert.Contains("L12 Birinci", metinler(0))
-        Assert.DoesNotContain("TL12X1", metinler(0))
-        Assert.Contains("STK-TL12-S1-1", metinler(1))
-        Assert.Contains("STK-TL12-S1-2", metinler(1))
-        Assert.Contains("L12 Marka", metinler(1))
+        Assert.Contains("TSLS1", metinler(0))
+        Assert.Contains("SL Birinci", metinler(0))
+        Assert.DoesNotContain("TSLX1", metinler(0))
+        Assert.Contains("STK-TSL-S1-1", metinler(1))
+        Assert.Contains("STK-TSL-S1-2", metinler(1))
+        Assert.Contains("SL Marka", metinler(1))
     End Sub
 
     <Fact>
@@ -339,8 +339,8 @@ Public Class SiparisListTests
         Assert.True(l.colSIPHARFIYAT.Visible)
         l.Close()
         ' The listing right only.
-        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-L12', 'Siparis', 'SiparisListesi')")
-        Islemler.KulInfo.KULYETKIKOD = "TST-L12"
+        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-SL', 'Siparis', 'SiparisListesi')")
+        Islemler.KulInfo.KULYETKIKOD = "TST-SL"
         l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Assert.Equal({R("S1")}, RefNolar(l))
         Assert.False(l.colSIPFISGENTOPLAM.Visible)
@@ -351,8 +351,8 @@ Public Class SiparisListTests
     <Fact>
     Public Sub ListeYetkisiOlmayanReddedilir()
         ' Purchasing rights only: the sales list is refused, on F5 too.
-        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-L12', 'Satinalma', '*')")
-        Islemler.KulInfo.KULYETKIKOD = "TST-L12"
+        Sql("INSERT INTO OBREDEXMASTER..KULYETKI (YETKIKOD, YETKIMODUL, YETKIISLEM) VALUES ('TST-SL', 'Satinalma', '*')")
+        Islemler.KulInfo.KULYETKIKOD = "TST-SL"
         Dim l = PaneldenAc(Of FrmSiparisList)(Function(p) p.btnSatisAcmaListe)
         Dim red = "Bu işlem için yetkiniz bulunmamaktadır ..." & vbCrLf & "(Sipariş: SiparisListesi)"
         Assert.Equal({red}, Mesajlar)

@@ -5,8 +5,8 @@ Imports System.Threading
 Imports ObredexCommon
 
 ''' <summary>
-''' The bulk mail form (issue 15): one mail per selected row with the design's PDF, the codes filled
-''' and the activity written; mail templates; the refused send. Customer TST-L15-C1 and its order.
+''' The bulk mail form: one mail per selected row with the design's PDF, the codes filled
+''' and the activity written; mail templates; the refused send. Customer TST-TM-C1 and its order.
 ''' </summary>
 Public Class TopluMailTests
     Implements IDisposable
@@ -16,19 +16,19 @@ Public Class TopluMailTests
         Hazirla()
         ' The design folder beside the program (RalroZo.exe), not beside the test runner, holds the shipped mail templates.
         Islemler.Path.DizaynPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Dizayn")
-        Dim eskiler = "SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L15-%'"
+        Dim eskiler = "SELECT SIPFISREFNO FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-TM-%'"
         Sql("DELETE FROM RALROZO..TEKAKTILG WHERE TEKAKTILGREFNO IN (" & eskiler & ")")
         Sql("DELETE FROM RALROZO..TEKAKT WHERE TEKAKTREFNO IN (" & eskiler & ")")
         Sql("DELETE FROM RALROZO..SIPHAR WHERE SIPHARREFNO IN (" & eskiler & ")")
-        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-L15-%'")
-        Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-L15-%'")
-        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CAREPOSTA) VALUES ('TST-L15-C1', 'L15 Birinci Ltd', 'l15-birinci@ralrozo.test')")
+        Sql("DELETE FROM RALROZO..SIPFIS WHERE SIPFISCARKOD LIKE 'TST-TM-%'")
+        Sql("DELETE FROM RALROZO..CARKART WHERE CARKOD LIKE 'TST-TM-%'")
+        Sql("INSERT INTO RALROZO..CARKART (CARKOD, CARUNVAN, CAREPOSTA) VALUES ('TST-TM-C1', 'TM Birinci Ltd', 'l15-birinci@ralrozo.test')")
         ' Numbered after the highest order, as the program numbers them.
         _refNo = CInt(Deger("SELECT ISNULL(MAX(SIPFISREFNO), 0) + 1 FROM RALROZO..SIPFIS"))
         Sql("INSERT INTO RALROZO..SIPFIS (SIPFISREFNO, SIPFISTAR, SIPFISGCFLAG, SIPFISAKFLAG, SIPFISEVRAKNO1, SIPFISCARKOD, SIPFISCARUNVAN, SIPFISKESINFLAG, SIPFISGENTOPLAM)" &
-            " VALUES (@P0, '20250311', 2, 1, 'TST-L15-S1', 'TST-L15-C1', 'L15 Birinci Ltd', 1, 260)", _refNo)
+            " VALUES (@P0, '20250311', 2, 1, 'TST-TM-S1', 'TST-TM-C1', 'TM Birinci Ltd', 1, 260)", _refNo)
         Sql("INSERT INTO RALROZO..SIPHAR (SIPHARREFNO, SIPHARSIRANO, SIPHARCARKOD, SIPHARKODTIP, SIPHARSTKKOD, SIPHARSTKCINS, SIPHARSTKBRM, SIPHARMIKTAR, SIPHARFIYAT, SIPHARTUTAR)" &
-            " VALUES (@P0, 1, 'TST-L15-C1', 1, 'TST-L15-K1', 'Conta', 'ADET', 20, 8, 160), (@P0, 2, 'TST-L15-C1', 1, 'TST-L15-K2', 'Rondela', 'ADET', 50, 2, 100)", _refNo)
+            " VALUES (@P0, 1, 'TST-TM-C1', 1, 'TST-TM-K1', 'Conta', 'ADET', 20, 8, 160), (@P0, 2, 'TST-TM-C1', 1, 'TST-TM-K2', 'Rondela', 'ADET', 50, 2, 100)", _refNo)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -39,14 +39,14 @@ Public Class TopluMailTests
     ''' <summary>The customer's order as frmPanel's "Toplu Mail" hands it in, with the codes of the message.</summary>
     Private Shared Function Liste() As List(Of FrmTopluMail.TopluMailModel)
         Return New List(Of FrmTopluMail.TopluMailModel) From {New FrmTopluMail.TopluMailModel With {
-            .MusteriKodu = "TST-L15-C1", .MusteriUnvani = "L15 Birinci Ltd", .Adres = "l15-birinci@ralrozo.test", .TekRefNo = _refNo,
-            .KOD1 = "TST-L15-S1", .KOD2 = "L15 Birinci Ltd", .KOD3 = "ADMIN", .KOD4 = "Mart teslimatı"}}
+            .MusteriKodu = "TST-TM-C1", .MusteriUnvani = "TM Birinci Ltd", .Adres = "l15-birinci@ralrozo.test", .TekRefNo = _refNo,
+            .KOD1 = "TST-TM-S1", .KOD2 = "TM Birinci Ltd", .KOD3 = "ADMIN", .KOD4 = "Mart teslimatı"}}
     End Function
 
     ''' <summary>The form in the mode the order slip opens it for the sample-approval notice (templates, no PDF).</summary>
     Private Shared Function KullaniciModu() As FrmTopluMail
         Return Ac(New FrmTopluMail(Liste, Obredex.Enums.Design.Moduller.SiparisGiris, Obredex.Enums.Moduller.Siparis, False, False, "Bilgi", "", False, True,
-                                   "TST-L15-S1", "L15 Birinci Ltd", "ADMIN", "Mart teslimatı"))
+                                   "TST-TM-S1", "TM Birinci Ltd", "ADMIN", "Mart teslimatı"))
     End Function
 
     ''' <summary>Selects only the customer's row, the order design and gives the subject.</summary>
@@ -69,7 +69,7 @@ Public Class TopluMailTests
 
     <Fact>
     Public Sub SeciliSatiraPdfliMailGiderEtkinlikYazilir()
-        Dim konu = "TST-L15 " & Guid.NewGuid.ToString("N")
+        Dim konu = "TST-TM " & Guid.NewGuid.ToString("N")
         Dim sonMesaj = Path.Combine(Application.StartupPath, "MailMessage.html")
         File.Delete(sonMesaj)
         Dim frm As FrmTopluMail = Nothing, hata As Exception = Nothing
@@ -98,10 +98,10 @@ Public Class TopluMailTests
             Assert.Equal("Gönderme Başarılı", Mesaj(frm))
             Assert.Equal(1, Etkinlikler())
             Assert.Equal({"l15-birinci@ralrozo.test"}, mail.Alicilar)
-            Assert.Contains("Sayın L15 Birinci Ltd, TST-L15-S1 numaralı siparişinizin formu ektedir. Mart teslimatı ADMIN", mail.Html)
+            Assert.Contains("Sayın TM Birinci Ltd, TST-TM-S1 numaralı siparişinizin formu ektedir. Mart teslimatı ADMIN", mail.Html)
             Dim pdf = PdfMetni(mail.Ekler("Teklif.pdf"))
-            Assert.Contains("TST-L15-K1 | Conta | 20,00", pdf)
-            Assert.Contains("TST-L15-K2 | Rondela | 50,00", pdf)
+            Assert.Contains("TST-TM-K1 | Conta | 20,00", pdf)
+            Assert.Contains("TST-TM-K2 | Rondela | 50,00", pdf)
             ' The sent text is not kept for the next form: it would come back in the next order's mail.
             Assert.False(File.Exists(sonMesaj))
         Finally
@@ -117,7 +117,7 @@ Public Class TopluMailTests
             frm.SimpleButton1.PerformClick()
             Assert.Contains("Lütfen Konu Giriniz ...", Mesajlar)
             ' Ctrl+Delete empties the design, which this mail needs.
-            frm.txtKonu.Text = "TST-L15 Dizaynsız"
+            frm.txtKonu.Text = "TST-TM Dizaynsız"
             TusBas(frm.txtDizaynName, Keys.Control Or Keys.Delete)
             frm.SimpleButton1.PerformClick()
             Assert.Contains("Lütfen Dizayn Tipi Seçiniz ...", Mesajlar)
@@ -128,7 +128,7 @@ Public Class TopluMailTests
 
     <Fact>
     Public Sub SablonKaydedilipSecilinceAyniMetniKodlarDoluVerir()
-        Dim ad = "TST-L15 Şablon " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim ad = "TST-TM Şablon " & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim dosya = Path.Combine(Islemler.Path.DizaynPath, "MailSablonlari", ad & ".snx")
         Try
             Using frm = KullaniciModu()
@@ -150,7 +150,7 @@ Public Class TopluMailTests
                 Dim sablonlar = DirectCast(frm.txtDizaynName.Properties.DataSource, DataTable)
                 frm.txtDizaynName.EditValue = sablonlar.Select("DESNAME='" & ad & "'").Single()("DESID")
                 Assert.Equal(ad, frm.txtMailSablonAdi.Text)
-                Assert.Equal("<p>TST-L15-S1 siparişi için numune onayı: Mart teslimatı</p>", frm.txtMesaj.HtmlText)
+                Assert.Equal("<p>TST-TM-S1 siparişi için numune onayı: Mart teslimatı</p>", frm.txtMesaj.HtmlText)
             End Using
         Finally
             File.Delete(dosya)
