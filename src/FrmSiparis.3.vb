@@ -53,9 +53,8 @@ Partial Public Class FrmSiparis
             End If
 
 
-            ' A State of 1 means the connection is open. It is closed first so Open never runs on
-            ' an open connection.
-            If Baglan.State = 1 Then Baglan.Close()
+            ' The connection is closed first so Open never runs on an open connection.
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
             Dim str As String
             Dim komut As New SqlCommand
@@ -223,7 +222,7 @@ ORDER BY DOVHARTAR DESC"
             txtgcflag.Text = TipGenel.SIPGENFTTIP
             UserDetayTan1.Doldur(Obredex.Enums.Moduller.Siparis, -1, "")
             UserFinansTopluPlan1.yenitopluplan()
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
 
             ' Example: gcflag "1" and akflag "1" give "Sipariş (Alış Açma )". Any other gcflag
             ' reads as Satış, and any other akflag as Kapama.
@@ -300,7 +299,7 @@ ORDER BY DOVHARTAR DESC"
 
     Public Sub OdemeGetir()
         Try
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
             Dim komut As New SqlCommand
             komut.Connection = Baglan
@@ -363,7 +362,7 @@ ORDER BY DOVHARTAR DESC"
             Dim CariTipi As String = ""
             If e.KeyCode = Keys.Enter Then
                 If Islemler.Uygulama = Obredex.Enums.Uygulama.Siemens Then
-                    If Baglan.State = 1 Then Baglan.Close()
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Baglan.Open()
 
                     Dim komut As New SqlCommand
@@ -404,12 +403,12 @@ order by a.CARKOD,a.[Tipi]"
                             AR2.Close()
                             ' The reader and connection are closed before the customer is loaded
                             ' or a modal picker is shown.
-                            If Baglan.State = 1 Then Baglan.Close()
+                            If Baglan.State = ConnectionState.Open Then Baglan.Close()
                             Carigetir_teklif(CariKod, CariTipi)
                         End If
                     Else
                         If Islemler.Uygulama = Obredex.Enums.Uygulama.Siemens Then
-                            If Baglan.State = 1 Then Baglan.Close()
+                            If Baglan.State = ConnectionState.Open Then Baglan.Close()
                             Dim frm As New FrmListNCarKart(True)
                             frm.txtAra.Text = txtcarkod.Text.Trim
                             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -417,7 +416,7 @@ order by a.CARKOD,a.[Tipi]"
                                 Carigetir_teklif(frm.Result(0).CARI_KOD, "Kayıtlı")
                             End If
                         Else
-                            If Baglan.State = 1 Then Baglan.Close()
+                            If Baglan.State = ConnectionState.Open Then Baglan.Close()
                             Dim frm As New FrmListCarKart(True)
                             frm.txtAra.Text = txtcarkod.Text.Trim
                             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -428,7 +427,7 @@ order by a.CARKOD,a.[Tipi]"
                     End If
 
                 Else
-                    If Baglan.State = 1 Then Baglan.Close()
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Baglan.Open()
 
                     Dim komut As New SqlCommand
@@ -468,11 +467,11 @@ order by a.CARKOD,a.[Tipi]"
                             CariKod = AR2.Item("CARKOD").ToString.Trim
                             CariTipi = AR2.Item("Tipi").ToString.Trim
                             AR2.Close()
-                            If Baglan.State = 1 Then Baglan.Close()
+                            If Baglan.State = ConnectionState.Open Then Baglan.Close()
                             Carigetir_teklif(CariKod, CariTipi)
                         End If
                     Else
-                        If Baglan.State = 1 Then Baglan.Close()
+                        If Baglan.State = ConnectionState.Open Then Baglan.Close()
                         ' Zero or several matches open the picker with the typed text. The text is
                         ' passed without the star replacement.
                         Dim frm As New FrmListCarKart(True)

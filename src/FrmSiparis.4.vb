@@ -28,9 +28,9 @@ Partial Public Class FrmSiparis
             ' other branch prefixes every table with Islemler.SirketName.
             If Islemler.Uygulama = ObredexCommon.Obredex.Enums.Uygulama.Eta Then
                 Try
-                    ' State 1 is ConnectionState.Open. The shared connection is closed first so
-                    ' Open does not fail when an earlier call left it open.
-                    If Baglan.State = 1 Then Baglan.Close()
+                    ' The shared connection is closed first so Open does not fail when an earlier
+                    ' call left it open.
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Baglan.Open()
                     Dim cm As New SqlClient.SqlCommand
                     cm.Connection = Baglan
@@ -51,7 +51,7 @@ Partial Public Class FrmSiparis
                         ' A working status of "0" stops the load before any field is written, so
                         ' the form keeps whatever card was shown before.
                         If dr("CARCALFLAG").ToString.Trim = "0" Then
-                            If Baglan.State = 1 Then Baglan.Close()
+                            If Baglan.State = ConnectionState.Open Then Baglan.Close()
                             Msg.Mesaj("Seçmiş Olduğunuz Müşteri Çalışma Durumu Kapalı Olarak İşaretlenmiş ...", True)
                             Exit Sub
                         End If
@@ -99,7 +99,7 @@ Partial Public Class FrmSiparis
 
                         End If
                         dr.Close() : dr.Close()
-                        If Baglan.State = 1 Then Baglan.Close()
+                        If Baglan.State = ConnectionState.Open Then Baglan.Close()
                         Try
                             Dim genel As New Obredex.Data.Eta.Genel(cm)
                             PictureEdit1.Image = genel.GetResim(Ticari_Fatura, carkod)
@@ -114,14 +114,14 @@ Partial Public Class FrmSiparis
                         dr.Close()
                         Msg.Mesaj("Seçmiş Olduğunuz Kart Tabloda Kayıtlı Değil", True)
                     End If
-                    If Baglan.State = 1 Then Baglan.Close()
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Catch ex As Exception
-                    If Baglan.State = 1 Then Baglan.Close()
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Call Msg.Mesaj(ex.Message, True)
                 End Try
             Else
 
-                If Baglan.State = 1 Then Baglan.Close()
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Baglan.Open()
                 Dim cm As New SqlClient.SqlCommand
                 cm.Connection = Baglan
@@ -142,7 +142,7 @@ Partial Public Class FrmSiparis
                 Dim dr As SqlClient.SqlDataReader = cm.ExecuteReader
                 If dr.Read = True Then
                     If dr("CARCALFLAG").ToString.Trim = "0" Then
-                        If Baglan.State = 1 Then Baglan.Close()
+                        If Baglan.State = ConnectionState.Open Then Baglan.Close()
                         Msg.Mesaj("Seçmiş Olduğunuz Müşteri Çalışma Durumu Kapalı Olarak İşaretlenmiş ...", True)
                         Exit Sub
                     End If
@@ -186,7 +186,7 @@ Partial Public Class FrmSiparis
 
                     End If
                     dr.Close() : dr.Close()
-                    If Baglan.State = 1 Then Baglan.Close()
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Try
                         Dim genel As New Obredex.Data.Eta.Genel(cm)
                         PictureEdit1.Image = genel.GetResim(Ticari_Fatura, carkod)
@@ -209,13 +209,13 @@ Partial Public Class FrmSiparis
                     ' card that was found.
                     Exit Sub
                 End If
-                If Baglan.State = 1 Then Baglan.Close()
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 ' This runs last, so values from the customer's open order replace the address and
                 ' header fields set above.
                 SiparisKapamaGetir()
             End If
         Catch ex As Exception
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Call Msg.Mesaj(ex.Message, True)
         End Try
     End Sub
@@ -295,7 +295,7 @@ Partial Public Class FrmSiparis
                 ' Each check box is ticked only when its flag on the loaded order is 1.
                 chkKesinSiparis.Checked = KesinFlag = 1
                 chkKapaliSiparis.Checked = KapaliFlag = 1
-                If Baglan.State = 1 Then Baglan.Close()
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Baglan.Open()
                 qr.Parameters.Clear()
                 qr.CommandText = "SELECT * FROM " & Islemler.SirketName & "..SIPFISTOPLAM  WITH(NOLOCK) WHERE SPTREFNO ='" & AcRefNo & "'"
@@ -373,7 +373,7 @@ Partial Public Class FrmSiparis
         Catch ex As Exception
             Msg.Hata(ex)
         Finally
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         End Try
     End Sub
 
@@ -402,7 +402,7 @@ Partial Public Class FrmSiparis
             ' A blank code returns before the connection is touched.
             If String.IsNullOrWhiteSpace(stkKod) Then Return False
 
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
 
             Using cm = New SqlClient.SqlCommand()
@@ -439,7 +439,7 @@ Partial Public Class FrmSiparis
         Catch
             Return False
         Finally
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         End Try
     End Function
 End Class

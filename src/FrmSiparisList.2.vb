@@ -90,9 +90,9 @@ Partial Public Class FrmSiparisList
                 .OptionsColumn.ShowInCustomizationForm = (Obredex.Params.ParamList.Siparis.GNumuneOnayZorunlu = 1)
             End With
 
-            ' State 1 is ConnectionState.Open. The shared connection is reopened here and stays
-            ' open until KullaniciGetir closes it.
-            If Baglan.State = 1 Then Baglan.Close()
+            ' The shared connection is reopened here and stays open until KullaniciGetir closes
+            ' it.
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
             Dim cmdSrlOzkod As New SqlCommand
             cmdSrlOzkod.Connection = Baglan
@@ -209,7 +209,7 @@ WHERE BASMODUL='2' AND BASKONU=41 ORDER BY BASITEMNO"
             secPlasiyer.DataSource = Islemler.DtPlasiyerler
             secPlasiyer.ValueMember = "SATPLSKOD"
             secPlasiyer.DisplayMember = "SATPLSUNVAN"
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
@@ -220,7 +220,7 @@ WHERE BASMODUL='2' AND BASKONU=41 ORDER BY BASITEMNO"
             secKullanici.DataSource = Islemler.DtKullanicilar
             secKullanici.ValueMember = "KULKOD"
             secKullanici.DisplayMember = "KULADI"
-            If Baglan.State = 1 Then Baglan.Close()
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
@@ -359,7 +359,7 @@ LEFT JOIN " & Islemler.SirketName & "..SIRKETLOG T2 WITH(NOLOCK) ON(AQ.SIPFISREF
             ' While this flag is set, focus changes do not reload the order lines.
             If ListeVerisiUygulaniyor Then Return
             If FrmSipListGridView1.FocusedRowHandle >= 0 Then
-                If Baglan.State = 1 Then Baglan.Close()
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Baglan.Open()
                 Dim cmd As New SqlCommand
                 cmd.Connection = Baglan
@@ -377,7 +377,7 @@ from " & Islemler.SirketName & "..SIPHAR WHERE SIPHARREFNO=@SipRefNo ORDER BY SI
                 Das.Fill(DtSip)
                 GridControl2.DataSource = DtSip
 
-                If Baglan.State = 1 Then Baglan.Close()
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Else
                 ' With no data row focused, the line grid is emptied.
                 GridControl2.DataSource = ""
