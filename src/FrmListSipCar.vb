@@ -48,7 +48,7 @@ Public Class FrmListSipCar
             DataSource.Fill(DTSource)
             GridControl1.DataSource = DTSource
         Catch ex As Exception
-            Msg.Hata((ex))
+            Msg.Hata(ex)
         Finally
             ' This close runs on success and after an error alike.
             If Baglan.State = ConnectionState.Open Then

@@ -467,10 +467,10 @@ WHERE SH.SIPHARTAKIPNO = @TAKIPNO
             ' The request form opens only when every selected line passed all checks, because each
             ' failure exits before this point.
             If SiparisFisLines.Count > 0 Then
-                Dim FrmFaturaEsitle As New FrmDepoTalep
+                Dim FrmDepoTalebi As New FrmDepoTalep
 
-                FrmFaturaEsitle.Yeni(17, EvrakNo2, CariKodu, olusanFisRefleri, SiparisFisLines)
-                FrmFaturaEsitle.Show()
+                FrmDepoTalebi.Yeni(Obredex.Enums.Moduller.Siparis, EvrakNo2, CariKodu, olusanFisRefleri, SiparisFisLines)
+                FrmDepoTalebi.Show()
             End If
 
         Catch ex As Exception
