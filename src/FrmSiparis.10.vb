@@ -37,7 +37,9 @@ Partial Public Class FrmSiparis
     End Function
 
     Private Function NumuneOnayMailCariMi(Optional ByVal komut As SqlCommand = Nothing) As Boolean
-        Dim BaglanAcildi As Boolean = False
+        ' A caller's command keeps its connection as it is. Otherwise Baglan is opened and
+        ' closed here, so this must not run while Baglan is in use elsewhere.
+        Dim AcikBaglanti As Boolean = komut IsNot Nothing
         Try
             ' The feature is off unless this parameter is exactly 1.
             If Obredex.Params.ParamList.Siparis.GNumuneOnayZorunlu <> 1 Then
@@ -46,15 +48,11 @@ Partial Public Class FrmSiparis
             If txtcarkod.Text.Trim = "" Then
                 Return False
             End If
-            ' A caller's command keeps its connection as it is. Otherwise Baglan is opened and
-            ' closed here, so this must not run while Baglan is in use elsewhere.
-            Dim AcikBaglanti As Boolean = komut IsNot Nothing
             If Not AcikBaglanti Then
                 If Baglan.State = ConnectionState.Open Then
                     Baglan.Close()
                 End If
                 Baglan.Open()
-                BaglanAcildi = True
                 komut = New SqlCommand
                 komut.Connection = Baglan
             End If
@@ -78,7 +76,7 @@ Partial Public Class FrmSiparis
                 If komut IsNot Nothing Then
                     komut.Parameters.Clear()
                 End If
-                If BaglanAcildi AndAlso Baglan.State = ConnectionState.Open Then
+                If Not AcikBaglanti AndAlso Baglan.State = ConnectionState.Open Then
                     Baglan.Close()
                 End If
             Catch ex2 As Exception

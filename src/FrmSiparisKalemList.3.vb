@@ -272,8 +272,6 @@ ORDER BY SIPHARTAR DESC,SIPHARREFNO,SIPHARSIRANO"
                 secFisTip.ValueMember = "SIPFTNO"
                 secFisTip.DisplayMember = "SIPFTACIKLAMA"
             End Using
-
-            If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
             Msg.Hata(ex)
         Finally
