@@ -318,6 +318,11 @@ Public Class SiparisBaslikTests
         TusBas(g.txtcarkod, Keys.Enter)
         Assert.Equal("SB Yeni Müşteri AŞ", g.txtcarunvan.Text)
         Assert.Empty(Mesajlar)
+        ' A code found only among the unregistered cards loads as one.
+        g.txtcarkod.Text = "TST-SBS1"
+        TusBas(g.txtcarkod, Keys.Enter)
+        Assert.Equal({"SB Satıcı Bir", "Kayıtsız"}, {g.txtcarunvan.Text, g.txtkarttipi.Text})
+        Assert.Empty(Mesajlar)
     End Sub
 
     <Fact>
