@@ -94,10 +94,9 @@ AND SABITKONU=9"
             For i As Integer = 0 To FrmSipFisGridView1.RowCount - 1
                 Dim stkkod = If(FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKKOD") Is Nothing, "", FrmSipFisGridView1.GetRowCellValue(i, "SIPHARSTKKOD").ToString.Trim)
                 If stkkod <> "" Then
-                    ' When the first grid row has a stock code, it also produces the header line
-                    ' for the order product (key 0, parent "1", quantity 1) before its own item.
-                    ' When that row's code is blank, no header line is added.
-                    If i = 0 Then
+                    ' The first row with a stock code also produces the header line for the order
+                    ' product (key 0, parent "1", quantity 1) before its own item.
+                    If sirdetay.Count = 0 Then
                         sirdetay.Add(New ModelUretimGrup.TURTRECDETAY() With {.URTRECKOD = txtevrakno.Text.Trim, .URTRECKEY = 0, .URTRECPARENT = "1", .URTRECSATIRTIP = 1, .URTRECSTKKOD = txtevrakno.Text.Trim, .URTRECSTKCINS = If((txtevrakno.Text.Trim & " - " & txtcarunvan.Text.Trim).Length > 80, (txtevrakno.Text.Trim & " - " & txtcarunvan.Text.Trim).Substring(0, 79), txtevrakno.Text.Trim & " - " & txtcarunvan.Text.Trim), .URTRECSTKBRM = "ADET", .URTRECSTKGRUP = "", .URTRECMIKTAR = 1, .URTRECMIKTAR2 = 0, .URTRECMIKTAR3 = 0, .URTRECEN = 0, .URTRECBOY = 0, .URTRECKALINLIK = 0, .URTRECKALITE = "", .URTRECACIKLAMA = "", .URTRECISTASYON = "", .URTRECOPR = "", .URTRECOPRSURE = 0, .URTRECSETUPSURE = 0, .URTRECOPRMALIYET = "", .URTRECFASONMALIYET = ""})
                     End If
                         ' A new table per row keeps values from one component's recipe from

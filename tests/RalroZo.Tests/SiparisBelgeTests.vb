@@ -153,6 +153,11 @@ Public Class SiparisBelgeTests
             Assert.Equal("TST-BG-S4", CStr(Deger("SELECT URTRECMAMKOD FROM RALROZO..TURTRECKART WHERE URTRECKOD='TST-BG-S4' AND URTRECTIPI=2")))
             Assert.Equal(10D, CDec(Deger("SELECT URTRECMIKTAR FROM RALROZO..TURTRECDETAY WHERE URTRECKOD='TST-BG-S4' AND URTRECSTKKOD='TST-BG-K1'")))
             Assert.Equal(5D, CDec(Deger("SELECT URTRECMIKTAR FROM RALROZO..TURTRECDETAY WHERE URTRECKOD='TST-BG-S4' AND URTRECSTKKOD='TST-BG-K2'")))
+            ' With the first line's code emptied, the product's line still heads the recipe.
+            frm.FrmSipFisGridView1.SetRowCellValue(0, "SIPHARSTKKOD", "")
+            Acilinca(Of ObredexUretimForms.FrmRecete)(Sub(recete) satirlar = recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList)
+            frm.btnReceteOlustur.PerformClick()
+            Assert.Equal({"1 TST-BG-S4", "1.2 TST-BG-K2"}, satirlar)
         End Using
     End Sub
 
