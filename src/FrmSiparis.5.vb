@@ -78,6 +78,8 @@ Partial Public Class FrmSiparis
                         End If
 
                     Case "SIPHARBARKOD"
+                        ' An emptied cell looks nothing up.
+                        If e.Value.ToString().Trim() = "" Then Exit Select
                         ' Each lookup closes and reopens Baglan so it always starts from an open
                         ' connection. An earlier exception may have left it open, and Open on an
                         ' open connection throws.
@@ -110,6 +112,7 @@ Partial Public Class FrmSiparis
                             FRM.Dispose()
                         End If
                     Case "SIPHAROZDESKOD"
+                        If e.Value.ToString().Trim() = "" Then Exit Select
                         If Baglan.State = ConnectionState.Open Then Baglan.Close()
                         Baglan.Open()
                         Dim komt As New SqlClient.SqlCommand
@@ -132,6 +135,7 @@ Partial Public Class FrmSiparis
                             End If
                         End If
                     Case "SIPHARBENZERKOD"
+                        If e.Value.ToString().Trim() = "" Then Exit Select
                         If Baglan.State = ConnectionState.Open Then Baglan.Close()
                         Baglan.Open()
                         Dim komt As New SqlClient.SqlCommand

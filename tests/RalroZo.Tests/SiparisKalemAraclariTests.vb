@@ -121,6 +121,17 @@ Public Class SiparisKalemAraclariTests
         Yaz(f, 4, "SIPHARKODTIP", 2)
         f.FrmSipFisGridView1.PressCellButton(4, "SIPHARSTKKOD", 0)
         Assert.Equal("KA Montaj", Hucre(f, 4, "SIPHARSTKCINS"))
+        ' Emptying a barcode or detail code cell opens no picker and keeps the line's card.
+        Dim acilan As New List(Of String)
+        Acilinca(Of ObredexStokForms.FrmListStkBarkod)(Sub(p) acilan.Add("SIPHARBARKOD"))
+        Yaz(f, 0, "SIPHARBARKOD", "")
+        Acilinca(Of ObredexStokForms.FrmListStkDet)(Sub(p) acilan.Add("SIPHAROZDESKOD"))
+        Yaz(f, 1, "SIPHAROZDESKOD", "")
+        Acilinca(Of ObredexStokForms.FrmListStkDet)(Sub(p) acilan.Add("SIPHARBENZERKOD"))
+        Yaz(f, 1, "SIPHARBENZERKOD", "")
+        AcilincaBitir()
+        Assert.Empty(acilan)
+        Assert.Equal({"TST-KA-S", "TST-KA-P"}, {Hucre(f, 0, "SIPHARSTKKOD"), Hucre(f, 1, "SIPHARSTKKOD")})
     End Sub
 
     <Fact>
