@@ -142,8 +142,9 @@ Public Class SiparisBelgeTests
         Dim refNo = Siparis("TST-BG-S4")
         Using frm = SiparisAc(refNo)
             Dim satirlar As List(Of String) = Nothing
+            Dim oku = Function(recete As ObredexUretimForms.FrmRecete) recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList
             Acilinca(Of ObredexUretimForms.FrmRecete)(Sub(recete)
-                                                          satirlar = recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList
+                                                          satirlar = oku(recete)
                                                           recete.btnKaydet.PerformClick()
                                                       End Sub)
             frm.btnReceteOlustur.PerformClick()
@@ -155,7 +156,7 @@ Public Class SiparisBelgeTests
             Assert.Equal(5D, CDec(Deger("SELECT URTRECMIKTAR FROM RALROZO..TURTRECDETAY WHERE URTRECKOD='TST-BG-S4' AND URTRECSTKKOD='TST-BG-K2'")))
             ' With the first line's code emptied, the product's line still heads the recipe.
             frm.FrmSipFisGridView1.SetRowCellValue(0, "SIPHARSTKKOD", "")
-            Acilinca(Of ObredexUretimForms.FrmRecete)(Sub(recete) satirlar = recete.Satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("URTRECPARENT").ToString & " " & r("URTRECSTKKOD").ToString).ToList)
+            Acilinca(Of ObredexUretimForms.FrmRecete)(Sub(recete) satirlar = oku(recete))
             frm.btnReceteOlustur.PerformClick()
             Assert.Equal({"1 TST-BG-S4", "1.2 TST-BG-K2"}, satirlar)
         End Using
